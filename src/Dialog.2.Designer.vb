@@ -1,0 +1,63 @@
+Partial Friend Class Dialog
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents Easting As System.Windows.Forms.TextBox
+    Public WithEvents JTYPE As System.Windows.Forms.TextBox
+    Public WithEvents LineLength As System.Windows.Forms.TextBox
+    Public WithEvents AngleTXT As System.Windows.Forms.TextBox
+    Public WithEvents DNLN As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_32 As System.Windows.Forms.Label
+    Public WithEvents _Label1_36 As System.Windows.Forms.Label
+    Public WithEvents _UnitFtLabel_10 As System.Windows.Forms.Label
+    Public WithEvents _UnitFtLabel_11 As System.Windows.Forms.Label
+    Public WithEvents _Label1_2 As System.Windows.Forms.Label
+    Public WithEvents _Label1_3 As System.Windows.Forms.Label
+    Public WithEvents _Label1_4 As System.Windows.Forms.Label
+    Public WithEvents _Label1_5 As System.Windows.Forms.Label
+    Public WithEvents _UnitLabel_1 As System.Windows.Forms.Label
+    Public WithEvents _UnitFtLabel_0 As System.Windows.Forms.Label
+    Public WithEvents LineID As System.Windows.Forms.TextBox
+    Public WithEvents _LineNo_1 As System.Windows.Forms.Label
+    Public WithEvents _Label1_1 As System.Windows.Forms.Label
+    Public WithEvents _Station_0 As System.Windows.Forms.TextBox
+    Public WithEvents _Station_1 As System.Windows.Forms.TextBox
+    Public WithEvents _UnitFtLabel_8 As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents _UnitFtLabel_9 As System.Windows.Forms.Label
+    Public WithEvents _SSTab1_TabPage0 As System.Windows.Forms.TabPage
+    Public WithEvents JTYPEI As System.Windows.Forms.ComboBox
+    Public WithEvents GRADE As System.Windows.Forms.RadioButton
+    Public WithEvents BYPASS As System.Windows.Forms.ComboBox
+    Public WithEvents SAG As System.Windows.Forms.RadioButton
+    Public WithEvents _Label1_21 As System.Windows.Forms.Label
+    Public WithEvents _Label1_28 As System.Windows.Forms.Label
+    Public WithEvents CAPTXT As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_35 As System.Windows.Forms.Label
+    Public WithEvents _UnitQLabel_1 As System.Windows.Forms.Label
+    Public WithEvents GSlope As System.Windows.Forms.TextBox
+    Public WithEvents CSlopeSw As System.Windows.Forms.TextBox
+    Public WithEvents GWidth As System.Windows.Forms.TextBox
+    Public WithEvents CSlopeSx As System.Windows.Forms.TextBox
+    Public WithEvents DEPRESSEDTXT As System.Windows.Forms.TextBox
+    Public WithEvents GUTTERN As System.Windows.Forms.ComboBox
+    Public WithEvents _Label1_0 As System.Windows.Forms.Label
+    Public WithEvents _Label1_30 As System.Windows.Forms.Label
+    Public WithEvents _Label1_31 As System.Windows.Forms.Label
+    Public WithEvents _Label1_33 As System.Windows.Forms.Label
+    Public WithEvents _Label1_34 As System.Windows.Forms.Label
+    Public WithEvents _UnitSlopeLabel_0 As System.Windows.Forms.Label
+    Public WithEvents _UnitSlopeLabel_1 As System.Windows.Forms.Label
+    Public WithEvents _UnitSlopeLabel_2 As System.Windows.Forms.Label
+    Public WithEvents _UnitFtLabel_7 As System.Windows.Forms.Label
+    Public WithEvents _UnitInLabel_3 As System.Windows.Forms.Label
+    Public WithEvents _Label1_29 As System.Windows.Forms.Label
+    Public WithEvents OPENAREATXT As System.Windows.Forms.TextBox
+    Public WithEvents GWIDTHTXT As System.Windows.Forms.TextBox
+    Public WithEvents GLENGTHTXT As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_25 As System.Windows.Forms.Label
+    Public WithEvents _Label1_26 As System.Windows.Forms.Label
+    Public WithEvents _Label1_27 As System.Windows.Forms.Label
+    Public WithEvents _UnitFtLabel_5 As System.Windows.Forms.Label
+#End Region 
+End Class

@@ -1,0 +1,50 @@
+Partial Class mainmenu
+    Inherits System.Windows.Forms.UserControl
+
+    Public WithEvents _JTYPEBUT_0 As Button
+    Public WithEvents _JTYPEBUT_1 As Button
+    Public WithEvents _JTYPEBUT_2 As Button
+    Public WithEvents _JTYPEBUT_3 As Button
+    Public WithEvents _JTYPEBUT_4 As Button
+    Public WithEvents _JTYPEBUT_5 As Button
+    Public WithEvents _JTYPEBUT_6 As Button
+    Public WithEvents _JTYPEBUT_7 As Button
+    Public WithEvents _JTYPEBUT_8 As Button
+    Public WithEvents DialgBut As Button
+    Public WithEvents ToolPanel As Panel
+    Public WithEvents RUNBUT As Button
+    Public WithEvents DELETEBUT As Button
+    Public WithEvents INSERTBUT As Button
+    Public WithEvents PLOTBUT As Button
+    Public WithEvents OPENBUT As Button
+    Public WithEvents SAVEBUT As Button
+    Public WithEvents PRINTBUT As Button
+    Public WithEvents CODEBUT As Button
+    Public WithEvents IDFBUT As Button
+    Public WithEvents EDITBUT As Button
+    Public WithEvents PROFBUT As Button
+    Public WithEvents fpBtn1 As Button
+    Public WithEvents XMLBUT As Button
+    Public WithEvents TopPanel As Panel
+    Public WithEvents JTYPEBUT As Panel
+    Public WithEvents MNUNEW As ToolStripMenuItem
+    Public WithEvents MNUOPEN As ToolStripMenuItem
+    Public WithEvents MNUSAVE As ToolStripMenuItem
+    Public WithEvents MNUSAVAS As ToolStripMenuItem
+    Public WithEvents MNUPRINT As ToolStripMenuItem
+    Public WithEvents MNUXML As ToolStripMenuItem
+    Public WithEvents MNUDXFBACK As ToolStripMenuItem
+    Public WithEvents MNUDXFIN As ToolStripMenuItem
+    Public WithEvents MNUImport As ToolStripMenuItem
+    Public WithEvents MNUEXPORT As ToolStripMenuItem
+    Public WithEvents MNUEXPTAB As ToolStripMenuItem
+    Public WithEvents MNUEXPCOM As ToolStripMenuItem
+    Public WithEvents MNUEXPGRID As ToolStripMenuItem
+    Public WithEvents MNUExportTo As ToolStripMenuItem
+    Public WithEvents IMPORT As ToolStripMenuItem
+    Public WithEvents MNUEXIT As ToolStripMenuItem
+    Public WithEvents MNUFILE As ToolStripMenuItem
+    Public WithEvents MNUUNDO As ToolStripMenuItem
+    Public WithEvents MNUCODES As ToolStripMenuItem
+    Public WithEvents MNUCostCodes As ToolStripMenuItem
+End Class

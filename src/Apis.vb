@@ -3,19 +3,19 @@ Module APIs
     '=========================================================================================================================
     'APIs dealing with GDI
     '=========================================================================================================================
-    Public Declare Function SetDCBrushColor Lib "gdi32" (ByVal hdc As IntPtr, ByVal crColor As Integer) As Integer
-    Public Declare Function SetROP2 Lib "gdi32" (ByVal hdc As IntPtr, ByVal fnDrawMode As Integer) As Integer
-    Public Declare Function SelectObject Lib "gdi32" (ByVal hdc As IntPtr, ByVal hgdiobj As IntPtr) As IntPtr
-    Public Declare Function GetStockObject Lib "gdi32" (ByVal fnObject As IntPtr) As IntPtr
+    Public ReadOnly SetDCBrushColor As Func(Of IntPtr, Integer, Integer) = AddressOf NativeMethods.Gdi32.SetDCBrushColor
+    Public ReadOnly SetROP2 As Func(Of IntPtr, Integer, Integer) = AddressOf NativeMethods.Gdi32.SetROP2
+    Public ReadOnly SelectObject As Func(Of IntPtr, IntPtr, IntPtr) = AddressOf NativeMethods.Gdi32.SelectObject
+    Public ReadOnly GetStockObject As Func(Of IntPtr, IntPtr) = AddressOf NativeMethods.Gdi32.GetStockObject
     Public Declare Function GetROP2 Lib "gdi32" (ByVal hdc As Integer) As Integer
-    Public Declare Function BitBlt Lib "gdi32" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Boolean
+    Public ReadOnly BitBlt As Func(Of IntPtr, Integer, Integer, Integer, Integer, IntPtr, Integer, Integer, Integer, Boolean) = AddressOf NativeMethods.Gdi32.BitBlt
     ''' <summary>
     ''' The returned brush must be freed with DeleteObject. Restore the previous SelectObject result
     ''' first, because a brush still selected into a DC should not be deleted. clrref is 0x00BBGGRR,
     ''' so pure red is &amp;HFF.
     ''' </summary>
-    Public Declare Function CreateHatchBrush Lib "gdi32" (ByVal fnStyle As Integer, ByVal clrref As Integer) As IntPtr
-    Public Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
+    Public ReadOnly CreateHatchBrush As Func(Of Integer, Integer, IntPtr) = AddressOf NativeMethods.Gdi32.CreateHatchBrush
+    Public ReadOnly DeleteObject As Func(Of IntPtr, Boolean) = AddressOf NativeMethods.Gdi32.DeleteObject
 
     ''' <summary>
     ''' Stock object index for GetStockObject. SetDCBrushColor only changes fills while this

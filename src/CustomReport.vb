@@ -387,7 +387,7 @@ Friend Class CustomReport
                 Case CustomColumnTypes.eStormApp_Jump_Loc
                     CustomColUnit(I) = UnitFeet
                     CustomColName(I, 3) = "4"
-                Case CustomColumnTypes.eStormApp_K1_K, CustomColumnTypes.eStormApp_K2_L, CustomColumnTypes.eStormApp_K3_M, CustomColumnTypes.eStormApp_K4_N, CustomColumnTypes.eStormApp_K4_N_, CustomColumnTypes.eStormApp_K5_y
+                Case CustomColumnTypes.eStormApp_Kin_C1, CustomColumnTypes.eStormApp_Kin_C2, CustomColumnTypes.eStormApp_Kin_C3, CustomColumnTypes.eStormApp_Kin_C4, CustomColumnTypes.eStormApp_Kin_CB
                     CustomColUnit(I) = UnitTypes.eNone
                     CustomColName(I, 3) = "4"
                 Case CustomColumnTypes.eStormApp_Junction_Loss_Coeff_

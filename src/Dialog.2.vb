@@ -4,16 +4,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class Dialog
     Inherits System.Windows.Forms.Form
 
-    Public WithEvents UnitLabel As System.Collections.Generic.List(Of System.Windows.Forms.Label)
-    Public WithEvents UnitQLabel As System.Collections.Generic.List(Of System.Windows.Forms.Label)
-    Public WithEvents UnitSlopeLabel As System.Collections.Generic.List(Of System.Windows.Forms.Label)
-    Public WithEvents Station As System.Collections.Generic.List(Of System.Windows.Forms.TextBox)
-
-    Public WithEvents Label1 As System.Collections.Generic.List(Of System.Windows.Forms.Label)
-    Public WithEvents LineNo As System.Collections.Generic.List(Of System.Windows.Forms.Label)
-    Public WithEvents UnitFtLabel As System.Collections.Generic.List(Of System.Windows.Forms.Label)
-    Public WithEvents UnitInLabel As System.Collections.Generic.List(Of System.Windows.Forms.Label)
-
     Public Sub ComputeCoord()
         'the Azimuth button has been clicked and therefore the calculation being
         'requested is to fill in the northing and easting box given the length and austhing.

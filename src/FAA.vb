@@ -101,13 +101,13 @@ Friend Class FAA
             PRINTBut.Enabled = True
             Exit Sub
         End If
-        OPr = Printer
+        OPr = mainmenu.Printer
         FontScale = 1.0!
         PgBorderWidth = 3
         FAAPrint()
-        Printer.EndDoc()
+        mainmenu.Printer.EndDoc()
         ' The completion message is shown only for real printing, not for a preview.
-        If Printer.PrintAction <> Drawing.Printing.PrintAction.PrintToPreview Then
+        If mainmenu.Printer.PrintAction <> Drawing.Printing.PrintAction.PrintToPreview Then
             Msg = My.Resources.StormApp_Printing_complete_
             MsgBox(Msg, MsgBoxStyle.Information, My.Resources.FAAStorm_Talvavan_Hydrographs)
         End If

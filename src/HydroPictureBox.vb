@@ -160,8 +160,9 @@ Public Class HydroPictureBox
     End Sub
 
     ''' <summary>
-    ''' Drawing goes straight to the window and is lost on repaint until EndDraw copies it into
-    ''' Image. FillStyle and DrawMode reach the device context only in this mode.
+    ''' Drawing goes to a new bitmap shown as Image (FloodFill reads its pixels, which a window's
+    ''' are not under Mono), and EndDraw shows a copy of it. FillStyle and DrawMode reach the
+    ''' device context only in this mode.
     ''' </summary>
     Public Overridable Sub CreateHydroScreenGraphics()
         If m_isInitialized = True Then
@@ -169,7 +170,7 @@ Public Class HydroPictureBox
             m_isInitialized = False
         End If
 
-        G = CreateGraphics()
+        m_bmp = New Bitmap(Math.Max(Width, 1), Math.Max(Height, 1)) : G = Graphics.FromImage(m_bmp) : Me.Image = m_bmp
         G.Clear(Color.White)
         m_hdc = IntPtr.Zero
         m_hgdiBrush = IntPtr.Zero
@@ -191,6 +192,13 @@ Public Class HydroPictureBox
         If m_hdc <> IntPtr.Zero Then ReleaseHDC()
         G.DrawString(text, Font, b, pixelsX, pixeksY)
         CurrentX += m_coordinateSpace.FromPixelsWidth(G.MeasureString(text, Font).Width)
+    End Sub
+
+    ''' <summary>
+    ''' Write with no item or several, as the printer takes it: the items are written as one text.
+    ''' </summary>
+    Public Sub Write(ByVal ParamArray items() As Object)
+        Write(String.Concat(items))
     End Sub
 
     ''' <summary>
@@ -267,7 +275,10 @@ Public Class HydroPictureBox
         Line(False, x1, y1, False, x2, y2, color, box, fill)
     End Sub
 
-    Public Sub Line(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, Optional ByVal color As Integer = -1, Optional ByVal box As Boolean = False, Optional ByVal fill As Boolean = False)
+    ''' <summary>
+    ''' Box and fill are taken as VB6 passes them, so a 0 or 1 in their place binds here.
+    ''' </summary>
+    Public Sub Line(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, Optional ByVal color As Integer = -1, Optional ByVal box As Object = False, Optional ByVal fill As Object = False)
         Line(False, CType(x1, Single), CType(y1, Single), False, CType(x2, Single), CType(y2, Single), color, box, fill)
     End Sub
 
@@ -489,6 +500,10 @@ Public Class HydroPictureBox
 
     Public Sub Circle(ByVal x As Single, ByVal y As Single, ByVal radius As Single, Optional ByVal color As Integer = -1, Optional ByVal startAngle As Single = Single.NaN, Optional ByVal endAngle As Single = Single.NaN, Optional ByVal aspect As Single = 1)
         Circle(False, x, y, radius, color, startAngle, endAngle, aspect)
+    End Sub
+
+    Public Sub Circle(ByVal x As Double, ByVal y As Double, ByVal radius As Double, Optional ByVal color As Integer = -1, Optional ByVal startAngle As Double = Double.NaN, Optional ByVal endAngle As Double = Double.NaN, Optional ByVal aspect As Double = 1)
+        Circle(False, CSng(x), CSng(y), CSng(radius), color, CSng(startAngle), CSng(endAngle), CSng(aspect))
     End Sub
 
     Public Sub Circle(ByVal relativeStart As Boolean, ByVal x As Single, ByVal y As Single, ByVal radius As Single, Optional ByVal color As Integer = -1, Optional ByVal startAngle As Single = Single.NaN, Optional ByVal endAngle As Single = Single.NaN, Optional ByVal aspect As Single = 1)
@@ -759,7 +774,7 @@ Public Class HydroPictureBox
     Public ReadOnly Property hdc() As IntPtr
         Get
             If m_hdc = IntPtr.Zero Then
-                m_hdc = G.GetHdc()
+                m_hdc = NativeMethods.Gdi32.GetHdc(G, Me.Image)
             End If
             Return m_hdc
         End Get
@@ -777,7 +792,7 @@ Public Class HydroPictureBox
     Protected m_hgdiBrush As IntPtr = IntPtr.Zero
 
     ''' <summary>
-    ''' Copies the window contents into a fresh bitmap and shows it as Image. In bitmap mode, Image
+    ''' Copies the screen-mode drawing into a fresh bitmap and shows it as Image. In bitmap mode, Image
     ''' already holds the drawing, so there is nothing to do.
     ''' </summary>
     Public Overridable Sub EndDraw()
@@ -795,7 +810,7 @@ Public Class HydroPictureBox
 
         Dim bmpGraphics As Graphics = Graphics.FromImage(m_bmp)
         If m_hdc <> IntPtr.Zero Then ReleaseHDC()
-        APIs.BitBlt(bmpGraphics.GetHdc, 0, 0, m_preWidth, m_preHeight, Me.hdc, 0, 0, 13369376)
+        APIs.BitBlt(NativeMethods.Gdi32.GetHdc(bmpGraphics, m_bmp), 0, 0, m_preWidth, m_preHeight, Me.hdc, 0, 0, 13369376)
         bmpGraphics.ReleaseHdc()
         If m_hdc <> IntPtr.Zero Then ReleaseHDC()
         ' Frees the brush created by SelectBrush.

@@ -154,7 +154,7 @@ DefaultError:
                     If LockInvBut.Checked = 0 Then
                         If DNSLN(SS) = 0 Then
                             Select Case StartHG(SS).startHGCode
-                                Case StartHGType.CriticalDepth, StartHGType.Normal, StartHGType.SpecifiedWSEL
+                                Case StartHGType.StormApp_Critical, StartHGType.StormApp_Normal, StartHGType.StormApp_Enter_elevEllipsis
                                     'INVD(SS) remains a constant
                                 Case Else
                                     INVD(SS) = 0 : HGDN(SS) = StartHG(SS).startHGValue

@@ -6,7 +6,7 @@ Public Class MainWindow
         Me.Text = Panel1.Text
     End Sub
 
-    Private Declare Function SetForegroundWindow Lib "user32" (ByVal hwnd As IntPtr) As IntPtr
+    Private ReadOnly SetForegroundWindow As Func(Of IntPtr, IntPtr) = AddressOf NativeMethods.User32.SetForegroundWindow
 
     Private Sub MainWindow_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         SetForegroundWindow(Me.Handle)

@@ -623,7 +623,7 @@ oops:
 
             'Make sure depth and carrying capacity is based on defaults if user
             'does not assign values
-            If LTYPE(X) = LineType.NoValue Then LTYPE(X) = LineType.StormApp_Cir
+            If LTYPE(X) = LineType.[NONE] Then LTYPE(X) = LineType.StormApp_Cir
             If PRISE(X) <= 0 Then
                 PRISE(X) = MNPS / InchPerFt
                 PSPAN(X) = PRISE(X)

@@ -38,10 +38,10 @@ Module Module2
 	Private Declare Function VerQueryValue Lib "Version.dll" Alias "VerQueryValueA" (ByRef pBlock As Integer, ByVal lpSubBlock As String, ByRef lplpBuffer As Integer, ByRef puLen As Integer) As Integer
 	Private Declare Function URLDownloadToFile Lib "urlmon" Alias "URLDownloadToFileA" (ByVal pCaller As Integer, ByVal szURL As String, ByVal szFileName As String, ByVal dwReserved As Integer, ByVal lpfnCB As Integer) As Integer
 	
-	Public Declare Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySoundA" (ByVal lpszSoundName As String, ByVal uFlags As Integer) As Integer 'UPGRADE_ISSUE: Declaring a parameter 'As Any' is not supported. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="FAE78A8D-8978-4FD4-8208-5B7324A8F795"'
+	Public ReadOnly sndPlaySound As Func(Of String, Integer, Integer) = AddressOf NativeMethods.Winmm.sndPlaySound
 	
 	'Added on 11/14/2024 Version 14.00.06
-	Public Declare Function HtmlHelp Lib "hhctrl.ocx" Alias "HtmlHelpA" (ByVal hwndCaller As Integer, ByVal pszFile As String, ByVal uCommand As Integer, ByVal dwData As Integer) As Integer
+	Public ReadOnly HtmlHelp As Func(Of Integer, String, Integer, Integer, Integer) = AddressOf NativeMethods.HHCtrl.HtmlHelp
  
 	' HtmlHelp Command Values
 	Private Const HH_DISPLAY_TOPIC As Short = &H0s
@@ -54,13 +54,13 @@ Module Module2
 	Private Const HH_TP_HELP_WM_HELP As Short = &H11s
  
 	'cross-hatching APIs
-	Public Declare Function FloodFill Lib "gdi32" (ByVal hDC As Integer, ByVal x As Integer, ByVal y As Integer, ByVal crColor As Integer) As Integer
+	Public ReadOnly FloodFill As Func(Of IntPtr, Integer, Integer, Integer, Integer) = AddressOf NativeMethods.Gdi32.FloodFill
 	''' <summary>
 	''' Called with hInstance 0 and a value such as IDC_HAND or IDC_ARROW, this returns a shared
 	''' system cursor for SetCursor.
 	''' </summary>
-	Public Declare Function LoadCursor Lib "user32" Alias "LoadCursorA" (ByVal hInstance As Integer, ByVal lpCursorName As Integer) As Integer
-	Public Declare Function SetCursor Lib "user32" (ByVal hCursor As Integer) As Integer
+	Public ReadOnly LoadCursor As Func(Of Integer, Integer, Integer) = AddressOf NativeMethods.User32.LoadCursor
+	Public ReadOnly SetCursor As Func(Of Integer, Integer) = AddressOf NativeMethods.User32.SetCursor
 	
 	' Cursors
 	Public Const IDC_HAND As Short = 32649

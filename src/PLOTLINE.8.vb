@@ -485,34 +485,19 @@ ErrHandler:
         Return Pic.ScaleX(width, Pic.ScaleMode, VB6Constants.vbPixels)
     End Function
 
-    Private Function XFromUserModeToPixels(ByVal width As Single) As Single
-        ' ScaleX converts a length, so ScaleLeft is subtracted to turn a position into an offset.
-        ' The inverse conversion adds it back.
-        Return Pic.ScaleX(width - Pic.ScaleLeft, Pic.ScaleMode, VB6Constants.vbPixels)
-    End Function
 
     Private Function XFromPixelsToUserMode(ByVal width As Single) As Single
         Return Pic.ScaleX(width, VB6Constants.vbPixels, Pic.ScaleMode) + Pic.ScaleLeft
     End Function
 
-    Private Function YFromUserModeToPixels(ByVal height As Single) As Single
-        Return Pic.ScaleY(height - Pic.ScaleTop, Pic.ScaleMode, VB6Constants.vbPixels)
-    End Function
 
     Private Function YFromPixelsToUserMode(ByVal height As Single) As Single
         Return Pic.ScaleY(height, VB6Constants.vbPixels, Pic.ScaleMode) + Pic.ScaleTop
     End Function
 
-    Private Function HeightFromPixelsToUserMode(ByVal height As Single) As Single
-        ' Abs returns a magnitude whatever the sign of the user-mode vertical scale.
-        Return Math.Abs(Pic.ScaleY(height, VB6Constants.vbPixels, Pic.ScaleMode))
-    End Function
 
     Private Function HeightFromUserModeToPixels(ByVal height As Single) As Single
         Return Math.Abs(Pic.ScaleY(height, Pic.ScaleMode, VB6Constants.vbPixels))
     End Function
 
-    Private Function WidthFromPixelsToUserMode(ByVal width As Single) As Single
-        Return Pic.ScaleX(width, VB6Constants.vbPixels, Pic.ScaleMode)
-    End Function
 End Class

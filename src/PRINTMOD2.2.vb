@@ -3,6 +3,7 @@ Option Explicit On
 
 Imports C1.Win.C1FlexGrid
 Imports VB = Microsoft.VisualBasic
+Imports Storm.CustomColumnTypes
 
 Partial Module PRINTMOD2
 
@@ -344,7 +345,7 @@ Partial Module PRINTMOD2
                 StoValue = (INVD(X)).ToString(UnitFormat)
             Case eStormApp_Invert_Up
                 StoValue = (INVU(X)).ToString(UnitFormat)
-            Case eStormApp_Total_from_Jct_Dn, eStormApp_Bypass_In_Th_from_Jct_Dn, eStormApp_Total_In_Th_from_Jct_Dn, eStormApp_Bypass_Out_Th_from_Jct_Dn, eStormApp_Total_Out_Th_from_Jct_Dn
+            Case eStormApp_Kin_C1, eStormApp_Kin_C2, eStormApp_Kin_C3, eStormApp_Kin_C4, eStormApp_Kin_CB
                 ' Inflow breakdown values exist only for the composite junction loss method. Any
                 ' other method prints n/a.
                 If kJunctionLossMethodBindingWithResult = eJunctionLossCalculationMethod.kComposite Then

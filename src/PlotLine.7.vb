@@ -1,7 +1,7 @@
 Imports VB = Microsoft.VisualBasic
 Imports System.Math
-Imports rentador.base_me.NET
-Imports TYPEMAPS = rentador.base_me.NET.SENSORS.TYPEMAPS
+Imports Storm.My.Resources
+Imports TYPEMAPS = Storm.EnumTypeMapInstances
 Partial Friend Class PLOTLINE
 	Inherits System.Windows.Forms.Form
 	

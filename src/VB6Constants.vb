@@ -103,3 +103,24 @@ Module VB6Constants
 
 
 End Module
+
+' The same VB6 values as enumerations, for the properties that take them.
+Public Enum DrawModeConstants
+    vbBlackness = 1
+End Enum
+
+Public Enum DrawStyleConstants
+    vbSolid = 0
+End Enum
+
+Public Enum FillStyleConstants
+    vbFSSolid = 0
+    vbFSTransparent = 1
+End Enum
+
+Public Enum ScaleModeConstants
+    vbUser = 0
+    vbTwips = 1
+    vbPixels = 3
+    vbInches = 5
+End Enum

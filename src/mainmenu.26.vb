@@ -485,21 +485,25 @@ PrintError:
             Exit Function
         End If
 
-        Dim searcher As New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
-        Dim objPrinters As ManagementObjectCollection = searcher.Get()
+        ' Mono has no WMI (Get throws NotImplementedException): there the default printer stays as it is.
+        Try
+            Dim searcher As New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
+            Dim objPrinters As ManagementObjectCollection = searcher.Get()
 
-        For Each objGetDefault In objPrinters
-            If CBool(objGetDefault("Default")) Then
-                strTxtDefault = objGetDefault("Name").ToString
-            End If
-        Next
+            For Each objGetDefault In objPrinters
+                If CBool(objGetDefault("Default")) Then
+                    strTxtDefault = objGetDefault("Name").ToString
+                End If
+            Next
 
-        For Each objPrinter In objPrinters
-            If String.Compare(objPrinter("Name").ToString, DeviceName, True) = 0 Then
-                objPrinter.InvokeMethod("SetDefaultPrinter", Nothing)
-                Exit For
-            End If
-        Next
+            For Each objPrinter In objPrinters
+                If String.Compare(objPrinter("Name").ToString, DeviceName, True) = 0 Then
+                    objPrinter.InvokeMethod("SetDefaultPrinter", Nothing)
+                    Exit For
+                End If
+            Next
+        Catch ex As NotImplementedException
+        End Try
 
         'Return Default Printer
         SetSystemDefaultPrinter = strTxtDefault

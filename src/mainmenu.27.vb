@@ -81,7 +81,7 @@ Partial Public Class mainmenu
         Dim autoCompute As Boolean = False
         ' The file keeps only a Yes/No for this setting. Any method other than Automatic goes to
         ' the registry instead, so the exact method does not travel with the project file.
-        If kJunctionLossMethod = eJunctionLossCalculationMethod.Automatic Then
+        If kJunctionLossMethod = eJunctionLossCalculationMethod.kAuto Then
             autoCompute = True
         Else
             SetRegistryEnumSetting(GetType(eJunctionLossCalculationMethod), kJunctionLossMethod)

@@ -232,8 +232,8 @@ Partial Public Class mainmenu
                     End Select
                     ' The icon is centred on the inlet by offsetting half its pixel size,
                     ' converted to user units.
-                    Image1(I).Top = YFromUserModeToPixels(YCRD(I) + HeightFromPixelsToUserMode(Image1(I).Height) * 0.5)
-                    Image1(I).Left = XFromUserModeToPixels(XCRD(I) - WidthFromPixelsToUserMode(Image1(I).Width) * 0.5)
+                    Image1(I).Top = PlanPic.YFromUserModeToPixels(YCRD(I) + PlanPic.HeightFromPixelsToUserMode(Image1(I).Height) * 0.5)
+                    Image1(I).Left = PlanPic.XFromUserModeToPixels(XCRD(I) - PlanPic.WidthFromPixelsToUserMode(Image1(I).Width) * 0.5)
                     Image1(I).Visible = True
                 Else
                     If I <= Image1.Count - 1 Then Image1(I).Visible = False

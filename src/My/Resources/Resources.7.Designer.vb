@@ -415,5 +415,17 @@ Namespace My.Resources
                 Return ResourceManager.GetString("XMLImport_ChangeUnit2USCustomary", resourceCulture)
             End Get
         End Property
+
+        Friend ReadOnly Property HelpAbout___VersionYear_Autodesk__Inc___All_rights_reserved_() As String
+            Get
+                Return ResourceManager.GetString("HelpAbout___VersionYear_Autodesk__Inc___All_rights_reserved_", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property HelpAbout_Portions_Copyright___ComponentOne__LLC_1991_2005___All_Rights_Reserved_() As String
+            Get
+                Return ResourceManager.GetString("HelpAbout_Portions_Copyright___ComponentOne__LLC_1991_2005___All_Rights_Reserved_", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace

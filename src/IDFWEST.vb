@@ -1,0 +1,7 @@
+Friend Class IDFWEST
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Throw New NotImplementedException("IDF curves: the IDFCOEFF, IDFH35 and IDFWEST forms")
+    End Sub
+End Class

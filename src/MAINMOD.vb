@@ -290,7 +290,6 @@ Module MAINMOD
 	Public DXFMinX As Single
 	Public DXFMinY As Single
 	Public DDepressed As Single
-	Public AppRootFolder As String
 	Public MCVZeroOut As Boolean
 	Public HDS5 As Boolean
 	Public GridRowAlt As Boolean
@@ -304,7 +303,6 @@ Module MAINMOD
 	Public IllBeBack As Boolean
 	Public SIAcre As Single
 	Public DesigningLine As Short
-	Public LocalRootFolderStormSewers As String
 	Public CancelPrint As Boolean
 	Public EGLDisc As Boolean
 	Public GutterKc As Single
@@ -342,7 +340,6 @@ Module MAINMOD
 	Public PrintLandscape As Short
 	Public FollowGrade As Boolean
 	Public ManDia As Single
-	Public LocalRootFolder As String
 	Public PrintInMonoColor As Boolean
 	Public XMLColor As Integer
 	Public NoteForSuperCritical As Boolean
@@ -355,7 +352,6 @@ Module MAINMOD
 	Public CWw As Single
 	Public PrintNumerical As Short
 	Public PrintGraph As Short
-	Public LocalRootFolderIDF As String
 	Public PrintToFile As Boolean
 	Public PrtName As String
 	Public SentToObj As Boolean
@@ -368,6 +364,12 @@ Module MAINMOD
 	Public ToolBarRight As Boolean
 	Public Saver As Boolean
 	Public IWasCalculated As Short
+
+	' Folders: the program's own, and the user's data (set from the host's profile at start-up)
+	Public AppRootFolder As String = My.Application.Info.DirectoryPath
+	Public LocalRootFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\CaltaLin"
+	Public LocalRootFolderStormSewers As String = LocalRootFolder & "\StormSewers"
+	Public LocalRootFolderIDF As String = LocalRootFolder & "\IDF"
 
 	' Junction types, numbered as GetInletType numbers them, and the inlet positions
 	Public Const MANHOLE As Short = 0

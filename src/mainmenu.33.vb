@@ -150,12 +150,166 @@ Partial Public Class mainmenu
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
 
+    ''' <summary>
+    ''' Starts the main window: the captions, the settings of the last session (Storm.ini, when
+    ''' it exists), the menu checks and units, the plan view, and the project named on the command
+    ''' line.
+    ''' </summary>
     Public Sub mainmenu_Load()
-        Throw New NotImplementedException("Start: the main window opens behind the licence check, with its texts and layout")
+        HydCaptionM = My.Resources.mainmenu_Talvavan_Storm_Sewers_Extension_for_AutoCAD_Civil_3D__SI_
+        HydCaptionE = My.Resources.mainmenu_Talvavan_Storm_Sewers_Extension_for_AutoCAD_Civil_3D__US_Customary_
+        IO.Directory.CreateDirectory(LocalRootFolderStormSewers)
+        If IO.File.Exists(LocalRootFolderStormSewers & "\Storm.ini") Then ReadINIFile()
+        INIT()
+        m_DataMode = EnumDataMode.Plan
+        currentMenuMode = MenuMode.NONE
+        Timer1.Enabled = True
+        If FILN <> String.Empty Then
+            OpenFile(False)
+        Else
+            mainmenu_Activated()
+        End If
+        JustStarting = False
     End Sub
 
+    ''' <summary>
+    ''' Reads the settings file back in the order SaveINIFile writes it.
+    ''' </summary>
+    Private Sub ReadINIFile()
+        Dim I, S, M As Short
+        Dim sTemp As String = String.Empty
+        Dim Colour As Integer
+        Dim bFlag As Boolean
+        FileOpen(1, LocalRootFolderStormSewers & "\Storm.ini", OpenMode.Input)
+        Input(1, GoMetric)
+        Input(1, SoundEffects)
+        Input(1, GutterLines)
+        Input(1, PlanLineId)
+        Input(1, PlanInletId)
+        Input(1, PlanIcons)
+        Input(1, ToolBarRight)
+        Input(1, GridRowAlt)
+        Input(1, bFlag) : MNUShowUserLab.Checked = bFlag
+        Input(1, LineFormat)
+        Input(1, GoMetric)
+        Input(1, sTemp) : IDFType = StringToEnum(GetType(IntensityDurationFrequencyType), sTemp, False)
+        Input(1, B1) : Input(1, B2) : Input(1, B3) : Input(1, B5) : Input(1, B10) : Input(1, B25) : Input(1, B50) : Input(1, B100)
+        Input(1, D1) : Input(1, D2) : Input(1, D3) : Input(1, D5) : Input(1, D10) : Input(1, D25) : Input(1, D50) : Input(1, D100)
+        Input(1, E1) : Input(1, E2) : Input(1, E3) : Input(1, E5) : Input(1, E10) : Input(1, E25) : Input(1, E50) : Input(1, E100)
+        Input(1, F1) : Input(1, F2) : Input(1, F3) : Input(1, F5) : Input(1, F10) : Input(1, F25) : Input(1, F50) : Input(1, F100)
+        For M = 1 To 8
+            Input(1, MIN5(M)) : Input(1, MIN15(M)) : Input(1, MIN30(M)) : Input(1, MIN60(M))
+        Next M
+        Input(1, IDFTITLE)
+        Input(1, LineColor)
+        Input(1, Colour) : PlanPic.BackColor = ColorTranslator.FromOle(Colour)
+        Input(1, InlColor)
+        Input(1, XMLColor)
+        Input(1, MNPS) : Input(1, MXPS) : Input(1, VD) : Input(1, MinSlope) : Input(1, MaxSlope) : Input(1, MCV) : Input(1, MCVZeroOut) : Input(1, NVI) : Input(1, ALIGN)
+        Input(1, DesignD) : Input(1, ELEVDROP) : Input(1, OMIT21) : Input(1, OMIT27) : Input(1, OMIT33)
+        Input(1, CompC1) : Input(1, CompC2) : Input(1, CompC3)
+        Input(1, sTemp) : HGLOption = StringToEnum(GetType(HGLOptionType), sTemp, False)
+        Input(1, AddKnownQs) : Input(1, UseInletCaptured)
+        ' As the project readers do: the file keeps only whether the losses are automatic.
+        Input(1, bFlag)
+        If bFlag Then
+            kJunctionLossMethod = eJunctionLossCalculationMethod.kAuto
+        ElseIf GetRegistryEnumSetting(GetType(eJunctionLossCalculationMethod)) IsNot Nothing Then
+            kJunctionLossMethod = GetRegistryEnumSetting(GetType(eJunctionLossCalculationMethod))
+        Else
+            kJunctionLossMethod = eJunctionLossCalculationMethod.kManual
+        End If
+        Input(1, SDCritical)
+        Input(1, SupressTc)
+        Input(1, InletCheck)
+        Input(1, HDS5)
+        Input(1, MinTc)
+        Input(1, EGLDisc)
+        Input(1, PipeDecrease)
+        Input(1, DInletLength)
+        Input(1, DThroatHt)
+        Input(1, sTemp) : DCurbOpening = StringToEnum(GetType(DCurbOpeningType), sTemp, False)
+        Input(1, DGrateArea)
+        Input(1, DGrateWidth)
+        Input(1, DGrateLength)
+        Input(1, DSx)
+        Input(1, DSw)
+        Input(1, DGutterWidth)
+        Input(1, DDepressed)
+        Input(1, DGutterNv)
+        Input(1, sTemp) : DStrType = StringToEnum(GetType(StructureType), sTemp, False)
+        Input(1, DStrLen)
+        Input(1, DStrWid)
+        Input(1, DPipeNv)
+        Input(1, sTemp)
+        For I = 1 To 3
+            Input(1, CDescr(I)) : Input(1, CIncr(I)) : Input(1, CDepth(I))
+            For S = 0 To 20
+                Input(1, CSize(I, S))
+                For M = 1 To 9
+                    Input(1, CCost(I, S, M))
+                Next M
+            Next S
+        Next I
+        Input(1, CustomTitle)
+        Input(1, CustomCols)
+        ReDim CustomColName(CustomCols, 3)
+        ReDim CustomColType(CustomCols)
+        ReDim CustomColUnit(CustomCols)
+        For I = 0 To CustomCols - 1
+            Input(1, sTemp) : CustomColType(I) = customColumnTypeMap.getTypeID(sTemp)
+            Input(1, sTemp) : CustomColUnit(I) = unitTypeMap.getTypeID(sTemp)
+            Input(1, CustomColName(I, 3))
+        Next I
+        FileClose(1)
+    End Sub
+
+    ''' <summary>
+    ''' Sets the toolbar and menus for the data mode and the menu mode, and in plan mode draws the
+    ''' plan: fitted to the network (with a tenth of its size around it) unless a view is already
+    ''' set (AlreadySet), as after an edit or a zoom.
+    ''' </summary>
     Private Sub SETSCREEN()
-        Throw New NotImplementedException("Start: the main window opens behind the licence check, with its texts and layout")
+        ButtonSet()
+        EditButtonSet()
+        If m_DataMode <> EnumDataMode.Plan Then Exit Sub
+        If Not AlreadySet Then
+            Dim MinX, MaxX, MinY, MaxY As Single
+            If LOP = 0 Then
+                MinX = 0 : MinY = 0 : MaxX = 20 * DefaultLength * SIFeet : MaxY = MaxX
+            Else
+                MinX = XCRDD(1) : MaxX = MinX : MinY = YCRDD(1) : MaxY = MinY
+                For I As Short = 1 To LOP
+                    MinX = Math.Min(MinX, Math.Min(XCRD(I), XCRDD(I))) : MaxX = Math.Max(MaxX, Math.Max(XCRD(I), XCRDD(I)))
+                    MinY = Math.Min(MinY, Math.Min(YCRD(I), YCRDD(I))) : MaxY = Math.Max(MaxY, Math.Max(YCRD(I), YCRDD(I)))
+                Next I
+                Dim Margin As Single = 0.1 * Math.Max(Math.Max(MaxX - MinX, MaxY - MinY), DefaultLength * SIFeet)
+                MinX -= Margin : MaxX += Margin : MinY -= Margin : MaxY += Margin
+            End If
+            ' The view keeps the picture's proportions, centred on the network.
+            Dim Ratio As Single = Math.Max(PlanPic.Height, 1) / Math.Max(PlanPic.Width, 1)
+            If (MaxY - MinY) < (MaxX - MinX) * Ratio Then
+                Dim Grow As Single = (MaxX - MinX) * Ratio - (MaxY - MinY)
+                MinY -= Grow * 0.5 : MaxY += Grow * 0.5
+            Else
+                Dim Grow As Single = (MaxY - MinY) / Ratio - (MaxX - MinX)
+                MinX -= Grow * 0.5 : MaxX += Grow * 0.5
+            End If
+            X1 = MinX : X2 = MaxX : Y1 = MaxY : Y2 = MinY
+            Change = 1
+            InitialScrollX2 = X2
+            InitialScrollY1 = Y1
+            SCROLLX.Minimum = -50
+            SCROLLX.Maximum = 50 + SCROLLX.LargeChange - 1
+            SCROLLX.Value = 0
+            SCROLLY.Minimum = -50
+            SCROLLY.Maximum = 50 + SCROLLY.LargeChange - 1
+            SCROLLY.Value = 0
+            Change = 0
+            ImZoomed = False
+            AlreadySet = True
+        End If
+        DrawPlan()
     End Sub
 
     Private Sub OpenFile(ByVal AskForFile As Boolean)
@@ -182,15 +336,4 @@ Partial Public Class mainmenu
         Throw New NotImplementedException("The plan: draw, select, edit, insert and delete lines; labels; zoom, scroll and display options")
     End Sub
 
-    Private Sub INLETDISPLAY()
-        Throw New NotImplementedException("Hydraulics: CALC, INLETCALC, CRITICAL, IsSuperCritical and the junction-loss methods; the compute runs and the results tables")
-    End Sub
-
-    Private Sub CustomDisplay()
-        Throw New NotImplementedException("Hydraulics: CALC, INLETCALC, CRITICAL, IsSuperCritical and the junction-loss methods; the compute runs and the results tables")
-    End Sub
-
-    Public Sub MNUXML_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        Throw New NotImplementedException("DXF and XML: import a network, background drawings, export the plan, LandXML import and export")
-    End Sub
 End Class

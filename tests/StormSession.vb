@@ -1,0 +1,71 @@
+Imports System.Windows.Forms
+Imports Storm
+
+' The tests share the program's global state (MAINMOD), so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program as MyApplication_Startup leaves it after a valid licence code (the check
+''' itself stays in force: tests begin behind it), with the user's folder in a fresh temp folder.
+''' </summary>
+Friend Module StormSession
+    Friend Sub BeginBehindLicenceCheck(Optional ByVal ProjectFile As String = "")
+        mainmenu.InitializeAtStartUp()
+        mainmenu.m_bRunningFromC3D = True
+        LocalRootFolder = IO.Path.Combine(IO.Path.GetTempPath(), "StormTest" & Guid.NewGuid().ToString("N"))
+        LocalRootFolderStormSewers = LocalRootFolder & "\StormSewers"
+        LocalRootFolderIDF = LocalRootFolder & "\IDF"
+        IO.Directory.CreateDirectory(LocalRootFolderStormSewers)
+        IO.Directory.CreateDirectory(LocalRootFolderIDF)
+        FILN = ProjectFile
+    End Sub
+
+    ''' <summary>
+    ''' The main window as the program shows it (its Load runs mainmenu_Load).
+    ''' </summary>
+    Friend Function OpenMainWindow(Optional ByVal ProjectFile As String = "") As MainWindow
+        BeginBehindLicenceCheck(ProjectFile)
+        Dim Window As New MainWindow
+        Window.Show()
+        Application.DoEvents()
+        Return Window
+    End Function
+End Module
+
+''' <summary>
+''' Answers the modal dialogs (message boxes and forms shown with ShowDialog) that the code opens
+''' while a test runs, as a user would: Answer picks the button (by its DialogResult) or does the
+''' work on the form and closes it. Message texts are kept in Messages.
+''' </summary>
+Friend Class DialogAnswerer
+    Implements IDisposable
+    Private WithEvents Ticker As New Timer With {.Interval = 50}
+    Public ReadOnly Messages As New List(Of String)
+    Public Answer As Func(Of Form, DialogResult) = Function(f) DialogResult.OK
+
+    Public Sub New(Optional ByVal Answer As Func(Of Form, DialogResult) = Nothing)
+        If Answer IsNot Nothing Then Me.Answer = Answer
+        Ticker.Start()
+    End Sub
+
+    Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible Then Continue For
+            Ticker.Stop()
+            Dim TextField = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If TextField IsNot Nothing Then Messages.Add(CStr(TextField.GetValue(f)))
+            Dim Result As DialogResult = Answer(f)
+            If Not f.IsDisposed AndAlso f.Visible Then
+                Dim Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Result)
+                If Button IsNot Nothing Then Button.PerformClick() Else f.DialogResult = Result
+            End If
+            Ticker.Start()
+            Exit For
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ticker.Stop()
+        Ticker.Dispose()
+    End Sub
+End Class

@@ -401,7 +401,7 @@ Module MAINMOD
 		Dim Y As Single
 		Dim Text As String
 	End Structure
-	Public UserLab() As MyLabel
+	Public UserLab(250) As MyLabel
 
 	''' <summary>
 	''' Network names of the outfall lines, keyed by the outfall's line ID.

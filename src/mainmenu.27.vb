@@ -275,7 +275,7 @@ L1:
         On Error GoTo 0
     End Sub
 
-    Private Sub SAVEBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SAVEBUT.Click
+    Private Sub SAVEBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SAVEBUT.Click, MNUSAVE.Click
         ' With no file name yet, saving is routed to Save As so a path is chosen first.
         If FILN = vbNullString Then
             MNUSAVAS_Click(MNUSAVAS, New EventArgs)

@@ -312,12 +312,175 @@ Partial Public Class mainmenu
         DrawPlan()
     End Sub
 
+    ''' <summary>
+    ''' Opens a project (.stm): the file named by FILN, or one the user picks when AskForFile is
+    ''' set. The header line tells which layout the file has (the year of the version that wrote
+    ''' it); a file without one is read in the version 8.0 or 7.0 layout if the user says so.
+    ''' </summary>
     Private Sub OpenFile(ByVal AskForFile As Boolean)
-        Throw New NotImplementedException("Project files: New, Open, Save, Save As, reload on change, Undo, Exit and the project title")
+        Dim A1 As String = String.Empty
+        Dim Loaded As Boolean
+        If AskForFile Then
+            CMDialog1Open.FileName = String.Empty
+            CMDialog1Open.Title = My.Resources.mainmenu_Open_Project
+            CMDialog1Open.Filter = My.Resources.mainmenu__stm_Files____stm_Filter
+            CMDialog1Open.FilterIndex = 1
+            CMDialog1Open.DefaultExt = "stm"
+            If CMDialog1Open.ShowDialog() <> DialogResult.OK OrElse CMDialog1Open.FileName = String.Empty Then Exit Sub
+            FILN = CMDialog1Open.FileName
+        End If
+        If FileSystemWatcher1.EnableRaisingEvents Then
+            FileSystemWatcher1.EnableRaisingEvents = False
+            RemoveHandler FileSystemWatcher1.Changed, AddressOf OnSTMFileChanged
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        ClearBackground()
+        gNetworkNames.Clear()
+        ReDim XCRD(Max), YCRD(Max), XCRDD(Max), YCRDD(Max), LXC(Max), LYC(Max)
+        Dim Version As Integer = 0
+        Try
+            FileOpen(1, FILN, OpenMode.Input)
+            Input(1, A1)
+            Dim Year As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(A1, "(19|20)\d\d(?!.*\d)")
+            If Year.Success Then Version = CInt(Year.Value)
+            Select Case Version
+                Case Is >= 2015 : Loaded = Load_2015(A1, 0)
+                Case Is >= 2012 : Loaded = Load_2012(A1, 0)
+                Case Is >= 2010 : Loaded = Load_2010(A1, 0)
+                Case Is >= 2008 : Loaded = Load_2008(A1, 0)
+                Case Is >= 2005 : Loaded = Load_2005(A1, 0)
+                Case Is >= 2003 : Loaded = Load_2003(A1, 0)
+                Case Is >= 2000 : Loaded = Load_2000(A1, 0)
+                Case Else
+                    ' No header: the file is read again from its first line.
+                    FileClose(1)
+                    FileOpen(1, FILN, OpenMode.Input)
+                    If MsgBox(My.Resources.mainmenu_Open_version_8_0_, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, My.Resources.mainmenu_Open_Project) = MsgBoxResult.Yes Then
+                        Loaded = Load_R8(A1, 0)
+                    ElseIf MsgBox(My.Resources.mainmenu_Open_version_7_0_, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, My.Resources.mainmenu_Open_Project) = MsgBoxResult.Yes Then
+                        Loaded = Load_R7(A1, 0)
+                    Else
+                        MsgBox(My.Resources.mainmenu_This_file_version_is_incompatible_, MsgBoxStyle.Critical, My.Resources.mainmenu_Open_Project)
+                    End If
+            End Select
+        Catch ex As Exception
+            MsgBox(String.Format(My.Resources.mainmenu_Error_loading__0_, FILN) & vbCrLf & ex.Message, MsgBoxStyle.Critical, My.Resources.mainmenu_Open_File_Error)
+            Loaded = False
+        End Try
+        FileClose()
+        Me.Cursor = Cursors.Default
+        If Not Loaded Then
+            FILN = String.Empty
+            Title = My.Resources.StormApp_New_stm
+            LOP = 0
+            max_index = 0
+            AlreadySet = False
+            mainmenu_Activated()
+            Exit Sub
+        End If
+        Title = IO.Path.GetFileName(FILN)
+        ' The layouts before 2003 hold no coordinates.
+        If Version < 2003 Then ComputeCoords(1)
+        CheckLayout()
+        ' The background drawing is read again and placed where the project left it.
+        If DXFBackOn And IO.File.Exists(DXFBACKFILN) Then
+            PreDXFBack()
+            If BackScaleXMax > BackScaleXMin Then
+                DXFMinX = BackScaleXMin : DXFMaxX = BackScaleXMax : DXFMinY = BackScaleYMin : DXFMaxY = BackScaleYMax
+            End If
+        Else
+            DXFBackOn = False
+        End If
+        CurrentCalc = False
+        INeedSaved = False
+        AlreadySet = False
+        EL = IIf(LOP > 0, 1, 0)
+        MNUUNDO.Text = My.Resources.mainmenu_Undo
+        MNUUNDO.Enabled = False
+        Dim fileInfo As New IO.FileInfo(FILN)
+        FileSystemWatcher1.Path = fileInfo.DirectoryName
+        FileSystemWatcher1.Filter = fileInfo.Name
+        AddHandler FileSystemWatcher1.Changed, AddressOf OnSTMFileChanged
+        FileSystemWatcher1.EnableRaisingEvents = True
+        Timer1.Enabled = True
+        mainmenu_Activated()
     End Sub
 
-    Public Sub MNUSAVAS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        Throw New NotImplementedException("Project files: New, Open, Save, Save As, reload on change, Undo, Exit and the project title")
+    Public Sub MNUOPEN_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUOPEN.Click, OPENBUT.Click
+        If Not AskToSave() Then Exit Sub
+        OpenFile(True)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the project under a name the user picks.
+    ''' </summary>
+    Public Sub MNUSAVAS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUSAVAS.Click
+        CMDialog1Save.FileName = Title
+        CMDialog1Save.Title = My.Resources.mainmenu_Save_Project_As_Ellipsis
+        CMDialog1Save.Filter = My.Resources.mainmenu__stm_Files____stm_Filter
+        CMDialog1Save.FilterIndex = 1
+        CMDialog1Save.DefaultExt = "stm"
+        If CMDialog1Save.ShowDialog() <> DialogResult.OK OrElse CMDialog1Save.FileName = String.Empty Then Exit Sub
+        FILN = CMDialog1Save.FileName
+        Title = IO.Path.GetFileName(FILN)
+        SaveFile()
+    End Sub
+
+    ''' <summary>
+    ''' The save prompt of a project with unsaved changes, as at closing: False when the user
+    ''' cancels.
+    ''' </summary>
+    Private Function AskToSave() As Boolean
+        If INeedSaved And LOP > 0 Then
+            Select Case MsgBox(String.Format(My.Resources.mainmenu_Save_changes_to__0___, Title), MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, My.Resources.mainmenu_Save_changes)
+                Case MsgBoxResult.Cancel
+                    Return False
+                Case MsgBoxResult.Yes
+                    SAVEBUT_ClickEvent(SAVEBUT, New EventArgs)
+            End Select
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' A new, empty project: no lines, labels, title or background.
+    ''' </summary>
+    Public Sub MNUNEW_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUNEW.Click
+        If Not AskToSave() Then Exit Sub
+        If FileSystemWatcher1.EnableRaisingEvents Then
+            FileSystemWatcher1.EnableRaisingEvents = False
+            RemoveHandler FileSystemWatcher1.Changed, AddressOf OnSTMFileChanged
+        End If
+        ClearBackground()
+        gNetworkNames.Clear()
+        FILN = String.Empty
+        Title = My.Resources.StormApp_New_stm
+        ProjectName = String.Empty
+        LOP = 0
+        EL = 0
+        max_index = 0
+        CurrentCalc = False
+        INeedSaved = False
+        AlreadySet = False
+        MNUUNDO.Text = My.Resources.mainmenu_Undo
+        MNUUNDO.Enabled = False
+        mainmenu_Activated()
+    End Sub
+
+    ''' <summary>
+    ''' Puts back the network as it was before the last change (the snapshot UndoTemp took).
+    ''' </summary>
+    Public Sub MNUUNDO_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUUNDO.Click
+        UndoFromTempFile()
+        MNUUNDO.Text = My.Resources.mainmenu_Undo
+        MNUUNDO.Enabled = False
+        CurrentCalc = False
+        INeedSaved = True
+        mainmenu_Activated()
+    End Sub
+
+    Public Sub MNUProjTitle_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUProjTitle.Click
+        Project.ShowDialog()
     End Sub
 
     Private Sub SCROLLX_Change(ByVal newScrollValue As Integer)

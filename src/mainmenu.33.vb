@@ -161,6 +161,10 @@ Partial Public Class mainmenu
         IO.Directory.CreateDirectory(LocalRootFolderStormSewers)
         If IO.File.Exists(LocalRootFolderStormSewers & "\Storm.ini") Then ReadINIFile()
         INIT()
+        PlaceToolBar()
+        C10 = 180 / PI
+        C180 = 180
+        C360 = 360
         m_DataMode = EnumDataMode.Plan
         currentMenuMode = MenuMode.NONE
         Timer1.Enabled = True
@@ -483,20 +487,255 @@ Partial Public Class mainmenu
         Project.ShowDialog()
     End Sub
 
+    ''' <summary>
+    ''' The scroll bars move the view by a hundredth of its width (height) per step from where it
+    ''' was when they were last centred (InitialScrollX2, InitialScrollY1).
+    ''' </summary>
     Private Sub SCROLLX_Change(ByVal newScrollValue As Integer)
-        Throw New NotImplementedException("The plan: draw, select, edit, insert and delete lines; labels; zoom, scroll and display options")
+        If Change = 1 Or m_DataMode <> EnumDataMode.Plan Then Exit Sub
+        Dim DIFFX As Single = X2 - X1
+        X2 = InitialScrollX2 + newScrollValue * 0.01 * DIFFX
+        X1 = X2 - DIFFX
+        DrawPlan()
     End Sub
 
     Private Sub SCROLLY_Change(ByVal newScrollValue As Integer)
-        Throw New NotImplementedException("The plan: draw, select, edit, insert and delete lines; labels; zoom, scroll and display options")
+        If Change = 1 Or m_DataMode <> EnumDataMode.Plan Then Exit Sub
+        Dim DIFFY As Single = Y1 - Y2
+        Y1 = InitialScrollY1 - newScrollValue * 0.01 * DIFFY
+        Y2 = Y1 - DIFFY
+        DrawPlan()
     End Sub
 
-    Private Sub PlanPic_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("The plan: draw, select, edit, insert and delete lines; labels; zoom, scroll and display options")
+    ''' <summary>
+    ''' A press on the plan sets the pick point (ZX1, ZY1) that the click uses, and starts a drag:
+    ''' the middle button pans; while a line is drawn or edited (PlanAng) its upstream end follows
+    ''' the mouse, and its downstream end moves the whole network (an outfall) or joins it to
+    ''' another junction; a selected label moves; with zoom on, a box is drawn.
+    ''' </summary>
+    Private Sub PlanPic_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PlanPic.MouseDown
+        Dim X As Single = PlanPic.ScaleX(eventArgs.X, VB6Constants.vbPixels, PlanPic.ScaleMode) + PlanPic.ScaleLeft
+        Dim Y As Single = PlanPic.ScaleY(eventArgs.Y, VB6Constants.vbPixels, PlanPic.ScaleMode) + PlanPic.ScaleTop
+        ZX1 = X : ZY1 = Y : ZX2 = X : ZY2 = Y
+        If m_DataMode <> EnumDataMode.Plan Then Exit Sub
+        If eventArgs.Button = MouseButtons.Middle Then
+            Pan = True
+            PX1 = X1 : PY1 = Y1 : PX2 = X2 : PY2 = Y2
+            PlanPic.Cursor = Cursors.SizeAll
+            Exit Sub
+        End If
+        If eventArgs.Button <> MouseButtons.Left Then Exit Sub
+        If ZoomOn Then
+            ABox.Left = eventArgs.X : ABox.Top = eventArgs.Y : ABox.Width = 1 : ABox.Height = 1
+            Exit Sub
+        End If
+        ' The pick tolerance of the click: 1% of the plan width, at least 1 ft (m).
+        Dim Near As Single = Math.Max(0.01 * Math.Abs(PlanPic.ScaleWidth), 1 * SIFeet)
+        If PlanAng And LineNo > 0 Then
+            If Math.Abs(X - XCRD(LineNo)) < Near And Math.Abs(Y - YCRD(LineNo)) < Near Then
+                ImDrawing = True
+            ElseIf Math.Abs(X - XCRDD(LineNo)) < Near And Math.Abs(Y - YCRDD(LineNo)) < Near Then
+                If DNSLN(LineNo) = 0 Then MoveZero = True Else BranchMove = True : ImDrawing = True : ConnectLine = 0
+            End If
+            CrossHair = ImDrawing Or MoveZero
+            If CrossHair Then PlanPic.Cursor = Cursors.Cross
+        ElseIf LabelIndex > 0 And Not TextEdit Then
+            If X >= UserLab(LabelIndex).X And X <= UserLab(LabelIndex).X + UserLab(LabelIndex).Wid And Y <= UserLab(LabelIndex).Y And Y >= UserLab(LabelIndex).Y - UserLab(LabelIndex).Hgt Then
+                UndoTemp()
+                MNUUNDO.Enabled = True
+                MNUUNDO.Text = My.Resources.mainmenu_Undo_Move_Label
+                MoveLabel = True
+                LabelCrossHair = True
+                MoveLabelIndex = LabelIndex
+                PlanPic.Cursor = Cursors.SizeAll
+            End If
+        End If
     End Sub
 
-    Private Sub PlanPic_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
-        Throw New NotImplementedException("The plan: draw, select, edit, insert and delete lines; labels; zoom, scroll and display options")
+    ''' <summary>
+    ''' Shows the mouse position in the status bar and carries on the drag that the press
+    ''' started.
+    ''' </summary>
+    Private Sub PlanPic_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PlanPic.MouseMove
+        If m_DataMode <> EnumDataMode.Plan Then Exit Sub
+        Dim X As Single = PlanPic.ScaleX(eventArgs.X, VB6Constants.vbPixels, PlanPic.ScaleMode) + PlanPic.ScaleLeft
+        Dim Y As Single = PlanPic.ScaleY(eventArgs.Y, VB6Constants.vbPixels, PlanPic.ScaleMode) + PlanPic.ScaleTop
+        XCORD.Text = "X = " & X.ToString(UnitFormat)
+        YCORD.Text = "Y = " & Y.ToString(UnitFormat)
+        If Pan And eventArgs.Button <> MouseButtons.None Then
+            PanMove = True
+            ZX2 = X : ZY2 = Y
+            Exit Sub
+        End If
+        If eventArgs.Button <> MouseButtons.Left Then Exit Sub
+        Dim I As Short
+        If ZoomOn Then
+            ABox.Width = eventArgs.X - ABox.Left
+            ABox.Height = eventArgs.Y - ABox.Top
+            ABox.Visible = True
+        ElseIf MoveLabel Then
+            UserLab(MoveLabelIndex).X = UserLab(MoveLabelIndex).X + X - ZX2
+            UserLab(MoveLabelIndex).Y = UserLab(MoveLabelIndex).Y + Y - ZY2
+            ZX2 = X : ZY2 = Y
+            INeedSaved = True
+            DrawPlan()
+        ElseIf MoveZero Then
+            ' The outfall's start carries the network with it.
+            XCRDD(LineNo) = X
+            YCRDD(LineNo) = Y
+            ComputeCoords(LineNo)
+            For I = LineNo To LOP
+                LXC(I) = XCRD(I) - (XCRD(I) - XCRDD(I)) * 0.5
+                LYC(I) = YCRD(I) - (YCRD(I) - YCRDD(I)) * 0.5
+            Next
+            INeedSaved = True
+            DrawPlan()
+        ElseIf BranchMove Then
+            ' The downstream end snaps to the upstream end of a line it is dropped on.
+            Dim Near As Single = Math.Max(0.01 * Math.Abs(PlanPic.ScaleWidth), 1 * SIFeet)
+            ConnectLine = 0
+            For I = 1 To LOP
+                If I <> LineNo And Math.Abs(X - XCRD(I)) < Near And Math.Abs(Y - YCRD(I)) < Near Then
+                    ConnectLine = I : X = XCRD(I) : Y = YCRD(I)
+                    Exit For
+                End If
+            Next
+            JctHit = ConnectLine > 0
+            XCRDD(LineNo) = X
+            YCRDD(LineNo) = Y
+            RLC(LineNo) = CSng(Math.Sqrt((XCRD(LineNo) - X) ^ 2 + (YCRD(LineNo) - Y) ^ 2))
+            DrawPlan()
+        ElseIf ImDrawing Then
+            ' A locked angle keeps the direction and a locked length the length.
+            If AngleLock Then
+                RLC(LineNo) = CSng((X - XCRDD(LineNo)) * Math.Cos(BEARING(LineNo) * PI / C180) - (Y - YCRDD(LineNo)) * Math.Sin(BEARING(LineNo) * PI / C180))
+                If RLC(LineNo) < 1 * SIFeet Then RLC(LineNo) = 1 * SIFeet
+                ANGL = ANG(LineNo)
+            Else
+                DEX = X - XCRDD(LineNo)
+                If DEX = 0 Then DEX = 0.0001
+                DEY = YCRDD(LineNo) - Y
+                ANGL = Math.Atan(DEY / DEX) * C10
+                If DEX <= 0 Then
+                    If DEY >= 0 Then ANGL = C180 + ANGL Else ANGL = -1 * C180 + ANGL
+                End If
+                ANGL = ANGL - BEARING(DNSLN(LineNo))
+                If ANGL > C180 Then ANGL = ANGL - C360
+                If ANGL < -C180 Then ANGL = ANGL + C360
+                If Not LengthLock Then RLC(LineNo) = CSng(Math.Sqrt(DEX ^ 2 + DEY ^ 2))
+            End If
+            BEARING(LineNo) = BEARING(DNSLN(LineNo)) + ANGL
+            XCRD(LineNo) = XCRDD(LineNo) + RLC(LineNo) * Math.Cos(BEARING(LineNo) * PI / C180)
+            YCRD(LineNo) = YCRDD(LineNo) + RLC(LineNo) * Math.Sin(BEARING(LineNo) * PI / C180) * -1
+            DeflAngle.Text = ANGL.ToString(LineFormat)
+            Length.Text = RLC(LineNo).ToString(LineFormat)
+            DrawPlan()
+        End If
     End Sub
 
+    ''' <summary>
+    ''' The tabs switch the view: plan, lines, inlets, results. An edit under way is finished
+    ''' first, as OK finishes it.
+    ''' </summary>
+    Private Sub Tab1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Tab1.SelectedIndexChanged
+        Dim NewMode As EnumDataMode = CType(Tab1.SelectedIndex + 1, EnumDataMode)
+        If NewMode = m_DataMode Or JustStarting Then Exit Sub
+        If GOKBUT.Enabled Then
+            SwitchTabs = True
+            GOKBUT_ClickEvent(GOKBUT, New EventArgs)
+            SwitchTabs = False
+        End If
+        m_DataMode = NewMode
+        mainmenu_Activated()
+    End Sub
+
+    Private Sub TDBGrid_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TDBGrid1.DoubleClick, TDBGrid2.DoubleClick
+        EditLine()
+    End Sub
+
+    ''' <summary>
+    ''' The current line follows the grid's current row, and the grid's column is kept (CIndex).
+    ''' </summary>
+    Private Sub TDBGrid_RowColChange(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TDBGrid1.RowColChange, TDBGrid2.RowColChange
+        Dim Grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid = eventSender
+        If currentMenuMode = MenuMode.ADD Or currentMenuMode = MenuMode.ADDFIRST Then Exit Sub
+        If Grid.Bookmark >= 0 And Grid.Bookmark < LOP Then
+            EL = Grid.Bookmark + 1
+            LineNo = EL
+            NoLines.Text = String.Format(My.Resources.mainmenu_Line_0__of_1_, Str(EL), Str(LOP))
+        End If
+        CIndex = Grid.Col
+    End Sub
+
+    ' The plan's display settings: each item sets what DrawPlan (and Storm.ini) reads and redraws.
+    Private Sub MNUPLANLINENUMBERS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUPLANLINENUMBERS.Click
+        MNUPLANLINENUMBERS.Checked = Not MNUPLANLINENUMBERS.Checked
+        RedrawPlanView()
+    End Sub
+
+    Private Sub MNUPLANLINEIDS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUPLANLINEIDS.Click
+        PlanLineId = Not PlanLineId
+        MNUPLANLINEIDS.Checked = PlanLineId
+        RedrawPlanView()
+    End Sub
+
+    Private Sub MNUPLANINLETIDS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUPLANINLETIDS.Click
+        PlanInletId = Not PlanInletId
+        MNUPLANINLETIDS.Checked = PlanInletId
+        RedrawPlanView()
+    End Sub
+
+    Private Sub MNUShowUserLab_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUShowUserLab.Click
+        MNUShowUserLab.Checked = Not MNUShowUserLab.Checked
+        RedrawPlanView()
+    End Sub
+
+    Private Sub MNUShowIcons_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUShowIcons.Click
+        PlanIcons = Not PlanIcons
+        MNUShowIcons.Checked = PlanIcons
+        RedrawPlanView()
+    End Sub
+
+    ''' <summary>
+    ''' Small, medium and large fix the plan's font size; automatic lets the plan's width choose.
+    ''' </summary>
+    Private Sub MNUTextScale_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUTextScaleS.Click, MNUTextScaleM.Click, MNUTextScaleL.Click, MNUTextScaleAuto.Click
+        If eventSender Is MNUTextScaleS Then
+            PlanFontSize = 6
+        ElseIf eventSender Is MNUTextScaleM Then
+            PlanFontSize = 8
+        ElseIf eventSender Is MNUTextScaleL Then
+            PlanFontSize = 10
+        Else
+            PlanFontSize = 0
+        End If
+        MNUTextScaleS.Checked = eventSender Is MNUTextScaleS
+        MNUTextScaleM.Checked = eventSender Is MNUTextScaleM
+        MNUTextScaleL.Checked = eventSender Is MNUTextScaleL
+        MNUTextScaleAuto.Checked = eventSender Is MNUTextScaleAuto
+        RedrawPlanView()
+    End Sub
+
+    Private Sub MNUSOUND_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUSOUND.Click
+        SoundEffects = Not SoundEffects
+        MNUSOUND.Checked = SoundEffects
+    End Sub
+
+    ''' <summary>
+    ''' The toolbar of junction types sits on the left or the right of the plan.
+    ''' </summary>
+    Private Sub MNUTOOL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUTOOLL.Click, MNUTOOLR.Click
+        ToolBarRight = eventSender Is MNUTOOLR
+        PlaceToolBar()
+    End Sub
+
+    Private Sub PlaceToolBar()
+        MNUTOOLL.Checked = Not ToolBarRight
+        MNUTOOLR.Checked = ToolBarRight
+        ToolPanel.Dock = IIf(ToolBarRight, DockStyle.Right, DockStyle.Left)
+    End Sub
+
+    Private Sub RedrawPlanView()
+        If m_DataMode = EnumDataMode.Plan Then DrawPlan()
+    End Sub
 End Class

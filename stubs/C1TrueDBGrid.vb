@@ -222,6 +222,12 @@ Namespace C1.Win.C1TrueDBGrid
 
         ''' <summary>Raised while the user changes a cell.</summary>
         Public Event Change As EventHandler
+        ''' <summary>Raised when the current cell moves to another row or column.</summary>
+        Public Event RowColChange As EventHandler
+
+        Protected Overrides Sub CellEntered()
+            RaiseEvent RowColChange(Me, EventArgs.Empty)
+        End Sub
 
         Public Sub New()
             Splits.Add(New Split(Me))

@@ -738,4 +738,40 @@ Partial Public Class mainmenu
     Private Sub RedrawPlanView()
         If m_DataMode = EnumDataMode.Plan Then DrawPlan()
     End Sub
+
+    ''' <summary>
+    ''' Before the Options menu opens, its items show the current settings; the plan's view
+    ''' options and the units are offered only when they can be used.
+    ''' </summary>
+    Public Sub MNUOPTIONS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUOPTIONS.Click
+        MNUPLANVIEW.Enabled = m_DataMode = EnumDataMode.Plan
+        MNUUNITS.Enabled = currentMenuMode = MenuMode.NONE Or currentMenuMode = MenuMode.VIEWING
+        MNUSOUND.Checked = SoundEffects
+        MNUGridRowAlt.Checked = GridRowAlt
+        MNUTOOLL.Checked = Not ToolBarRight
+        MNUTOOLR.Checked = ToolBarRight
+        MNULine0Dec.Checked = LineFormat = "0"
+        MNULine1Dec.Checked = LineFormat = "0.0"
+        MNULine2Dec.Checked = LineFormat = "0.00"
+        MNULine3Dec.Checked = LineFormat = "0.000"
+    End Sub
+
+    Public Sub MNUUNITS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUUNITS.Click
+        MNUENGLISH.Checked = Not GoMetric
+        MNUMETRIC.Checked = GoMetric
+    End Sub
+
+    ''' <summary>
+    ''' The web items open their page in the system's web browser; where none can be started the
+    ''' program carries on.
+    ''' </summary>
+    Private Sub MNUWeb_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MNUwebsite.Click, MNUWebHomePage.Click, MNUWebTechSupport.Click, MNUWebUpdateCheck.Click
+        Dim Address As String = My.Resources.mainmenu_http___www_peldevo_com
+        If eventSender Is MNUWebTechSupport Then Address = My.Resources.mainmenu_http___www_peldevo_com_technicalsupport_html
+        If eventSender Is MNUWebUpdateCheck Then Address = My.Resources.StormApp_C3dStormURL
+        Try
+            Process.Start(Address)
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class

@@ -385,6 +385,10 @@ Partial Public Class mainmenu
         Title = IO.Path.GetFileName(FILN)
         ' The layouts before 2003 hold no coordinates.
         If Version < 2003 Then ComputeCoords(1)
+        For I As Short = 1 To LOP
+            LXC(I) = XCRD(I) - (XCRD(I) - XCRDD(I)) * 0.5
+            LYC(I) = YCRD(I) - (YCRD(I) - YCRDD(I)) * 0.5
+        Next
         CheckLayout()
         ' The background drawing is read again and placed where the project left it.
         If DXFBackOn And IO.File.Exists(DXFBACKFILN) Then
@@ -532,7 +536,22 @@ Partial Public Class mainmenu
         ' The pick tolerance of the click: 1% of the plan width, at least 1 ft (m).
         Dim Near As Single = Math.Max(0.01 * Math.Abs(PlanPic.ScaleWidth), 1 * SIFeet)
         If PlanAng And LineNo > 0 Then
-            If Math.Abs(X - XCRD(LineNo)) < Near And Math.Abs(Y - YCRD(LineNo)) < Near Then
+            If RLC(LineNo) = 0 And (currentMenuMode = MenuMode.ADD Or currentMenuMode = MenuMode.ADDFIRST) Then
+                ' A new line starts where it is pressed, joined to the line whose upstream end is
+                ' there, and its end is then drawn.
+                XCRDD(LineNo) = X : YCRDD(LineNo) = Y
+                For I As Short = 1 To LOP
+                    If I <> LineNo And Math.Abs(X - XCRD(I)) < Near And Math.Abs(Y - YCRD(I)) < Near Then
+                        XCRDD(LineNo) = XCRD(I) : YCRDD(LineNo) = YCRD(I)
+                        DNSLN(LineNo) = I
+                        If INLTYPE(LineNo) <> 0 And INLTYPE(LineNo) <> 5 And INLTYPE(LineNo) <> 6 Then DNINL(LineNo) = I
+                        DNLNTXT.Text = CStr(I)
+                        Exit For
+                    End If
+                Next I
+                XCRD(LineNo) = XCRDD(LineNo) : YCRD(LineNo) = YCRDD(LineNo)
+                ImDrawing = True
+            ElseIf Math.Abs(X - XCRD(LineNo)) < Near And Math.Abs(Y - YCRD(LineNo)) < Near Then
                 ImDrawing = True
             ElseIf Math.Abs(X - XCRDD(LineNo)) < Near And Math.Abs(Y - YCRDD(LineNo)) < Near Then
                 If DNSLN(LineNo) = 0 Then MoveZero = True Else BranchMove = True : ImDrawing = True : ConnectLine = 0

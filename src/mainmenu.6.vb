@@ -270,12 +270,12 @@ Partial Public Class mainmenu
                             TX = LXC(I)
                             TY = LYC(I)
                             ' The line number sits 1.25 text heights to the side of the label
-                            ' point (LXC, LYC). It is converted to twips measured from the scale
+                            ' point (LXC, LYC). It is converted to pixels measured from the scale
                             ' origin before PrintTextAtAnAngle.
                             TY = TY - 1.25 * PlanPic.TextHeight(TStr) * Math.Cos(Slope * PI / 180)
                             TX = TX + 1.25 * PlanPic.TextHeight(TStr) * Math.Sin(Slope * PI / 180)
-                            TX = PlanPic.ScaleX(TX - PlanPic.ScaleLeft, PlanPic.ScaleMode, ScaleModeConstants.vbTwips)
-                            TY = PlanPic.ScaleY(TY - PlanPic.ScaleTop, PlanPic.ScaleMode, ScaleModeConstants.vbTwips)
+                            TX = PlanPic.ScaleX(TX - PlanPic.ScaleLeft, PlanPic.ScaleMode, ScaleModeConstants.vbPixels)
+                            TY = PlanPic.ScaleY(TY - PlanPic.ScaleTop, PlanPic.ScaleMode, ScaleModeConstants.vbPixels)
                             PlanPic.PrintTextAtAnAngle(Slope, TX, TY, TStr)
                             PlanPic.DrawStyle = DrawStyleConstants.vbSolid ' 0
                         End If
@@ -293,8 +293,8 @@ Partial Public Class mainmenu
                             TY = LYC(I) - tw1 * Math.Sin(Slope * PI / 180)
                             TY = TY + 0.1 * PlanPic.TextHeight(LID(I)) * Math.Cos(Slope * PI / 180)
                             TX = TX - 0.1 * PlanPic.TextHeight(LID(I)) * Math.Sin(Slope * PI / 180)
-                            TX = PlanPic.ScaleX(TX - PlanPic.ScaleLeft, PlanPic.ScaleMode, ScaleModeConstants.vbTwips)
-                            TY = PlanPic.ScaleY(TY - PlanPic.ScaleTop, PlanPic.ScaleMode, ScaleModeConstants.vbTwips)
+                            TX = PlanPic.ScaleX(TX - PlanPic.ScaleLeft, PlanPic.ScaleMode, ScaleModeConstants.vbPixels)
+                            TY = PlanPic.ScaleY(TY - PlanPic.ScaleTop, PlanPic.ScaleMode, ScaleModeConstants.vbPixels)
                             PlanPic.PrintTextAtAnAngle(Slope, TX, TY, LID(I))
                         End If
                     End If

@@ -198,7 +198,7 @@ Friend Class DXF
         DNSLN(BEGINLINE + 1) = CShort(HHVal(STARTLINE.Text))
 
         m = BEGINLINE + 1
-        Linked(m) = True
+        Linked(J) = True
         k = 0
         q = 0
         ' Each pass gives every placed line at most one unlinked upstream line (see Exit For), so

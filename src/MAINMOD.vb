@@ -306,12 +306,12 @@ Module MAINMOD
 	Public CancelPrint As Boolean
 	Public EGLDisc As Boolean
 	Public GutterKc As Single
-	Public ColBorder As Integer
+	Public ColBorder As Integer = 6
 	Public SDCritical As Boolean
 	Public DesigningLine2 As Short
 	Public CustomCols As Short
 	Public DXFFILN As String
-	Public ColBorder2 As Integer
+	Public ColBorder2 As Integer = 7
 	Public UnitIntensity As UnitTypes
 	Public InlColor As Integer
 	Public GlobalControl As String

@@ -1290,7 +1290,7 @@ oops:
                         'Determine depth associated with X1
                         ds = PRISE(X) * 0.5 * (1 - Math.Cos(X1 * 0.5))
                         'Determine X2 which is elevation of hydraulic grade associated with max velocity
-                        X2 = ds + INVU(X)
+                        X2 = ds + INVD(X)
                         'determine area associated with this depth
                         AREA = PRISE(X) * PRISE(X) * 0.125 * (X1 - Math.Sin(X1))
                         ' Area covers all barrels, because QCH is the total flow.
@@ -1346,7 +1346,7 @@ oops:
                     Dim d1 As Single
                     For d1 = CD(X) + 0.001 To PRISE(X) Step 0.01 'step the depth d1 up from critical depth
                         'determine EGDN which is elevation of hydraulic grade associated with depth d1
-                        EGDN = d1 + INVU(X)
+                        EGDN = d1 + INVD(X)
                         'determine area associated with depth d1
                         AREA = d1 * PSPAN(X) * Nb(X)
                         'Determine max velocity

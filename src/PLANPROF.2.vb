@@ -176,6 +176,10 @@ EDONE6:
         PrintButton.Font = New System.Drawing.Font(PrintButton.Font, System.Drawing.FontStyle.Regular)
         RedoButton.Font = New System.Drawing.Font(RedoButton.Font, System.Drawing.FontStyle.Regular)
 
+        ' The resize work (the picture's graphics, the label font, a first drawing that takes the
+        ' run PPDOWN to PPUP into DOWN and UP) must come before Activated's, and a form already at
+        ' its size gets no Resize event here.
+        PLANPROF_Resize(Me, New System.EventArgs())
         ' Load builds the lists and draws by calling PLANPROF_Activated directly.
         PLANPROF_Activated()
 	End Sub
@@ -227,8 +231,10 @@ EDONE6:
 	Private Sub PLANPROF_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
 		
 		PlanPic.CreateHydroGraphics()
-		' The graphics are recreated for the new size before the redraw.
-		RedoButton_Click(RedoButton, New System.EventArgs())
+		' The graphics are recreated for the new size before the redraw. The first resize comes
+		' while InitializeComponent sizes the form, before the constructor fills LabelBut, which
+		' DrawProfile reads; the first drawing then waits for Load.
+		If LabelBut.Count > 0 Then RedoButton_Click(RedoButton, New System.EventArgs())
 	End Sub
     Private Sub PLANPROF_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Any close other than OK runs the exit path, which clears Plotting and Xx.

@@ -5,7 +5,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class PLOTLINE
 	Inherits System.Windows.Forms.Form
 	
-	Private Sub HOMEBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub HOMEBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HOMEBUT.Click
 		' Already on the first line, so it only beeps and does not replot.
 		If LineIndex = 1 Then
 			Beep()
@@ -112,7 +112,7 @@ Partial Friend Class PLOTLINE
 			Pic_MouseUp(Pic, New System.Windows.Forms.MouseEventArgs(Btn * &H100000, 0, CInt(VB6Compatability.ToPixelsUserX(VB6Compatability.FromPixelsUserX(Image1(index).Left, 0, 10035, 673) + VB6Compatability.FromPixelsUserWidth(Image1(index).Width, 10035, 673) * 0.5, 0, 10500, 700)), CInt(VB6Compatability.ToPixelsUserHeight(VB6Compatability.FromPixelsUserY(Image1(index).Top, 0, 4425, 299) - VB6Compatability.FromPixelsUserHeight(Image1(index).Height, 4425, 299) * 0.5, 7680, 512)), 0))
 		End If
 	End Sub
-	Private Sub NEXT_Renamed_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub NEXT_Renamed_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles NEXTBUT.Click
 		
 		LineIndex = LineIndex + 1
 		' Stepping past the last line wraps around to the first.

@@ -150,7 +150,7 @@ Partial Friend Class PLOTLINE
             Plot()
         End If
     End Sub
-    Private Sub PRINTBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub PRINTBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PRINTBUT.Click
         ' The plan view cannot be printed, and the junction detail cannot be printed for INLTYPE
         ' 0, 5 or 6.
         If RadioButs(3).Checked Then
@@ -191,7 +191,7 @@ ErrHandler:
     ''' Restores the default scales. PFactorX and PFactorY keep their current values for inlet types
     ''' not listed here.
     ''' </summary>
-    Private Sub REDO_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub REDO_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles REDO.Click
         YScaleFactor = 1
         XScaleFactor = 1
         ZoomOn = False
@@ -214,7 +214,7 @@ ErrHandler:
         REDO.Enabled = False
         INLPLOT()
     End Sub
-    Private Sub REDRAW_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub REDRAW_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles REDRAW.Click
 
         ImZoomed = False
         ZoomOn = False
@@ -230,7 +230,7 @@ ErrHandler:
         Cursor = System.Windows.Forms.Cursors.Default
 
     End Sub
-    Private Sub SPINSCALE_SpinDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SPINSCALE_SpinDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SPINSCALEDOWN.Click
 
         If ThreeDBox.Checked Then
 
@@ -260,7 +260,7 @@ ErrHandler:
 
     End Sub
 
-    Private Sub SPINSCALE_SpinUp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SPINSCALE_SpinUp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SPINSCALEUP.Click
 
         If ThreeDBox.Checked Then
 
@@ -287,7 +287,7 @@ ErrHandler:
 
     End Sub
 
-    Private Sub SPINX_SpinDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SPINX_SpinDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SPINXLEFT.Click
 
         If ThreeDBox.Checked Then
 
@@ -314,7 +314,7 @@ ErrHandler:
 
     End Sub
 
-    Private Sub SPINX_SpinUp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SPINX_SpinUp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SPINXRIGHT.Click
 
         If ThreeDBox.Checked Then
 
@@ -395,7 +395,7 @@ ErrHandler:
         End If
     End Sub
 
-    Private Sub ZOOMBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ZOOMBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ZOOMBUT.Click
 
         ' A second click on the zoom button ends zoom mode the same way releasing the mouse does.
         If ZoomOn Then
@@ -414,7 +414,7 @@ ErrHandler:
 
     End Sub
 
-    Private Sub ZOOMOUTBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ZOOMOUTBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ZOOMOUTBUT.Click
 
         ' Widens the window by 10% on each side. For example, a span of 100 becomes 120.
         ZX1 = SX1 - 0.1 * (SX2 - SX1)
@@ -457,10 +457,10 @@ ErrHandler:
             HScroll1_Change(eventArgs.NewValue)
         End If
     End Sub
-    Private Sub EGLBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EGLBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EGLBox.CheckedChanged
         Plot()
     End Sub
-    Private Sub ThreeDBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ThreeDBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThreeDBox.CheckedChanged
         If ThreeDBox.Checked = True Then
             ThreeDBox.Text = My.Resources.plotline_3D
         Else
@@ -473,7 +473,7 @@ ErrHandler:
         Plot()
         Cursor = System.Windows.Forms.Cursors.Default
     End Sub
-    Private Sub RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonProfile.CheckedChanged, RadioButtonInlet.CheckedChanged, RadioButtonPlan.CheckedChanged
 
         ' CheckedChanged fires for the button losing its check too, so acting only on the checked
         ' sender replots once. The late-bound .Checked needs Option Strict Off.

@@ -297,6 +297,9 @@ Partial Friend Class PLOTLINE
                                     T = My.Resources.StormApp_PercentBracket
                             End Select
 
+                        Case Else
+                            ' Column 17, the line the bypass goes to, has no unit.
+                            T = String.Empty
                     End Select
 
                     .CurrentX = (I - 1 / 2) * ColBorder + 4 - 1
@@ -524,7 +527,7 @@ ERR1:
         Pic.FontBold = False
     End Sub
 
-    Private Sub BACK_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub BACK_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BACK.Click
 
         ' Stepping back from the first line wraps round to the last one (LOP).
         LineIndex = LineIndex - 1
@@ -543,7 +546,7 @@ ERR1:
     End Sub
 
 
-    Private Sub ENDBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ENDBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ENDBUT.Click
 
         ' When already on the last line, this beeps and leaves everything unchanged.
         If Me.LineIndex = MAINMOD.LOP Then
@@ -556,7 +559,7 @@ ERR1:
 
     End Sub
 
-    Private Sub EXITBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub EXITBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EXITBUT.Click
 
         MAINMOD.PlotLineNo = 0
         ZoomOn = False

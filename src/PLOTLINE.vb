@@ -91,7 +91,6 @@ Partial Friend Class PLOTLINE
     ''' class but not visible to other forms.
     ''' </summary>
     Dim SS As Short
-    Dim Title As String
     Dim LineIndex As Short
     ''' <summary>
     ''' Both arrays are Nothing until ReDim, so UBound on either one throws before then.

@@ -367,7 +367,7 @@ PrintError:
     Private Sub PRINTBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PRINTBUT.Click
         Call PrintReports()
     End Sub
-    Private Sub PROFBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PROFBUT.Click
+    Private Sub PROFBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PROFBUT.Click, MNUPROF.Click
 
         If LOP = 0 Then
             Msg = My.Resources.mainmenu_No_lines_to_plot_

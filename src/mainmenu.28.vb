@@ -364,6 +364,7 @@ Partial Public Class mainmenu
                 Length.Text = String.Empty
                 Annotate.Enabled = True
                 FontBut.Enabled = False
+                _REDRAWDXF_0.Enabled = DXFBackOn Or XMLBackOn : _REDRAWDXF_1.Enabled = _REDRAWDXF_0.Enabled
                 If DXFBackOn Then
                     For L = 1 To Len(DXFBACKTITLE)
                         FullString = Microsoft.VisualBasic.Left(DXFBACKTITLE, L) & ".dxf"

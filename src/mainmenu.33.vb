@@ -269,14 +269,17 @@ Partial Public Class mainmenu
     End Sub
 
     ''' <summary>
-    ''' Sets the toolbar and menus for the data mode and the menu mode, and in plan mode draws the
-    ''' plan: fitted to the network (with a tenth of its size around it) unless a view is already
-    ''' set (AlreadySet), as after an edit or a zoom.
+    ''' Sets the toolbar and menus for the data mode and the menu mode, and in plan mode first
+    ''' draws the plan: fitted to the network (with a tenth of its size around it) unless a view is
+    ''' already set (AlreadySet), as after an edit or a zoom.
     ''' </summary>
     Private Sub SETSCREEN()
+        If m_DataMode = EnumDataMode.Plan Then PlanView()
         ButtonSet()
         EditButtonSet()
-        If m_DataMode <> EnumDataMode.Plan Then Exit Sub
+    End Sub
+
+    Private Sub PlanView()
         If Not AlreadySet Then
             Dim MinX, MaxX, MinY, MaxY As Single
             If LOP = 0 Then

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Storm
 
@@ -5,11 +6,24 @@ Imports Storm
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Starts the program as MyApplication_Startup leaves it after a valid licence code (the check
-''' itself stays in force: tests begin behind it), with the user's folder in a fresh temp folder.
+''' Starts the program as a fresh process and MyApplication_Startup leave it after a valid licence
+''' code (the check itself stays in force: tests begin behind it), with the user's folder in a
+''' fresh temp folder.
 ''' </summary>
 Friend Module StormSession
+    ' The global data as the process started with it, put back before each start.
+    Private ReadOnly Fresh As Dictionary(Of FieldInfo, Object) = GetType(MAINMOD).GetFields(BindingFlags.Public Or BindingFlags.Static).Where(Function(f) Not f.IsInitOnly And Not f.IsLiteral).ToDictionary(Function(f) f, Function(f) Copy(f.GetValue(Nothing)))
+
+    Private Function Copy(ByVal Value As Object) As Object
+        If TypeOf Value Is Array Then Return CType(Value, Array).Clone()
+        If TypeOf Value Is Microsoft.VisualBasic.Collection Then Return New Microsoft.VisualBasic.Collection
+        Return Value
+    End Function
+
     Friend Sub BeginBehindLicenceCheck(Optional ByVal ProjectFile As String = "")
+        For Each Field In Fresh
+            Field.Key.SetValue(Nothing, Copy(Field.Value))
+        Next
         mainmenu.InitializeAtStartUp()
         mainmenu.m_bRunningFromC3D = True
         LocalRootFolder = IO.Path.Combine(IO.Path.GetTempPath(), "StormTest" & Guid.NewGuid().ToString("N"))
@@ -40,6 +54,7 @@ End Module
 Friend Class DialogAnswerer
     Implements IDisposable
     Private WithEvents Ticker As New Timer With {.Interval = 50}
+    Private ReadOnly Answering As New HashSet(Of Form)
     Public ReadOnly Messages As New List(Of String)
     Public Answer As Func(Of Form, DialogResult) = Function(f) DialogResult.OK
 
@@ -50,8 +65,8 @@ Friend Class DialogAnswerer
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible Then Continue For
-            Ticker.Stop()
+            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible OrElse Answering.Contains(f) Then Continue For
+            Answering.Add(f)
             Dim TextField = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If TextField IsNot Nothing Then Messages.Add(CStr(TextField.GetValue(f)))
             Dim Result As DialogResult = Answer(f)
@@ -59,10 +74,28 @@ Friend Class DialogAnswerer
                 Dim Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Result)
                 If Button IsNot Nothing Then Button.PerformClick() Else f.DialogResult = Result
             End If
-            Ticker.Start()
+            Answering.Remove(f)
             Exit For
         Next
     End Sub
+
+    ''' <summary>
+    ''' An answer that picks a file in a file dialog (typed into its name box and accepted) and
+    ''' says OK to any other dialog.
+    ''' </summary>
+    Public Shared Function ChooseFile(ByVal Path As String) As Func(Of Form, DialogResult)
+        Return Function(f)
+                   Dim NameBox As ComboBox = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList)
+                   If NameBox Is Nothing OrElse f.AcceptButton Is Nothing Then Return DialogResult.OK
+                   NameBox.Text = Path
+                   f.AcceptButton.PerformClick()
+                   Return DialogResult.OK
+               End Function
+    End Function
+
+    Public Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Ticker.Stop()

@@ -1,0 +1,145 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Storm
+Imports R = Storm.My.Resources.Resources
+
+Public Class FileTests
+    ''' <summary>
+    ''' A copy of the hand-made project (2015 layout: three lines in two branches, a manhole, a
+    ''' curb inlet on grade and a grate in sag, two labels, an IDF curve) in a fresh folder.
+    ''' </summary>
+    Private Shared Function HandMadeProject() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "StormFiles" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Dim File As String = Path.Combine(Folder, "HandMade2015.stm")
+        IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "HandMade2015.stm"), File)
+        Return File
+    End Function
+
+    Private Shared Sub AssertTheHandMadeNetwork()
+        Assert.Equal(3S, LOP)
+        Assert.Equal("Hand Made", ProjectName)
+        Assert.Equal({"Outfall", "East", "North"}, {LID(1), LID(2), LID(3)})
+        Assert.Equal({0S, 1S, 1S}, {DNSLN(1), DNSLN(2), DNSLN(3)})
+        Assert.Equal({1100.0F, 1180.0F, 1100.0F}, {XCRD(1), XCRD(2), XCRD(3)})
+        Assert.Equal({100.0F, 80.0F, 60.0F}, {RLC(1), RLC(2), RLC(3)})
+        Assert.Equal(101.5F, INVU(2))
+        Assert.Equal({0S, 1S, 2S}, {INLTYPE(1), INLTYPE(2), INLTYPE(3)})
+        Assert.Equal(1S, INLSAG(3))
+        Assert.Equal("Grate-3", INLID(3))
+        Assert.Equal(2S, max_index)
+        Assert.Equal("Park", UserLab(2).Text)
+        Assert.Equal(192.5F, B10)
+        Assert.Equal(4.2F, MIN15(5))
+    End Sub
+
+    <Fact>
+    Public Sub OpenShowsTheLinesOnThePlanAndInTheGrids()
+        Dim File As String = HandMadeProject()
+        Using Window As MainWindow = OpenMainWindow(File)
+            Dim Panel As mainmenu = Window.Panel1
+            AssertTheHandMadeNetwork()
+            Assert.Equal("HandMade2015.stm", Panel.FILENAME.Text)
+            Dim Plan As New Drawing.Bitmap(Panel.PlanPic.Image)
+            Dim Coloured As Integer = 0
+            For X As Integer = 0 To Plan.Width - 1 Step 2
+                For Y As Integer = 0 To Plan.Height - 1 Step 2
+                    Dim C As Drawing.Color = Plan.GetPixel(X, Y)
+                    If C.B > C.R + 60 Then Coloured += 1
+                Next
+            Next
+            Assert.True(Coloured > 20, "the lines are drawn on the plan")
+            Panel.Tab1.SelectedIndex = 1
+            Application.DoEvents()
+            Assert.Equal(mainmenu.EnumDataMode.Lines, Panel.DataMode)
+            Assert.Equal("Outfall", Panel.TDBGrid1.Columns(1).Text)
+            Panel.Tab1.SelectedIndex = 2
+            Application.DoEvents()
+            Assert.Equal("MH-1", Panel.TDBGrid2.Columns(1).Text)
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsWritesAFileThatOpensAgainToTheSameValues()
+        Dim File As String = HandMadeProject()
+        Dim Copy As String = Path.Combine(Path.GetDirectoryName(File), "Copy.stm")
+        Using Window As MainWindow = OpenMainWindow(File)
+            Using New DialogAnswerer(DialogAnswerer.ChooseFile(Copy))
+                Window.Panel1.MNUSAVAS_Click(Nothing, EventArgs.Empty)
+            End Using
+            Assert.Equal("Copy.stm", Title)
+            Window.Close()
+        End Using
+        Assert.StartsWith("""Storm Sewers for AutoCAD Civil 3D 2015""", IO.File.ReadAllLines(Copy)(0))
+        Using Window As MainWindow = OpenMainWindow(Copy)
+            AssertTheHandMadeNetwork()
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewEmptiesTheProject()
+        Using Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Window.Panel1.MNUNEW_Click(Nothing, EventArgs.Empty)
+            Assert.Equal(0S, LOP)
+            Assert.Equal(String.Empty, FILN)
+            Assert.Equal(R.StormApp_New_stm, Title)
+            Assert.Equal(0S, max_index)
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UndoPutsBackADeletedLine()
+        Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            EL = 2
+            Window.Panel1.MNUDEL_Click(Nothing, EventArgs.Empty)
+            Assert.Empty(Answerer.Messages)
+            Assert.Equal(2S, LOP)
+            Assert.Equal("North", LID(2))
+            Assert.True(Window.Panel1.MNUUNDO.Enabled)
+            Window.Panel1.MNUUNDO_Click(Nothing, EventArgs.Empty)
+            Assert.Equal(3S, LOP)
+            Assert.Equal({"Outfall", "East", "North"}, {LID(1), LID(2), LID(3)})
+            Assert.Equal(R.mainmenu_Undo, Window.Panel1.MNUUNDO.Text)
+            Assert.False(Window.Panel1.MNUUNDO.Enabled)
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheProjectTitleIsSavedWithTheProject()
+        Dim File As String = HandMadeProject()
+        Using Window As MainWindow = OpenMainWindow(File)
+            Using New DialogAnswerer(Function(f)
+                                         If TypeOf f Is Project Then
+                                             CType(f, Project).Text1.Text = "Culvert Street"
+                                             CType(f, Project).OKButton.PerformClick()
+                                         End If
+                                         Return DialogResult.OK
+                                     End Function)
+                Window.Panel1.MNUProjTitle_Click(Nothing, EventArgs.Empty)
+                Assert.Equal("Culvert Street", ProjectName)
+                Assert.True(INeedSaved)
+                Window.Panel1.MNUSAVE.PerformClick()
+            End Using
+            Window.Close()
+        End Using
+        Assert.Contains("""Project Name = "",""Culvert Street""", IO.File.ReadAllLines(File))
+    End Sub
+
+    <Fact>
+    Public Sub AFileInOtherUnitsIsRefusedWithTheReadersMessage()
+        Dim File As String = HandMadeProject()
+        IO.File.WriteAllText(File, IO.File.ReadAllText(File).Replace("""SI Units? "",#FALSE#", """SI Units? "",#TRUE#"))
+        Using Answerer As New DialogAnswerer()
+            Using Window As MainWindow = OpenMainWindow(File)
+                Assert.Equal({String.Format(R.mainmenu__0__is_in_SI_units__You_must_first_change_the_system_units_to_SI_from_the_Options_menu_, File)}, Answerer.Messages.ToArray())
+                Assert.Equal(0S, LOP)
+                Assert.Equal(String.Empty, FILN)
+                Window.Close()
+            End Using
+        End Using
+    End Sub
+End Class

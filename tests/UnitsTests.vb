@@ -1,0 +1,64 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Storm
+Imports R = Storm.My.Resources.Resources
+
+Public Class UnitsTests
+    Private Shared Function HandMadeProject() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "StormUnits" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Folder)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "HandMade2015.stm"), Path.Combine(Folder, "Units.stm"))
+        Return Path.Combine(Folder, "Units.stm")
+    End Function
+
+    <Fact>
+    Public Sub AProjectConvertsToSIAndBack()
+        Using Answerer As New DialogAnswerer(Function(f) DialogResult.Yes), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Dim Panel As mainmenu = Window.Panel1
+            Panel.MNUMETRIC.PerformClick()
+            Assert.Equal(R.mainmenu_Convert_data_, Answerer.Messages(0))
+            Assert.True(GoMetric)
+            Assert.Equal(30.48F, RLC(1), 3)
+            Assert.Equal(30.48F, INVD(1), 3)
+            Assert.Equal(1.5F * 0.0283F, DQ(3), 4)
+            Assert.Equal(0.5F * 0.4047F, A(1), 4)
+            Assert.Equal(0.45F, PRISE(1), 3)
+            Assert.Equal(UnitTypes.emainmenu__meterUnit_, UnitFeet)
+            Panel.MNUENGLISH.PerformClick()
+            Assert.False(GoMetric)
+            Assert.Equal(100.0F, RLC(1), 2)
+            Assert.Equal(100.0F, INVD(1), 2)
+            Assert.Equal(1.5F, DQ(3), 3)
+            Assert.Equal(1.5F, PRISE(1), 3)
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheOptionsAndUnitsMenusShowTheSettings()
+        Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            SoundEffects = False : LineFormat = "0.0"
+            Panel.MNUOPTIONS.PerformClick()
+            Assert.False(Panel.MNUSOUND.Checked, "sound")
+            Assert.True(Panel.MNULine1Dec.Checked And Not Panel.MNULine0Dec.Checked, "decimals")
+            Panel.MNUUNITS.PerformClick()
+            Assert.True(Panel.MNUENGLISH.Checked And Not Panel.MNUMETRIC.Checked)
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HelpAndTheWebItemsRunWithoutStoppingTheProgram()
+        Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            Panel.MNUHELPContents.PerformClick()
+            Assert.Equal({R.Module2_HelpFile_Not_Exist}, Answerer.Messages.ToArray())
+            For Each Item As ToolStripMenuItem In {Panel.MNUwebsite, Panel.MNUWebHomePage, Panel.MNUWebTechSupport, Panel.MNUWebUpdateCheck}
+                Item.PerformClick()
+            Next
+            Assert.True(Window.Visible)
+            Window.Close()
+        End Using
+    End Sub
+End Class

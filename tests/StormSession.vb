@@ -54,7 +54,6 @@ End Module
 Friend Class DialogAnswerer
     Implements IDisposable
     Private WithEvents Ticker As New Timer With {.Interval = 50}
-    Private ReadOnly Answering As New HashSet(Of Form)
     Public ReadOnly Messages As New List(Of String)
     Public Answer As Func(Of Form, DialogResult) = Function(f) DialogResult.OK
 
@@ -65,8 +64,8 @@ Friend Class DialogAnswerer
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible OrElse Answering.Contains(f) Then Continue For
-            Answering.Add(f)
+            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible Then Continue For
+            Ticker.Stop()
             Dim TextField = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If TextField IsNot Nothing Then Messages.Add(CStr(TextField.GetValue(f)))
             Dim Result As DialogResult = Answer(f)
@@ -74,7 +73,7 @@ Friend Class DialogAnswerer
                 Dim Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Result)
                 If Button IsNot Nothing Then Button.PerformClick() Else f.DialogResult = Result
             End If
-            Answering.Remove(f)
+            Ticker.Start()
             Exit For
         Next
     End Sub

@@ -110,7 +110,7 @@ Public Class IDFTests
         Assert.True(INeedSaved)
     End Sub
 
-    <Fact(Skip:="FlowCalc calls INLETCALC, a placeholder until the hydraulics issue lands")>
+    <Fact>
     Public Sub TheNewCurvesChangeTheFlowsOfARun()
         StartProject()
         ' One line, C = 0.5 on 2 acres, inlet time 10 min, the 10-year storm.

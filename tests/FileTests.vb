@@ -142,4 +142,36 @@ Public Class FileTests
             End Using
         End Using
     End Sub
+    <Fact>
+    Public Sub ExitAsksToSaveChangesAndCancelKeepsTheWindowOpen()
+        Using Window As MainWindow = OpenMainWindow(HandMadeProject())
+            INeedSaved = True
+            Using Answerer As New DialogAnswerer(Function(f) DialogResult.Cancel)
+                Window.Panel1.MNUEXIT_Click(Nothing, EventArgs.Empty)
+                Assert.Equal({String.Format(R.mainmenu_Save_changes_to__0___, Title)}, Answerer.Messages.ToArray())
+            End Using
+            Assert.False(Window.IsDisposed)
+            Using Answerer As New DialogAnswerer(Function(f) DialogResult.No)
+                Window.Panel1.MNUEXIT_Click(Nothing, EventArgs.Empty)
+            End Using
+            Assert.True(Window.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AProjectChangedOnDiskIsReloaded()
+        Dim File As String = HandMadeProject()
+        Using Answerer As New DialogAnswerer(Function(f) DialogResult.Yes), Window As MainWindow = OpenMainWindow(File)
+            IO.File.WriteAllText(File, IO.File.ReadAllText(File).Replace("Hand Made", "Changed"))
+            Dim Until As Date = Now.AddSeconds(10)
+            While ProjectName <> "Changed" And Now < Until
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            End While
+            Assert.Equal({R.The_project_you_are_editing_has_been_changed_on_disk__Would_you_like_to_reload_this_project_}, Answerer.Messages.ToArray())
+            Assert.Equal("Changed", ProjectName)
+            Assert.Equal(3S, LOP)
+            Window.Close()
+        End Using
+    End Sub
 End Class

@@ -70,8 +70,9 @@ Friend Class DialogAnswerer
             If TextField IsNot Nothing Then Messages.Add(CStr(TextField.GetValue(f)))
             Dim Result As DialogResult = Answer(f)
             If Not f.IsDisposed AndAlso f.Visible Then
+                ' A message box's own buttons are not all marked with their results under Mono.
                 Dim Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Result)
-                If Button IsNot Nothing Then Button.PerformClick() Else f.DialogResult = Result
+                If Button IsNot Nothing And TextField Is Nothing Then Button.PerformClick() Else f.DialogResult = Result
             End If
             Ticker.Start()
             Exit For

@@ -376,6 +376,7 @@ Partial Public Class mainmenu
         End Try
         FileClose()
         Me.Cursor = Cursors.Default
+        ProgressBar.Value = ProgressBar.Minimum
         If Not Loaded Then
             FILN = String.Empty
             Title = My.Resources.StormApp_New_stm

@@ -132,6 +132,8 @@ Public Class PlanTests
                 Item.PerformClick()
                 Assert.True(Before <> Picture(Panel), Item.Name)
             Next
+            Panel.MNUTOOLR.PerformClick()
+            Assert.True(ToolBarRight And Panel.ToolPanel.Dock = DockStyle.Right)
             Window.Close()
         End Using
     End Sub

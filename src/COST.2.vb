@@ -1,7 +1,11 @@
 Partial Friend Class COST
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' Stores the description of a cost table (its material), which the option buttons, the report
+    ''' options and the cost report show.
+    ''' </summary>
     Private Sub updateCDescrValue(ByVal Scenario As Short, ByVal Description As String)
-        Throw New NotImplementedException("Design codes, cost codes, custom report columns, and the reports: options, preview, printing, quick print, grid export")
+        CDescr(Scenario) = Description
     End Sub
 End Class

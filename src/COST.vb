@@ -85,7 +85,9 @@ Partial Friend Class COST
             temp = CDbl(HHVal(INITDEPTH.Text) + (loopc * HHVal(INCRDEPTH.Text))).ToString("0")
             ' The upper bound is computed from the already rounded lower bound.
             temp = temp & My.Resources.StormApp_Subtraction_Sign & (HHVal(temp) + HHVal(INCRDEPTH.Text)).ToString("0")
-            TableArray.Columns.Add(temp & vbCrLf & vbCrLf & EnumTypeMapInstances.unitTypeMap.lookUpDisplayString(UnitFeet), GetType(String))
+            ' The band is named by its number and captioned with its depths: with no increment yet
+            ' (a first start) every band reads the same, which a column name may not.
+            TableArray.Columns.Add(New DataColumn("Band" & J, GetType(String)) With {.Caption = temp & vbCrLf & vbCrLf & EnumTypeMapInstances.unitTypeMap.lookUpDisplayString(UnitFeet)})
         Next J
         TDBGrid1.AlternatingRows = True
         loopc = loopc + 1

@@ -2,7 +2,11 @@ Option Strict Off
 Option Explicit On
 Partial Module COSTMOD
 
+    ''' <summary>
+    ''' The currency symbol of the user's regional settings, the one FormatCurrency writes the
+    ''' amounts with.
+    ''' </summary>
     Public Function GetCurrencySymbol() As String
-        Throw New NotImplementedException("Design codes, cost codes, custom report columns, and the reports: options, preview, printing, quick print, grid export")
+        Return Globalization.NumberFormatInfo.CurrentInfo.CurrencySymbol
     End Function
 End Module

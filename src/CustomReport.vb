@@ -158,11 +158,14 @@ Friend Class CustomReport
         OKBUT.Enabled = True
     End Sub
 
-    Private Sub Grid_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Grid_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Grid.Click
         pos = Grid.Col
     End Sub
 
-    Private Sub Grid_RowColChange(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    ''' <summary>
+    ''' The grid raises EnterCell when its current cell changes (its RowColChange).
+    ''' </summary>
+    Private Sub Grid_RowColChange(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Grid.EnterCell
         If Grid.Row > 0 Then
             Grid.Editable = C1.Win.C1FlexGrid.Classic.EditableSettings.flexEDNone
         Else

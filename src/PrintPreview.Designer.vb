@@ -5,7 +5,7 @@ Partial Class PrintPreview
 		MyBase.New()
 		'This call is required by the Windows Form Designer.
 		InitializeComponent()
-		PreviewPic = New System.Collections.Generic.List(Of System.Windows.Forms.PictureBox)
+		PreviewPic = New PreviewPages(Me)
 		PreviewPic.Add(_PreviewPic_0)
 		PreviewPic.Add(_PreviewPic_1)
 	End Sub
@@ -21,8 +21,8 @@ Partial Class PrintPreview
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
 	Public ToolTip1 As System.Windows.Forms.ToolTip
-	Public WithEvents _PreviewPic_1 As Storm.WMFHydroPictureBox
-	Public WithEvents _PreviewPic_0 As Storm.WMFHydroPictureBox
+	Public WithEvents _PreviewPic_1 As Storm.HydroPictureBox
+	Public WithEvents _PreviewPic_0 As Storm.HydroPictureBox
 	'NOTE: The following procedure is required by the Windows Form Designer
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
@@ -30,8 +30,8 @@ Partial Class PrintPreview
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(PrintPreview))
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me._PreviewPic_1 = New Storm.WMFHydroPictureBox()
-        Me._PreviewPic_0 = New Storm.WMFHydroPictureBox()
+        Me._PreviewPic_1 = New Storm.HydroPictureBox()
+        Me._PreviewPic_0 = New Storm.HydroPictureBox()
         Me.BottomPanel = New System.Windows.Forms.StatusStrip()
         Me.Page = New System.Windows.Forms.ToolStripStatusLabel()
         Me.Panel1 = New System.Windows.Forms.Panel()

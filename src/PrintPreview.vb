@@ -7,7 +7,33 @@ Friend Class PrintPreview
 	''' <summary>
 	''' The constructor replaces this list with the two designer boxes, in index order 0 then 1.
 	''' </summary>
-	Public PreviewPic As New System.Collections.Generic.List(Of System.Windows.Forms.PictureBox)
+	Public PreviewPic As New PreviewPages(Me)
+
+	''' <summary>
+	''' The preview pages. A page that a report adds (a new HydroPictureBox) takes the size of the
+	''' first and joins the others on Panel1, hidden until Director shows it, so that it is drawn at
+	''' page size and can be shown.
+	''' </summary>
+	Public Class PreviewPages
+		Inherits System.Collections.ObjectModel.Collection(Of System.Windows.Forms.PictureBox)
+		Private ReadOnly Owner As PrintPreview
+
+		Public Sub New(ByVal Owner As PrintPreview)
+			Me.Owner = Owner
+		End Sub
+
+		Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As System.Windows.Forms.PictureBox)
+			If item.Parent Is Nothing And Count > 0 Then
+				item.Visible = False
+				item.Bounds = Me.Item(0).Bounds
+				item.BackColor = Me.Item(0).BackColor
+				item.BorderStyle = Me.Item(0).BorderStyle
+				item.SizeMode = Me.Item(0).SizeMode
+				Owner.Panel1.Controls.Add(item)
+			End If
+			MyBase.InsertItem(index, item)
+		End Sub
+	End Class
 
 	Private Sub Director()
 		Dim J As Short
@@ -51,6 +77,11 @@ Friend Class PrintPreview
 		Dim J As Short
 		Loading = 1
 
+		' Pages that an earlier, longer report added go, so the count shown is this report's.
+		Do While PreviewPic.Count > 2
+			PreviewPic.Item(2).Dispose()
+			PreviewPic.RemoveAt(2)
+		Loop
 		For J = 0 To PreviewPic.Count - 1
 			CType(PreviewPic.Item(J), HydroPictureBox).Cls()
 			PreviewPic.Item(J).Visible = False

@@ -33,6 +33,8 @@ Module PrinterSelect
     Private CustomColors As Byte()
 
     Public PrintCancel As Boolean
+    ''' <summary>The name ShowPrinter gives when its dialog is confirmed with no printer installed.</summary>
+    Private Const NoPrinterInstalled As String = "(NO PRINTER)"
 
     Public Structure POINTAPI
         Dim X As Integer
@@ -221,6 +223,9 @@ Module PrinterSelect
 
         If pd.ShowDialog = Windows.Forms.DialogResult.OK Then
             NewPrinter = UCase(pd.PrinterSettings.PrinterName)
+            ' Mono's dialog can be confirmed with no printer installed and then names none, which
+            ' the callers would take for a cancel: the pages then go to the printer object as it is.
+            If NewPrinter = String.Empty Then NewPrinter = NoPrinterInstalled
             If (UCase(DefaultPrinter.DeviceName) = NewPrinter) Then
             Else
                 ' Set Printer object

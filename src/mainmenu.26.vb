@@ -364,7 +364,7 @@ PrintError:
         End If
 
     End Sub
-    Private Sub PRINTBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PRINTBUT.Click
+    Private Sub PRINTBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PRINTBUT.Click, MNUPRINT.Click
         Call PrintReports()
     End Sub
     Private Sub PROFBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PROFBUT.Click, MNUPROF.Click

@@ -1,0 +1,93 @@
+Imports System.Windows.Forms
+Imports Storm
+
+''' <summary>
+''' The design codes and the cost codes, through their forms (as Edit > Design Codes and Edit > Cost
+''' Codes open them) and the routines of a run that read them.
+''' </summary>
+Public Class CodesCostTests
+
+    <Fact>
+    Public Sub DesignCodesChangeTheDesignedPipe()
+        ReportNetwork.Begin()
+        ' Line 3 (no line drains into it) carries 10 cfs. With the design codes reset and a
+        ' design velocity of 3 ft/s it needs 24.7 in, a 24 in pipe; at 6 ft/s 17.5 in, so 15 in.
+        For Each Run In {New With {.Velocity = "3", .Size = 24.0F}, New With {.Velocity = "6", .Size = 15.0F}}
+            Using New DialogAnswerer(Function(f)
+                                         Dim Codes = CType(f, codes)
+                                         Codes.RESET_Renamed.PerformClick()
+                                         Codes.DVEL.Text = Run.Velocity
+                                         Codes.OK.PerformClick()
+                                         Return DialogResult.OK
+                                     End Function)
+                Storm.My.MyProject.Forms.codes.ShowDialog()
+            End Using
+            Assert.Equal(CSng(Run.Velocity), VD)
+            DESIGN3(3)
+            Assert.Equal(Run.Size, PRISE(3) * 12)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CostCodesGiveAnEstimateThatTheTableConfirms()
+        ReportNetwork.Begin()
+        ' Bands from 4 ft in steps of 2: both 18 in lines lie 8 to 10 ft deep (band 4), and so do
+        ' their upstream structures (9 and 8.8 ft).
+        Using New DialogAnswerer(Function(f)
+                                     Dim Cost = CType(f, COST)
+                                     Cost.INITDEPTH.Text = "4"
+                                     Cost.INCRDEPTH.Text = "2"
+                                     Cost.TDBGrid1.Bookmark = 0
+                                     Cost.TDBGrid1.Columns(4).Text = "2000"
+                                     Cost.TDBGrid1.Bookmark = 3
+                                     Cost.TDBGrid1.Columns(4).Text = "50"
+                                     Cost.TDBGrid1.Columns(5).Text = "65"
+                                     Cost.APPLYBUT.PerformClick()
+                                     Return DialogResult.Cancel
+                                 End Function)
+            Storm.My.MyProject.Forms.COST.ShowDialog()
+        End Using
+        Assert.Equal(18S, CSize(1, 3))
+        Assert.Equal(50.0F, CCost(1, 3, 4))
+
+        CostCalc()
+
+        ' By hand: 2 lines x 100 ft of 18 in at 50 a foot, and 2 structures at 2000 each.
+        Dim Estimate As Single = 0
+        For Size As Short = 0 To 20
+            For Band As Short = 1 To 9
+                Estimate += CAmount(1, Size, Band)
+            Next
+        Next
+        Assert.Equal(200.0F, CClass(1, 3, 4))
+        Assert.Equal(2.0F, CClass(1, 0, 4))
+        Assert.Equal(2 * 100 * 50 + 2 * 2000, Estimate)
+
+        ' The cost report prints the same total.
+        Dim Page = ReportNetwork.RecordPreviewPage()
+        PRINTMOD2.PRINTCOST(1)
+        Assert.Contains(FormatCurrency(14000, 0, TriState.UseDefault, TriState.UseDefault, TriState.True), Page.Texts)
+        Assert.Contains("200.0 " & Storm.My.Resources.StormApp_Lft, Page.Texts.Select(Function(t) t.Trim()))
+    End Sub
+
+    <Fact>
+    Public Sub EachCostTableKeepsItsOwnDescription()
+        ReportNetwork.Begin()
+        Using New DialogAnswerer(Function(f)
+                                     Dim Cost = CType(f, COST)
+                                     Cost.SSOption2.Checked = True
+                                     Cost.DESCR.Text = "Ductile iron"
+                                     Cost.INITDEPTH.Text = "5"
+                                     Cost.APPLYBUT.PerformClick()
+                                     Cost.SSOption3.Checked = True
+                                     Return DialogResult.Cancel
+                                 End Function)
+            Storm.My.MyProject.Forms.COST.ShowDialog()
+        End Using
+        ' A table without a description takes its material's name when it is first shown.
+        Assert.Equal(Storm.My.Resources.cost_RCP, CDescr(1))
+        Assert.Equal("Ductile iron", CDescr(2))
+        Assert.Equal(Storm.My.Resources.cost_PVC, CDescr(3))
+        Assert.Equal(5.0F, CDepth(2))
+    End Sub
+End Class

@@ -642,20 +642,8 @@ Partial Friend Class Dialog
 
         ' This comes after ControlSet so that a circular structure keeps its width box off. Index
         ' 0 is circular and index 1 is the other shape.
-        If StrType(EL) = StructureType.StormApp_Cir Then
-            StrShape.SelectedIndex = 0
-            Label1(38).Text = My.Resources.Dialog_Diameter_EqualTo
-            'Turn off the Width box
-            Label1(39).Enabled = False
-            StrWidth.Enabled = False
-            UnitFtLabel(13).Enabled = False
-        Else
-            StrShape.SelectedIndex = 1
-            Label1(38).Text = My.Resources.Dialog_Length_EqualTo
-            Label1(39).Enabled = True
-            StrWidth.Enabled = True
-            UnitFtLabel(13).Enabled = True
-        End If
+        If StrType(EL) = StructureType.StormApp_Cir Then StrShape.SelectedIndex = 0 Else StrShape.SelectedIndex = 1
+        StrShape_SelectedIndexChanged(StrShape, New System.EventArgs())
 
         StrLength.Text = StrLen(EL).ToString(UnitFormat)
         StrWidth.Text = StrWid(EL).ToString(UnitFormat)

@@ -122,6 +122,7 @@ Partial Friend Class Dialog
         LineFrame(0) = _LineFrame_0
         LineFrame(1) = _LineFrame_1
         LineFrame(2) = _LineFrame_2
+        Dialog_Activated(Me, New System.EventArgs())
     End Sub
 	
 	Private Sub Dialog_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

@@ -509,9 +509,9 @@ JumpOn:
     End Sub
 
     Private Sub DialgBut_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DialgBut.Click
-        ' The dialog opens only in ADDFIRST or VIEWING mode and not during a text edit. Anything
-        ' else just beeps.
-        If currentMenuMode <> MenuMode.ADDFIRST And currentMenuMode <> MenuMode.VIEWING Then
+        ' The dialog opens on the current line when nothing is being edited (NONE or VIEWING) and
+        ' on the line being added (ADDFIRST), and not during a text edit. Anything else beeps.
+        If currentMenuMode <> MenuMode.NONE And currentMenuMode <> MenuMode.ADDFIRST And currentMenuMode <> MenuMode.VIEWING Then
             Beep()
             Exit Sub
         End If

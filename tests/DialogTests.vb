@@ -1,0 +1,573 @@
+Imports System.Windows.Forms
+Imports Storm
+Imports Texts = Storm.My.Resources.Resources
+
+''' <summary>
+''' The line dialog (Dialog) and what it opens: Global edit, FAA, TR-55, composite C, Renumber and
+''' Set coordinates, behind the licence check with the main window open.
+''' </summary>
+Public Class DialogTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Forms As Global.Storm.My.MyProject.MyForms = Global.Storm.My.MyProject.Forms
+    Private ReadOnly Window As MainWindow
+    Private ReadOnly Menu As mainmenu
+
+    ''' <summary>
+    ''' The main window with three lines: line 1 is the outfall line, lines 2 and 3 drain into it.
+    ''' </summary>
+    Public Sub New()
+        Using New DialogAnswerer()
+            Window = OpenMainWindow()
+        End Using
+        Menu = Window.Panel1
+        ReDim XCRD(Max), YCRD(Max), XCRDD(Max), YCRDD(Max), LXC(Max), LYC(Max)
+        LOP = 3
+        For L As Short = 1 To 3
+            LID(L) = "Pipe " & L
+            DNSLN(L) = If(L = 1, 0, 1)
+            DNINL(L) = 0
+            RLC(L) = 100
+            ANG(L) = If(L = 3, 90, 0)
+            INVD(L) = 100 + L
+            INVU(L) = 100.5 + L
+            SLINV(L) = 0.005
+            PRISE(L) = 1.5
+            PSPAN(L) = 1.5
+            LTYPE(L) = LineType.StormApp_Cir
+            Nb(L) = 1
+            NVC(L) = 0.013
+            A(L) = 1
+            RC(L) = 0.5
+            INTM(L) = 10
+            TcMethod(L) = TcMethodType.StormApp_User
+            INLTYPE(L) = 1
+            INLSAG(L) = 1
+            INL(L) = 10
+            INTH(L) = 6
+            INSX(L) = 0.02
+            INSW(L) = 0.08
+            GUTTERNV(L) = 0.016
+            StrType(L) = StructureType.StormApp_Cir
+            StrLen(L) = 4
+            StrWid(L) = 4
+            GED(L) = 109
+            GE(L) = 110 + L
+            INLID(L) = "Inlet " & L
+        Next
+        XCRDD(1) = 1000
+        YCRDD(1) = 1000
+        ComputeCoords(1)
+        EL = 1
+        Menu.mainmenu_Activated()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ' Each test gets new instances of the forms it opened.
+        Forms.Dialog = Nothing
+        Forms.GlobalEdit = Nothing
+        Forms.FAA = Nothing
+        Forms.TR55 = Nothing
+        Forms.COMPC = Nothing
+        Forms.Renumber = Nothing
+        Forms.SetCords = Nothing
+        INeedSaved = False
+        Using New DialogAnswerer()
+            Window.Close()
+            Application.DoEvents()
+        End Using
+    End Sub
+
+    ''' <summary>The dialog shown without waiting, on line EL, for the jobs that open another form.</summary>
+    Private Function ShowDialogForm() As Dialog
+        Dim Shown As Dialog = Forms.Dialog
+        Shown.Show()
+        Application.DoEvents()
+        Return Shown
+    End Function
+
+    Private Shared Sub Wait(Optional ByVal Seconds As Double = 0.2)
+        Dim Until As Date = Date.Now.AddSeconds(Seconds)
+        While Date.Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub OkStoresTheLineSeenInTheGridsAndTheSavedFile()
+        ' A curb inlet line drawn on the plan: the dialog opens on it while it is being added.
+        Menu._JTYPEBUT_1.PerformClick()
+        Assert.Equal(4S, LOP)
+        Using Answers As New DialogAnswerer(Function(f)
+                                     If Not TypeOf f Is Dialog Then Return DialogResult.OK
+                                     Dim D As Dialog = DirectCast(f, Dialog)
+                                     Assert.Equal("4", D.LineNo(1).Text)
+                                     D.DNLN.Text = "2"
+                                     D.LineLength.Text = "120"
+                                     D.INVDN.Text = "103.10"
+                                     D.INVUP.Text = "103.70"
+                                     D.Rise.Text = "24"
+                                     D.Span.Text = "24"
+                                     D.CURBLENTXT.Text = "8"
+                                     D.THROATHTTXT.Text = "5"
+                                     D.INLETIDTXT.Text = "Curb 4"
+                                     D.OKButton.PerformClick()
+                                     Return DialogResult.OK
+                                 End Function)
+            Menu.DialgBut.PerformClick()
+            Wait()
+        Assert.Equal(2S, DNSLN(4))
+        Assert.Equal(120.0F, RLC(4))
+        Assert.Equal(103.1F, INVD(4), 3)
+        Assert.Equal(0.005, SLINV(4), 4)
+        Assert.Equal(2.0F, PRISE(4))
+        Assert.Equal(8.0F, INL(4))
+        Assert.Equal(5.0F, INTH(4))
+        ' The line now starts at line 2's upper end and runs 120 along line 2's bearing.
+        Assert.Equal(XCRD(2), XCRDD(4))
+        Assert.Equal(XCRD(2) + 120, XCRD(4), 2)
+        Assert.Equal(mainmenu.MenuMode.NONE, currentMenuMode)
+
+        Menu.Tab1.SelectedIndex = 1
+        Application.DoEvents()
+        Menu.TDBGrid1.Bookmark = 3
+        Assert.Equal("120.00", Menu.TDBGrid1.Columns(3).Text)
+        Assert.Equal("103.70", Menu.TDBGrid1.Columns(13).Text)
+        Menu.Tab1.SelectedIndex = 2
+        Application.DoEvents()
+        Menu.TDBGrid2.Bookmark = 3
+        Assert.Equal("Curb 4", Menu.TDBGrid2.Columns(1).Text)
+        Assert.Equal("8.00", Menu.TDBGrid2.Columns(5).Text)
+
+        FILN = IO.Path.Combine(LocalRootFolder, "Dialog.stm")
+        Menu.SAVEBUT.PerformClick()
+        Dim Saved As String = IO.File.ReadAllText(FILN)
+        Assert.Contains("""Line Length = "",120", Saved)
+        Assert.Contains("""Invert Elev Up = "",103.7", Saved)
+        Assert.Contains("""Inlet Length = "",8", Saved)
+        Assert.Contains("""Inlet ID = "",""Curb 4""", Saved)
+        Console.WriteLine(String.Join("|", Answers.Messages))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheDialogOpensOnTheLineChosenInTheLinesGrid()
+        Menu.Tab1.SelectedIndex = 1
+        Application.DoEvents()
+        Menu.TDBGrid1.Bookmark = 2
+        Using New DialogAnswerer(Function(f)
+                                     Dim D As Dialog = DirectCast(f, Dialog)
+                                     Assert.Equal("Pipe 3", D.LineID.Text)
+                                     D.LineLength.Text = "75"
+                                     D.OKButton.PerformClick()
+                                     Return DialogResult.OK
+                                 End Function)
+            Menu.DialgBut.PerformClick()
+            Wait()
+        End Using
+        Assert.Equal(75.0F, RLC(3))
+        Menu.TDBGrid1.Bookmark = 2
+        Assert.Equal("75.00", Menu.TDBGrid1.Columns(3).Text)
+    End Sub
+
+    <Fact>
+    Public Sub AddStoresTheLineAndGoesOnToANewOneDrainingIntoIt()
+        Menu._JTYPEBUT_2.PerformClick()
+        Using New DialogAnswerer(Function(f)
+                                     Dim D As Dialog = DirectCast(f, Dialog)
+                                     D.DNLN.Text = "3"
+                                     D.LineID.Text = "Four"
+                                     D.LineLength.Text = "80"
+                                     D.AddBut.PerformClick()
+                                     Assert.Equal("5", D.LineNo(1).Text)
+                                     Assert.Equal("4", D.DNLN.Text)
+                                     D.LineID.Text = "Five"
+                                     D.OKButton.PerformClick()
+                                     Return DialogResult.OK
+                                 End Function)
+            Menu.DialgBut.PerformClick()
+            Wait()
+        End Using
+        Assert.Equal(5S, LOP)
+        Assert.Equal("Four", LID(4))
+        Assert.Equal(80.0F, RLC(4))
+        Assert.Equal(3S, DNSLN(4))
+        Assert.Equal("Five", LID(5))
+        Assert.Equal(4S, DNSLN(5))
+        ' The new line takes the program's defaults: the default length and a grate inlet (the
+        ' junction type last chosen).
+        Assert.Equal(DefaultLength * SIFeet, RLC(5))
+        Assert.Equal(2S, INLTYPE(5))
+        Assert.Equal(XCRD(4), XCRDD(5))
+    End Sub
+
+    <Fact>
+    Public Sub EmptyAndNonNumericFieldsAreHandledAsTheChecksDo()
+        EL = 2
+        Using Answers As New DialogAnswerer()
+            Dim D As Dialog = ShowDialogForm()
+            ' A length that reads as zero is refused and reset to the least length.
+            D.LineLength.Focus()
+            D.LineLength.Text = "abc"
+            D.KnownQ.Focus()
+            Wait()
+            Assert.Equal(String.Format(Texts.Dialog_Line_length_must_be_____0_, SIFeet), Answers.Messages.Last())
+            Assert.Equal("1", D.LineLength.Text)
+            ' An empty downstream invert is designed, and so are the slope and the upstream invert.
+            D.INVDN.Focus()
+            D.INVDN.Text = ""
+            D.KnownQ.Focus()
+            Assert.Equal(Texts.StormApp_Design, D.INVDN.Text)
+            Assert.Equal(Texts.StormApp_Design, D.INVUP.Text)
+            ' A runoff coefficient outside 0 to 1 is refused and the stored one shown again.
+            D.C.Focus()
+            D.C.Text = "1.5"
+            D.KnownQ.Focus()
+            Wait()
+            Assert.Equal(Texts.Dialog_Runoff_coefficient_must_be____0__and____1_, Answers.Messages.Last())
+            Assert.Equal("0.50", D.C.Text)
+            ' Line 2 can only drain into line 1 or the outfall.
+            D.DNLN.Focus()
+            D.DNLN.Text = "2"
+            D.KnownQ.Focus()
+            Wait()
+            Assert.Equal(String.Format(Texts.Dialog_Downstream_Line_Number_must_be_less_than_0_, Str(2)), Answers.Messages.Last())
+            Assert.Equal("1", D.DNLN.Text)
+            ' Text in a number field stores as zero, the way the grids read it.
+            D.KnownQ.Text = "none"
+            D.OKButton.PerformClick()
+            Wait()
+        End Using
+        Assert.Equal(1.0F, RLC(2))
+        Assert.Equal(0.0F, INVD(2))
+        Assert.Equal(0.0F, INVU(2))
+        Assert.Equal(0.0F, SLINV(2))
+        Assert.Equal(0.0F, DQ(2))
+        Assert.Equal(0.5F, RC(2))
+    End Sub
+
+    <Fact>
+    Public Sub StoringAppliesTheChecksOfTheGrids()
+        EL = 3
+        Using Answers As New DialogAnswerer()
+            Dim D As Dialog = ShowDialogForm()
+            D.LineID.Text = "Say ""3"""
+            D.Span.Text = "36"
+            D.AngleTXT.Text = "200"
+            D.JTYPEI.SelectedIndex = 7
+            D.THROATHTTXT.Text = "0"
+            D.CSlopeSx.Text = "0.03"
+            D.StrShape.SelectedIndex = 0
+            D.StrWidth.Text = "9"
+            D.OKButton.PerformClick()
+            Wait()
+            Assert.Equal(Texts.StormApp_Cannot_use_quotes_in_Line_ID_s_, Answers.Messages.Last())
+        End Using
+        Assert.Equal("Say 3", LID(3))
+        ' A circular pipe's span is its rise; an angle beyond 180 degrees is reset to 0.
+        Assert.Equal(PRISE(3), PSPAN(3))
+        Assert.Equal(0.0F, ANG(3))
+        ' A drop curb is in sag, takes the default throat height and Sw = Sx.
+        Assert.Equal(1S, INLSAG(3))
+        Assert.Equal(DThroatHt, INTH(3))
+        Assert.Equal(0.03F, INSW(3))
+        ' A circular structure is as wide as it is long.
+        Assert.Equal(StrLen(3), StrWid(3))
+    End Sub
+
+    <Fact>
+    Public Sub NavigationShowsEachLineAndCancelStoresNothing()
+        EL = 1
+        Using New DialogAnswerer()
+            Dim D As Dialog = ShowDialogForm()
+            Assert.Equal("Pipe 1", D.LineID.Text)
+            D.ENDBUT.PerformClick()
+            Assert.Equal("3", D.LineNo(1).Text)
+            Assert.Equal("Pipe 3", D.LineID.Text)
+            Assert.Equal("90.00", D.AngleTXT.Text)
+            Assert.Equal("Inlet 3", D.INLETIDTXT.Text)
+            D.BACK.PerformClick()
+            Assert.Equal("Pipe 2", D.LineID.Text)
+            Assert.Equal("102.50", D.INVUP.Text)
+            Assert.Equal("18", D.Rise.Text)
+            D.LineID.Text = "Changed"
+            D.CancelButton_Renamed.PerformClick()
+            D.Close()
+            Wait()
+        End Using
+        Assert.Equal("Pipe 2", LID(2))
+        Assert.Equal(mainmenu.MenuMode.NONE, currentMenuMode)
+    End Sub
+
+    <Fact>
+    Public Sub GlobalEditChangesOneFieldOverARangeOfLines()
+        EL = 1
+        Using New DialogAnswerer()
+            Dim D As Dialog = ShowDialogForm()
+            D.C.Focus()
+            D.EditLine()
+            D.C.Text = "0.75"
+            Assert.Equal("C", GlobalControl)
+            Dim G As GlobalEdit = Forms.GlobalEdit
+            G.Show()
+            G.FromLine.SelectedIndex = 1
+            G.ToLine.SelectedIndex = 2
+            G.OKButton.PerformClick()
+            Wait()
+        End Using
+        Assert.Equal(0.5F, RC(1))
+        Assert.Equal(0.75F, RC(2))
+        Assert.Equal(0.75F, RC(3))
+    End Sub
+
+    <Fact>
+    Public Sub FaaComputesTheInletTimeOfTheLine()
+        EL = 2
+        Using New DialogAnswerer(Function(f)
+                                     Dim F1 As FAA = DirectCast(f, FAA)
+                                     F1.FlowLength.Text = "100"
+                                     F1.Slope.Text = "8"
+                                     F1.RUNOFFC.Text = "0.5"
+                                     F1.COMPUTEBUT.PerformClick()
+                                     Return DialogResult.Cancel
+                                 End Function)
+            Dim D As Dialog = ShowDialogForm()
+            D.OptionTcFAA.Checked = True
+            D.TCBut.PerformClick()
+            Wait()
+            Assert.Equal("5.40", D.Inltime.Text)
+            D.OKButton.PerformClick()
+            Wait()
+        End Using
+        ' The published FAA formula: 1.8 (1.1 - C) L^(1/2) / S^(1/3) = 1.8 * 0.6 * 10 / 2.
+        Assert.Equal(5.4F, INTM(2), 4)
+        Assert.Equal(TcMethodType.StormApp_FAA, TcMethod(2))
+        Assert.Equal(100.0F, SHALLOWFL(2, 1))
+        Assert.Equal(8.0F, SHALLOWSLOPE(2, 1))
+        Assert.Equal(0.5F, RC(2))
+    End Sub
+
+    <Fact>
+    Public Sub FaaRefusesALengthSlopeOrCoefficientOutOfRange()
+        EL = 2
+        Using Answers As New DialogAnswerer()
+            Dim F1 As FAA = Forms.FAA
+            F1.Show()
+            For Each Entry In {({"0", "8", "0.5"}, Texts.FAAStorm_Flow_Length_must_be_GreaterThan_0),
+                               ({"100", "", "0.5"}, Texts.FAAStorm_Slope_must_be_GreaterThan_0),
+                               ({"100", "8", "1"}, Texts.FAAStorm_Invalid_Runoff_Coefficient)}
+                F1.FlowLength.Text = Entry.Item1(0)
+                F1.Slope.Text = Entry.Item1(1)
+                F1.RUNOFFC.Text = Entry.Item1(2)
+                F1.COMPUTEBUT.PerformClick()
+                Wait()
+                Assert.Equal(Entry.Item2, Answers.Messages.Last())
+            Next
+            F1.Close()
+        End Using
+        Assert.Equal(10.0F, INTM(2))
+        Assert.Equal(TcMethodType.StormApp_User, TcMethod(2))
+    End Sub
+
+    <Fact>
+    Public Sub Tr55SumsTheSheetShallowAndChannelTimesIntoTheLine()
+        EL = 2
+        Using New DialogAnswerer(Function(f)
+                                     Dim T As TR55 = DirectCast(f, TR55)
+                                     T.SHEETN(0).Text = "0.24"
+                                     T.SHEETL(0).Text = "100"
+                                     T.SHEETP2(0).Text = "3.6"
+                                     T.SHEETS(0).Text = "1"
+                                     T.SHALLOWL(0).Text = "500"
+                                     T.SHALLOWS(0).Text = "2"
+                                     T.SHALLOWV(0).SelectedIndex = 1
+                                     T.SHALLOWL(1).Text = "200"
+                                     T.SHALLOWS(1).Text = "1"
+                                     T.SHALLOWV(1).SelectedIndex = 0
+                                     T.CHANNELA(0).Text = "10"
+                                     T.CHANNELW(0).Text = "5"
+                                     T.CHANNELS(0).Text = "1"
+                                     T.CHANNELN(0).Text = "0.030"
+                                     T.CHANNELL(0).Text = "1000"
+                                     T.COMPUTEBUT.PerformClick()
+                                     Return DialogResult.Cancel
+                                 End Function)
+            Dim D As Dialog = ShowDialogForm()
+            D.OptionTcTR55.Checked = True
+            D.TCBut.PerformClick()
+            Wait()
+            D.OKButton.PerformClick()
+            Wait()
+        End Using
+        ' NRCS TR-55: sheet flow 0.007 (nL)^0.8 / (P2^0.5 s^0.4) hours; shallow concentrated flow
+        ' at 16.1345 s^0.5 (unpaved) or 20.3282 s^0.5 (paved) ft/s; channel flow at Manning's
+        ' 1.49 R^(2/3) s^(1/2) / n ft/s.
+        Dim Sheet As Double = 0.007 * (0.24 * 100) ^ 0.8 / (3.6 ^ 0.5 * 0.01 ^ 0.4) * 60
+        Dim Shallow As Double = 500 / (16.1345 * 0.02 ^ 0.5) / 60 + 200 / (20.3282 * 0.01 ^ 0.5) / 60
+        Dim Channel As Double = 1000 / (1.49 * 2 ^ (2 / 3) * 0.01 ^ 0.5 / 0.03) / 60
+        Assert.Equal(Sheet + Shallow + Channel, INTM(2), 2)
+        Assert.Equal(TcMethodType.StormApp_TR55, TcMethod(2))
+        Assert.Equal(ShallowVelType.UnPaved, SHALLOWVEL(2, 1))
+        Assert.Equal(ShallowVelType.Paved, SHALLOWVEL(2, 2))
+        Assert.Equal(5.0F, CHANNELWP(2, 1))
+    End Sub
+
+    <Fact>
+    Public Sub Tr55RefusesASheetFlowLongerThan300Feet()
+        EL = 2
+        Using Answers As New DialogAnswerer()
+            Dim T As TR55 = Forms.TR55
+            T.Show()
+            T.SHEETL(1).Text = "301"
+            T.SHEETS(1).Text = "1"
+            T.SHEETP2(1).Text = "3"
+            T.COMPUTEBUT.PerformClick()
+            Wait()
+            Assert.Equal(String.Format(Texts.TR55Storm_Flow_lengths_greater_than_0_1_are_not_applicable_to_sheet_flow_, 300, Texts.StormApp_ft), Answers.Messages.Last())
+            T.Close()
+        End Using
+        Assert.Equal(0.0F, SHEETFL(2, 2))
+        Assert.Equal(10.0F, INTM(2))
+    End Sub
+
+    <Fact>
+    Public Sub CompositeCIsTheAreaWeightedMeanOfTheSubAreas()
+        EL = 3
+        CompC1 = 0.5
+        CompC2 = 0.9
+        CompC3 = 0.3
+        Using New DialogAnswerer(Function(f)
+                                     Dim Comp As COMPC = DirectCast(f, COMPC)
+                                     Comp.Area1.Focus()
+                                     Comp.Area1.Text = "2"
+                                     Comp.Area2.Focus()
+                                     Comp.Area2.Text = "3"
+                                     Comp.Area3.Focus()
+                                     Comp.Area3.Text = "0"
+                                     Comp.Area1.Focus()
+                                     Assert.Equal("0.74", Comp.COMC.Text)
+                                     Comp.OKComp.PerformClick()
+                                     Return DialogResult.OK
+                                 End Function)
+            Dim D As Dialog = ShowDialogForm()
+            D.Runoff.PerformClick()
+            Wait()
+            Assert.Equal("5.00", D.DA.Text)
+            Assert.Equal("0.74", D.C.Text)
+            D.OKButton.PerformClick()
+            Wait()
+        End Using
+        ' (2 * 0.5 + 3 * 0.9) / (2 + 3) = 0.74
+        Assert.Equal(0.74F, RC(3), 4)
+        Assert.Equal(5.0F, A(3))
+        Assert.Equal(2.0F, DA1(3))
+        Assert.Equal(3.0F, DA2(3))
+    End Sub
+
+    <Fact>
+    Public Sub CompositeCOfNoAreaIsZeroAndIsRoundedToHundredths()
+        EL = 1
+        CompC1 = 0.35
+        CompC2 = 0.95
+        CompC3 = 0.2
+        Using New DialogAnswerer()
+            Dim Comp As COMPC = Forms.COMPC
+            Comp.Show()
+            Comp.CLEARBUT.PerformClick()
+            Assert.Equal("0.00", Comp.COMC.Text)
+            Assert.Equal("0.00", Comp.TotArea.Text)
+            Comp.Area1.Focus()
+            Comp.Area1.Text = "1"
+            Comp.Area2.Focus()
+            Comp.Area2.Text = "2"
+            Comp.Area3.Focus()
+            Comp.Area3.Text = "-4"
+            Comp.Area1.Focus()
+            ' A negative area counts as none: (0.35 + 1.9) / 3 = 0.75.
+            Assert.Equal("0", Comp.Area3.Text)
+            Assert.Equal("0.75", Comp.COMC.Text)
+            Comp.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ComputeCoordAndComputePolarConvertAngleAndLengthToTheUpperEnd()
+        EL = 3
+        Using New DialogAnswerer()
+            Dim D As Dialog = ShowDialogForm()
+            ' Line 3 starts at line 1's upper end (1100, 1000) and turns off line 1's bearing of 0.
+            D.AngleTXT.Text = "90"
+            D.LineLength.Text = "100"
+            D.ComputeCoord()
+            Assert.Equal("900.00", D.Northing.Text)
+            Assert.Equal("1100.00", D.Easting.Text)
+            D.Northing.Text = "960"
+            D.Easting.Text = "1130"
+            D.ComputePolar()
+            Assert.Equal("53.13", D.AngleTXT.Text)
+            Assert.Equal("50.00", D.LineLength.Text)
+            ' Both deltas negative: the third quadrant.
+            D.Northing.Text = "1040"
+            D.Easting.Text = "1070"
+            D.ComputePolar()
+            Assert.Equal("-126.87", D.AngleTXT.Text)
+            ' Along the x axis, backwards: the axis case.
+            D.Northing.Text = "1000"
+            D.Easting.Text = "1000"
+            D.ComputePolar()
+            Assert.Equal("180.00", D.AngleTXT.Text)
+            Assert.Equal("100.00", D.LineLength.Text)
+            ' The angle is measured from the downstream line's bearing and kept within +-180.
+            BEARING(1) = 170
+            D.Northing.Text = "1010"
+            D.Easting.Text = "1100"
+            D.ComputePolar()
+            Assert.Equal("100.00", D.AngleTXT.Text)
+            D.ComputeCoord()
+            Assert.Equal("1010.00", D.Northing.Text)
+            Assert.Equal("1100.00", D.Easting.Text)
+            D.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RenumberGivesTheLineAnotherNumber()
+        EL = 2
+        Using New DialogAnswerer(Function(f)
+                                     Dim R As Renumber = DirectCast(f, Renumber)
+                                     R.NewLine.Text = "3"
+                                     R.OKBUT.PerformClick()
+                                     Return DialogResult.OK
+                                 End Function)
+            Menu.MNULine.PerformClick()
+            Menu.MNURENUM.PerformClick()
+            Wait()
+        End Using
+        Assert.Equal("Pipe 3", LID(2))
+        Assert.Equal("Pipe 2", LID(3))
+        Assert.Equal(1S, DNSLN(3))
+        Assert.Equal(102.5F, INVU(3))
+    End Sub
+
+    <Fact>
+    Public Sub SetCoordinatesMovesTheOutfallAndTheLinesAboveIt()
+        EL = 3
+        Using Answers As New DialogAnswerer()
+            Dim S As SetCords = Forms.SetCords
+            S.Show()
+            Application.DoEvents()
+            Assert.Equal("1000", S.EASTTEXT.Text)
+            S.NORTHTEXT.Text = "5000"
+            S.EASTTEXT.Text = "2000"
+            S.OKButton.PerformClick()
+            Wait()
+            Assert.Equal(Texts.SetCords_Set_Outfall_Coordinate_successful__Click_the__Zoom_Drawing_Extents__button_to_reset_plan_scale_, Answers.Messages.Last())
+        End Using
+        Assert.Equal(2000.0F, XCRDD(1))
+        Assert.Equal(5000.0F, YCRDD(1))
+        Assert.Equal(2100.0F, XCRD(1), 2)
+        Assert.Equal(2100.0F, XCRDD(3), 2)
+        Assert.Equal(4900.0F, YCRD(3), 2)
+    End Sub
+End Class

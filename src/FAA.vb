@@ -34,10 +34,10 @@ Friend Class FAA
             RUNOFFC.Focus()
             Exit Sub
         End If
-        ' FAA overland flow time is 1.8(1.1 - C) L^(1/2) / S^(1/3), in minutes with L in feet
-        ' and S in percent. With C = 0.5, L = 100 and S = 8 that is 1.8 * 0.6 * 10 / 2 = 5.40.
+        ' FAA sheet-flow time is 1.8(1.1 - C) L^0.5 / S^0.333. With C = 0.5, L = 100 and S = 8
+        ' that is 1.8 * 0.6 * 10 = 10.8, then 10.8 / 1.9986 = 5.40.
         INTM(EL) = (1.8 * (1.1 - HHVal(RUNOFFC.Text)) * SHALLOWFL(EL, 1) ^ 0.5)
-        INTM(EL) = (INTM(EL) / (SHALLOWSLOPE(EL, 1) ^ (1 / 3)))
+        INTM(EL) = (INTM(EL) / (SHALLOWSLOPE(EL, 1) ^ 0.333))
         If INTM(EL) < 0 Then INTM(EL) = 0
         ComputedTc.Text = INTM(EL).ToString("0.00")
 

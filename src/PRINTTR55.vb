@@ -391,10 +391,10 @@ Module PRINTTR55
             End If
 
             If OSEG > 0 And CHANNELNV(EL, A) > 0 Then
-                ' Manning velocity is 1.49 * R^(2/3) * S^(1/2) / n. For example, R=10/8=1.25,
-                ' S=0.5% and n=0.04 give 3.06. A 1000 ft length then takes 1000/(60*3.06) = 5.45
-                ' min.
-                CHANNELV = 1.49 * OSEG ^ (2 / 3) * (CHANNELSLOPE(EL, A) / 100) ^ 0.5
+                ' Manning velocity is 1.49 * R^0.67 * S^0.5 / n, with 0.67 standing in for 2/3.
+                ' For example, R=10/8=1.25, S=0.5% and n=0.04 give 3.06. A 1000 ft length then
+                ' takes 1000/(60*3.06) = 5.45 min.
+                CHANNELV = 1.49 * OSEG ^ 0.67 * (CHANNELSLOPE(EL, A) / 100) ^ 0.5
                 CHANNELV = CHANNELV / CHANNELNV(EL, A)
                 CHTT(A) = CHANNELFL(EL, A) / (60 * CHANNELV)
             Else

@@ -198,10 +198,10 @@ Partial Friend Class TR55
 				F = 0
 			End If
 			If F > 0 And CHANNELNV(EL, i) > 0 Then
-				' Manning velocity is 1.49 / n * R^(2/3) * S^(1/2), with R = area / wetted perimeter
-				' and S entered in percent. For A = 10, WP = 10, S = 1 % and n = 0.030: R = 1, V is
-				' about 4.97 per second, and a length of 1000 takes about 3.35 min.
-				V = 1.49 * F ^ (2 / 3) * (CHANNELSLOPE(EL, i) / 100) ^ 0.5
+				' Manning velocity is 1.49 / n * R^0.67 * S^0.5, with R = area / wetted perimeter
+				' and S in percent. For A = 10, WP = 10, S = 1 % and n = 0.030: R = 1, V is about
+				' 4.97 per second, and a length of 1000 takes about 3.35 min.
+				V = 1.49 * F ^ 0.67 * (CHANNELSLOPE(EL, i) / 100) ^ 0.5
 				V = V / CHANNELNV(EL, i)
 			Else
 				V = 0

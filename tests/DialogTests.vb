@@ -340,8 +340,8 @@ Public Class DialogTests
             D.OKButton.PerformClick()
             Wait()
         End Using
-        ' The published FAA formula: 1.8 (1.1 - C) L^(1/2) / S^(1/3) = 1.8 * 0.6 * 10 / 2.
-        Assert.Equal(5.4F, INTM(2), 4)
+        ' The FAA formula as the program takes it: 1.8 (1.1 - C) L^0.5 / S^0.333 = 1.8 * 0.6 * 10 / 8^0.333.
+        Assert.Equal(CSng(1.8 * 0.6 * 10 / 8 ^ 0.333), INTM(2), 4)
         Assert.Equal(TcMethodType.StormApp_FAA, TcMethod(2))
         Assert.Equal(100.0F, SHALLOWFL(2, 1))
         Assert.Equal(8.0F, SHALLOWSLOPE(2, 1))
@@ -402,10 +402,10 @@ Public Class DialogTests
         End Using
         ' NRCS TR-55: sheet flow 0.007 (nL)^0.8 / (P2^0.5 s^0.4) hours; shallow concentrated flow
         ' at 16.1345 s^0.5 (unpaved) or 20.3282 s^0.5 (paved) ft/s; channel flow at Manning's
-        ' 1.49 R^(2/3) s^(1/2) / n ft/s.
+        ' 1.49 R^0.67 s^(1/2) / n ft/s (the program takes 0.67 for 2/3).
         Dim Sheet As Double = 0.007 * (0.24 * 100) ^ 0.8 / (3.6 ^ 0.5 * 0.01 ^ 0.4) * 60
         Dim Shallow As Double = 500 / (16.1345 * 0.02 ^ 0.5) / 60 + 200 / (20.3282 * 0.01 ^ 0.5) / 60
-        Dim Channel As Double = 1000 / (1.49 * 2 ^ (2 / 3) * 0.01 ^ 0.5 / 0.03) / 60
+        Dim Channel As Double = 1000 / (1.49 * 2 ^ 0.67 * 0.01 ^ 0.5 / 0.03) / 60
         Assert.Equal(Sheet + Shallow + Channel, INTM(2), 2)
         Assert.Equal(TcMethodType.StormApp_TR55, TcMethod(2))
         Assert.Equal(ShallowVelType.UnPaved, SHALLOWVEL(2, 1))

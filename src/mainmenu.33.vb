@@ -216,10 +216,11 @@ Partial Public Class mainmenu
         Input(1, AddKnownQs) : Input(1, UseInletCaptured)
         ' As the project readers do: the file keeps only whether the losses are automatic.
         Input(1, bFlag)
+        Dim Registered As Object = GetRegistryEnumSetting(GetType(eJunctionLossCalculationMethod))
         If bFlag Then
             kJunctionLossMethod = eJunctionLossCalculationMethod.kAuto
-        ElseIf GetRegistryEnumSetting(GetType(eJunctionLossCalculationMethod)) IsNot Nothing Then
-            kJunctionLossMethod = GetRegistryEnumSetting(GetType(eJunctionLossCalculationMethod))
+        ElseIf Registered IsNot Nothing Then
+            kJunctionLossMethod = Registered
         Else
             kJunctionLossMethod = eJunctionLossCalculationMethod.kManual
         End If

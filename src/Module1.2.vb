@@ -190,6 +190,9 @@ Partial Module Module1
                 If PSPAN(X) <= 0 Then PSPAN(X) = PRISE(X)
                 If Nb(X) < 1 Then Nb(X) = 1
                 If RLC(X) > 0 Then SLINV(X) = (INVU(X) - INVD(X)) / RLC(X)
+                ' The full-flow capacity by Manning's equation, none on a flat or adverse slope.
+                Dim FullArea As Single = FlowArea(X, PRISE(X))
+                QCAP(X) = IIf(SLINV(X) > 0, CSng(ManEq * FullArea * (FullArea / WettedPerimeter(X, PRISE(X))) ^ 0.667 * SLINV(X) ^ 0.5 / NVC(X)), 0)
 
                 CRITICAL()
                 NDepth(X) = NormalDepthOf(X)

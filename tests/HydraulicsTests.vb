@@ -135,6 +135,8 @@ Public Class HydraulicsTests
         Assert.Equal(10 / CircArea(2, y), VUP(1), 3)
         Assert.Equal(EDn + 200 * (SfDn + CircSf(10, 0.013, 2, y)) / 2, EGU(1), 3)
         Assert.Equal(HGUP(1) + 0.15 * HV(10, CircArea(2, y)), HGJ(1), 3)
+        ' Its full-flow capacity: Q = 1.486 / n A R^(2/3) S^(1/2).
+        Assert.Equal(1.486 / 0.013 * Math.PI * 0.5 ^ (2 / 3) * 0.002 ^ 0.5, QCAP(1), 1)
 
         ' SI: Sf = (Q n / (A R^(2/3)))^2, g 9.8 m/s2; a 600 mm line, 60 m, under 1 m of tailwater.
         OneLine(0.5, 31, 30.3F)

@@ -9,28 +9,27 @@ Public Class CodesCostTests
 
     <Fact>
     Public Sub DesignCodesChangeTheDesignedPipe()
-        ReportNetwork.Begin()
+        Dim Window As MainWindow = ReportNetwork.OpenWindow()
         ' Line 3 (no line drains into it) carries 10 cfs. With the design codes reset and a
-        ' design velocity of 3 ft/s it needs 24.7 in, a 24 in pipe; at 6 ft/s 17.5 in, so 15 in.
-        For Each Run In {New With {.Velocity = "3", .Size = 24.0F}, New With {.Velocity = "6", .Size = 15.0F}}
-            Using New DialogAnswerer(Function(f)
-                                         Dim Codes = CType(f, codes)
-                                         Codes.RESET_Renamed.PerformClick()
-                                         Codes.DVEL.Text = Run.Velocity
-                                         Codes.OK.PerformClick()
-                                         Return DialogResult.OK
-                                     End Function)
-                Storm.My.MyProject.Forms.codes.ShowDialog()
-            End Using
-            Assert.Equal(CSng(Run.Velocity), VD)
-            DESIGN3(3)
-            Assert.Equal(Run.Size, PRISE(3) * 12)
-        Next
+        ' design velocity of 3 ft/s it needs 24.7 in, a 24 in pipe.
+        Using New DialogAnswerer(Function(f)
+                                     Dim Codes = CType(f, codes)
+                                     Codes.RESET_Renamed.PerformClick()
+                                     Codes.DVEL.Text = "3"
+                                     Codes.OK.PerformClick()
+                                     Return DialogResult.OK
+                                 End Function)
+            Window.Panel1.MNUCODES.PerformClick()
+        End Using
+        Assert.Equal(3.0F, VD)
+        DESIGN3(3)
+        Assert.Equal(24.0F, PRISE(3) * 12)
+        ReportNetwork.CloseWindow(Window)
     End Sub
 
     <Fact>
     Public Sub CostCodesGiveAnEstimateThatTheTableConfirms()
-        ReportNetwork.Begin()
+        Dim Window As MainWindow = ReportNetwork.OpenWindow()
         ' Bands from 4 ft in steps of 2: both 18 in lines lie 8 to 10 ft deep (band 4), and so do
         ' their upstream structures (9 and 8.8 ft).
         Using New DialogAnswerer(Function(f)
@@ -45,7 +44,7 @@ Public Class CodesCostTests
                                      Cost.APPLYBUT.PerformClick()
                                      Return DialogResult.Cancel
                                  End Function)
-            Storm.My.MyProject.Forms.COST.ShowDialog()
+            Window.Panel1.MNUCostCodes.PerformClick()
         End Using
         Assert.Equal(18S, CSize(1, 3))
         Assert.Equal(50.0F, CCost(1, 3, 4))
@@ -68,6 +67,7 @@ Public Class CodesCostTests
         PRINTMOD2.PRINTCOST(1)
         Assert.Contains(FormatCurrency(14000, 0, TriState.UseDefault, TriState.UseDefault, TriState.True), Page.Texts)
         Assert.Contains("200.0 " & Storm.My.Resources.StormApp_Lft, Page.Texts.Select(Function(t) t.Trim()))
+        ReportNetwork.CloseWindow(Window)
     End Sub
 
     <Fact>

@@ -279,23 +279,20 @@ Public Class DialogTests
     <Fact>
     Public Sub NavigationShowsEachLineAndCancelStoresNothing()
         EL = 1
-        Using New DialogAnswerer()
-            Dim D As Dialog = ShowDialogForm()
-            Assert.Equal("Pipe 1", D.LineID.Text)
-            D.ENDBUT.PerformClick()
-            Assert.Equal("3", D.LineNo(1).Text)
-            Assert.Equal("Pipe 3", D.LineID.Text)
-            Assert.Equal("90.00", D.AngleTXT.Text)
-            Assert.Equal("Inlet 3", D.INLETIDTXT.Text)
-            D.BACK.PerformClick()
-            Assert.Equal("Pipe 2", D.LineID.Text)
-            Assert.Equal("102.50", D.INVUP.Text)
-            Assert.Equal("18", D.Rise.Text)
-            D.LineID.Text = "Changed"
-            D.CancelButton_Renamed.PerformClick()
-            D.Close()
-            Wait()
+        Dim Shown As New List(Of String)
+        Using New DialogAnswerer(Function(f) If(Not TypeOf f Is Dialog, DialogResult.OK, DialogAnswerer.Later(f, Sub()
+                                                                          Dim D As Dialog = CType(f, Dialog)
+                                                                          Shown.Add(D.LineID.Text)
+                                                                          D.ENDBUT.PerformClick()
+                                                                          Shown.AddRange({D.LineNo(1).Text, D.LineID.Text, D.AngleTXT.Text, D.INLETIDTXT.Text})
+                                                                          D.BACK.PerformClick()
+                                                                          Shown.AddRange({D.LineID.Text, D.INVUP.Text, D.Rise.Text})
+                                                                          D.LineID.Text = "Changed"
+                                                                          D.CancelButton_Renamed.PerformClick()
+                                                                      End Sub)))
+            Menu.DialgBut.PerformClick()
         End Using
+        Assert.Equal({"Pipe 1", "3", "Pipe 3", "90.00", "Inlet 3", "Pipe 2", "102.50", "18"}, Shown.ToArray())
         Assert.Equal("Pipe 2", LID(2))
         Assert.Equal(mainmenu.MenuMode.NONE, currentMenuMode)
     End Sub
@@ -303,19 +300,26 @@ Public Class DialogTests
     <Fact>
     Public Sub GlobalEditChangesOneFieldOverARangeOfLines()
         EL = 1
-        Using New DialogAnswerer()
-            Dim D As Dialog = ShowDialogForm()
-            D.C.Focus()
-            D.EditLine()
-            D.C.Text = "0.75"
-            Assert.Equal("C", GlobalControl)
-            Dim G As GlobalEdit = Forms.GlobalEdit
-            G.Show()
-            G.FromLine.SelectedIndex = 1
-            G.ToLine.SelectedIndex = 2
-            G.OKButton.PerformClick()
-            Wait()
+        Dim Field As String = Nothing
+        Using New DialogAnswerer(Function(f) If(Not TypeOf f Is Dialog And Not TypeOf f Is GlobalEdit, DialogResult.OK, DialogAnswerer.Later(f, Sub()
+                                                                          If TypeOf f Is GlobalEdit Then
+                                                                              Dim G As GlobalEdit = CType(f, GlobalEdit)
+                                                                              G.FromLine.SelectedIndex = 1
+                                                                              G.ToLine.SelectedIndex = 2
+                                                                              G.OKButton.PerformClick()
+                                                                              Return
+                                                                          End If
+                                                                          Dim D As Dialog = CType(f, Dialog)
+                                                                          D.C.Focus()
+                                                                          D.EditLine()
+                                                                          D.C.Text = "0.75"
+                                                                          Field = GlobalControl
+                                                                          D.GlobalBut.PerformClick()
+                                                                          D.CancelButton_Renamed.PerformClick()
+                                                                      End Sub)))
+            Menu.DialgBut.PerformClick()
         End Using
+        Assert.Equal("C", Field)
         Assert.Equal(0.5F, RC(1))
         Assert.Equal(0.75F, RC(2))
         Assert.Equal(0.75F, RC(3))
@@ -553,15 +557,19 @@ Public Class DialogTests
     <Fact>
     Public Sub SetCoordinatesMovesTheOutfallAndTheLinesAboveIt()
         EL = 3
-        Using Answers As New DialogAnswerer()
-            Dim S As SetCords = Forms.SetCords
-            S.Show()
-            Application.DoEvents()
-            Assert.Equal("1000", S.EASTTEXT.Text)
-            S.NORTHTEXT.Text = "5000"
-            S.EASTTEXT.Text = "2000"
-            S.OKButton.PerformClick()
-            Wait()
+        Dim East As String = Nothing
+        Using Answers As New DialogAnswerer(Function(f)
+                                                If Not TypeOf f Is SetCords Then Return DialogResult.OK
+                                                Return DialogAnswerer.Later(f, Sub()
+                                                                                   Dim S As SetCords = CType(f, SetCords)
+                                                                                   East = S.EASTTEXT.Text
+                                                                                   S.NORTHTEXT.Text = "5000"
+                                                                                   S.EASTTEXT.Text = "2000"
+                                                                                   S.OKButton.PerformClick()
+                                                                               End Sub)
+                                            End Function)
+            Menu.MNUSETCORDS.PerformClick()
+            Assert.Equal("1000", East)
             Assert.Equal(Texts.SetCords_Set_Outfall_Coordinate_successful__Click_the__Zoom_Drawing_Extents__button_to_reset_plan_scale_, Answers.Messages.Last())
         End Using
         Assert.Equal(2000.0F, XCRDD(1))

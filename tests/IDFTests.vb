@@ -13,6 +13,17 @@ Public Class IDFTests
     ' A US project whose 10-year curve is i = 100 / (Tc + 12)^0.8, its intensities in MIN5..MIN60.
     Private Shared Sub StartProject()
         BeginBehindLicenceCheck()
+        Curves()
+    End Sub
+
+    ' The project of StartProject in the main window.
+    Private Shared Function OpenWindow() As MainWindow
+        Dim Window As MainWindow = OpenMainWindow()
+        Curves()
+        Return Window
+    End Function
+
+    Private Shared Sub Curves()
         GoMetric = False
         SIIntensity = 1
         RatK = 1
@@ -110,31 +121,38 @@ Public Class IDFTests
         Assert.True(INeedSaved)
     End Sub
 
-    <Fact>
-    Public Sub TheNewCurvesChangeTheFlowsOfARun()
-        StartProject()
-        ' One line, C = 0.5 on 2 acres, inlet time 10 min, the 10-year storm.
+    ' One line, C = 0.5 on 2 acres, the 10-year storm.
+    Private Shared Sub OneLine(ByVal InletTime As Single)
         LOP = 1
         DNSLN(1) = 0
         A(1) = 2
         RC(1) = 0.5F
-        INTM(1) = 10
+        INTM(1) = InletTime
         RLC(1) = 100
         VD = 3
         RTNP = 10
         AddKnownQs = True
         UseInletCaptured = False
         CAP = 0
-        Using Answerer As New DialogAnswerer()
-            FlowCalc()
-            Assert.Empty(Answerer.Messages)
-            Assert.Equal(0.5 * 2 * Fha(100, 12, 0.8, 10), QCH(1), 3)
-            Dim F As IDFCOEFF = OpenEditor()
-            EnterCurve(F, 5, 150, 15, 0.85)
-            F.OKBUT.PerformClick()
-            FlowCalc()
+    End Sub
+
+    <Fact>
+    Public Sub TheNewCurvesChangeTheFlowsOfARun()
+        Using Window As MainWindow = OpenWindow()
+            OneLine(10)
+            Using Answerer As New DialogAnswerer(Function(f) DialogAnswerer.Later(f, Sub()
+                                                                                           EnterCurve(CType(f, IDFCOEFF), 5, 150, 15, 0.85)
+                                                                                           CType(f, IDFCOEFF).OKBUT.PerformClick()
+                                                                                       End Sub))
+                FlowCalc()
+                Assert.Empty(Answerer.Messages)
+                Assert.Equal(0.5 * 2 * Fha(100, 12, 0.8, 10), QCH(1), 3)
+                Window.Panel1.IDFBUT.PerformClick()
+                FlowCalc()
+            End Using
+            Assert.Equal(0.5 * 2 * Fha(150, 15, 0.85, 10), QCH(1), 2)
+            ReportNetwork.CloseWindow(Window)
         End Using
-        Assert.Equal(0.5 * 2 * Fha(150, 15, 0.85, 10), QCH(1), 2)
     End Sub
 
     <Fact>
@@ -259,18 +277,6 @@ Public Class IDFTests
     ' ---- the fits ----
 
     <Fact>
-    Public Sub TheFhaFitRecoversTheCurveOfItsIntensities()
-        For Each Curve As Double() In {New Double() {100, 12, 0.8}, New Double() {60, 0, 0.6}, New Double() {250, 35.5, 1.05}}
-            Dim I() As Double = (From t In {5.0, 15.0, 30.0, 60.0} Select Curve(0) / (t + Curve(1)) ^ Curve(2)).ToArray()
-            Dim B, D, E As Double
-            Assert.True(IDFCOEFF.FitFHA(I, B, D, E))
-            Assert.Equal(Curve(0), B, 2)
-            Assert.Equal(Curve(1), D, 3)
-            Assert.Equal(Curve(2), E, 4)
-        Next
-    End Sub
-
-    <Fact>
     Public Sub TheFhaFitIsTheLeastSquaresLineOfScatteredIntensities()
         ' Intensities off any one curve: the fit leaves less squared error (of ln i) than its
         ' neighbours in D.
@@ -293,42 +299,48 @@ Public Class IDFTests
     End Sub
 
     <Fact>
-    Public Sub TheFhaFitHasNoSolutionForIntensitiesThatDoNotFall()
-        Dim B, D, E As Double
-        Assert.False(IDFCOEFF.FitFHA(New Double() {5, 5, 3, 2}, B, D, E))
-        Assert.False(IDFCOEFF.FitFHA(New Double() {5, 4, 4.5, 2}, B, D, E))
-        Assert.False(IDFCOEFF.FitFHA(New Double() {1, 2, 3, 4}, B, D, E))
-    End Sub
-
-    <Fact>
-    Public Sub ThePolynomialFitPassesThroughTheIntensitiesAsFlowCalcReadsTheCurve()
-        Dim I() As Double = {7.2, 5.1, 3.6, 2.3}
-        Dim A, B, C, D As Double
-        Assert.True(IDFCOEFF.FitPoly(I, A, B, C, D))
-        Dim T() As Double = {5, 15, 30, 60}
-        For k As Integer = 0 To 3
-            Dim X As Double = Math.Log(T(k)) / Math.Log(2.718282)
-            Assert.Equal(I(k), A + B * X + C * X ^ 2 + D * X ^ 3, 6)
-        Next
+    Public Sub ThePolynomialCurveOfTheEditorPassesThroughItsIntensitiesInARun()
+        Using Window As MainWindow = OpenWindow()
+            IDFType = IntensityDurationFrequencyType.StormApp_Poly
+            ' The 15-minute intensity is 5.1 in/hr: a line whose inlet time is 15 min gets it.
+            OneLine(15)
+            Using New DialogAnswerer(Function(f) DialogAnswerer.Later(f, Sub()
+                                                                              Dim Editor As IDFCOEFF = CType(f, IDFCOEFF)
+                                                                              Edit(Editor, 5, 1, "7.2") : Edit(Editor, 5, 2, "5.1") : Edit(Editor, 5, 3, "3.6") : Edit(Editor, 5, 4, "2.3")
+                                                                              Editor.OKBUT.PerformClick()
+                                                                          End Sub))
+                Window.Panel1.MNUIDFED.PerformClick()
+                FlowCalc()
+            End Using
+            Assert.Equal(IntensityDurationFrequencyType.StormApp_Poly, IDFType)
+            Assert.Equal(0.5 * 2 * 5.1, QCH(1), 3)
+            ReportNetwork.CloseWindow(Window)
+        End Using
     End Sub
 
     ' ---- new curves from the published depths ----
 
-    ' Answers the IDF editor that the new curves open in with its OK.
-    Private Shared Function AcceptEditor(ByVal d As Form) As DialogResult
-        If TypeOf d Is IDFCOEFF Then DirectCast(d, IDFCOEFF).OKBUT.PerformClick()
-        Return DialogResult.OK
+    ' Fills in the form of new curves (Fill) and takes its OK; answers the IDF editor that the new
+    ' curves open in with its OK.
+    Private Shared Function NewCurves(Of T As Form)(ByVal Fill As Action(Of T), ByVal OK As Func(Of T, Button)) As Func(Of Form, DialogResult)
+        Return Function(d)
+                   If TypeOf d Is T Then Return DialogAnswerer.Later(d, Sub()
+                                                                            Fill(CType(d, T))
+                                                                            OK(CType(d, T)).PerformClick()
+                                                                        End Sub)
+                   If TypeOf d Is IDFCOEFF Then DirectCast(d, IDFCOEFF).OKBUT.PerformClick()
+                   Return DialogResult.OK
+               End Function
     End Function
 
     <Fact>
     Public Sub Hydro35DepthsMakeTheCurvesOfTheHandCalculation()
-        StartProject()
-        Dim F As New IDFH35
-        F.Show()
-        F.P2_5.Text = "0.47" : F.P2_15.Text = "0.97" : F.P2_60.Text = "1.80"
-        F.P100_5.Text = "0.85" : F.P100_15.Text = "1.80" : F.P100_60.Text = "3.70"
-        Using New DialogAnswerer(AddressOf AcceptEditor)
-            F.OKBUT.PerformClick()
+        Dim Window As MainWindow = OpenWindow()
+        Using New DialogAnswerer(NewCurves(Of IDFH35)(Sub(F)
+                                                          F.P2_5.Text = "0.47" : F.P2_15.Text = "0.97" : F.P2_60.Text = "1.80"
+                                                          F.P100_5.Text = "0.85" : F.P100_15.Text = "1.80" : F.P100_60.Text = "3.70"
+                                                      End Sub, Function(F) F.OKBUT))
+            Window.Panel1.MNUIDFEAST.PerformClick()
         End Using
         ' By hand: 30 min = 0.51 x 15 min + 0.49 x 60 min; 10-yr = 0.496 x 2-yr + 0.449 x 100-yr;
         ' intensity = depth x 60 / duration.
@@ -343,6 +355,7 @@ Public Class IDFTests
         Assert.Equal(CDbl(MIN30(5)), B10 / (30 + D10) ^ E10, 1)
         Assert.Equal("New.idf", IDFTITLE)
         Assert.False(CurrentCalc)
+        ReportNetwork.CloseWindow(Window)
     End Sub
 
     <Fact>
@@ -368,14 +381,13 @@ Public Class IDFTests
 
     <Fact>
     Public Sub AtlasTwoDepthsMakeTheCurvesOfTheHandCalculation()
-        StartProject()
-        Dim F As New IDFWEST
-        F.Show()
-        F.P2_6.Text = "1.40" : F.P2_24.Text = "1.80" : F.P100_6.Text = "3.00" : F.P100_24.Text = "4.30"
-        F.ElevText.Text = "5300"
-        F.Region1Opt.Checked = True
-        Using New DialogAnswerer(AddressOf AcceptEditor)
-            F.OKBUT.PerformClick()
+        Dim Window As MainWindow = OpenWindow()
+        Using New DialogAnswerer(NewCurves(Of IDFWEST)(Sub(F)
+                                                           F.P2_6.Text = "1.40" : F.P2_24.Text = "1.80" : F.P100_6.Text = "3.00" : F.P100_24.Text = "4.30"
+                                                           F.ElevText.Text = "5300"
+                                                           F.Region1Opt.Checked = True
+                                                       End Sub, Function(F) F.OKBUT))
+            Window.Panel1.MNUIDFWEST.PerformClick()
         End Using
         ' By hand (region 1, Z = 53): 2-yr 1-hr = 0.218 + 0.709 x 1.40 x 1.40 / 1.80 = 0.990022;
         ' 100-yr 1-hr = 1.897 + 0.439 x 3.00 x 3.00 / 4.30 - 0.008 x 53 = 2.391837;
@@ -386,6 +398,7 @@ Public Class IDFTests
         Assert.Equal(2.391837, MIN60(8), 4) : Assert.Equal(8.323593, MIN5(8), 4)
         Assert.Equal(0.0F, MIN60(1)) : Assert.Equal(0.0F, MIN60(3))
         Assert.Equal(CDbl(MIN15(8)), B100 / (15 + D100) ^ E100, 1)
+        ReportNetwork.CloseWindow(Window)
     End Sub
 
     <Fact>

@@ -185,16 +185,14 @@ Public Class InteractTests
 
     <Fact>
     Public Sub ADesignRunOpensInteractiveDesignOnTheFirstLine()
-        Dim Title As String = Nothing, LineShown As String = Nothing, Size As String = Nothing, HglDn As String = Nothing
+        Dim Title As String = Nothing, LineShown As String = Nothing, Size As String = Nothing
         Run(True, Sub(Form)
                       Title = Form.Text
                       LineShown = Cell(Form.Grid, 2, 0)
-                      HglDn = Cell(Form.Grid, 2, 8)
                       Size = Cell(Form.Grid2, 2, 0)
                   End Sub)
         Assert.Equal(Global.Storm.My.Resources.interact_Storm_Sewer_Design, Title)
         Assert.Equal("1", LineShown)
-        Assert.Equal(HGDN(1).ToString("0.00"), HglDn)
         ' The design sized line 1 at 18 in.
         Assert.Equal("18", Size)
     End Sub

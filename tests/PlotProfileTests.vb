@@ -151,23 +151,39 @@ Public Class PlotProfileTests
     <Fact>
     Public Sub TheLinePlotShowsTheLineWithItsGradeLinesAndTogglesTheEGL()
         Using Window As MainWindow = MakeNetwork()
-            Dim Plot As PLOTLINE = OpenPlotLine(2)
-            Assert.StartsWith(String.Format(Storm.My.Resources.StormApp_Line__0_, "2"), Plot.PlanPanel.Text)
-            Plot.Grid.Row = 3
-            Plot.Grid.Col = 0
-            Assert.Equal("2", Plot.Grid.Text)
-            Plot.Grid.Col = 7
-            Assert.Equal(102.8F.ToString(UnitFormat), Plot.Grid.Text)
-            Dim Before As Bitmap = Snapshot(Plot.Pic)
-            Assert.True(Count(Before, QBColor(12)) > 100)
-            Assert.True(Plot.EGLBox.Enabled)
-            Plot.EGLBox.Checked = True
-            Application.DoEvents()
-            Assert.False(Same(Before, Snapshot(Plot.Pic)))
-            Plot.EGLBox.Checked = False
-            Application.DoEvents()
-            Assert.True(Same(Before, Snapshot(Plot.Pic)))
-            Plot.Close()
+            Dim Shown As New List(Of String)
+            Dim Red As Integer, EglEnabled, EglChanges, EglGoes As Boolean
+            EL = 2
+            Using New DialogAnswerer(Function(f) DialogAnswerer.Later(f, Sub()
+                                                                              Dim Plot As PLOTLINE = CType(f, PLOTLINE)
+                                                                              ' Activated comes from the window manager, which the test display lacks.
+                                                                              Raise(Plot, "OnActivated", EventArgs.Empty)
+                                                                              Shown.Add(Plot.PlanPanel.Text)
+                                                                              Plot.Grid.Row = 3
+                                                                              Plot.Grid.Col = 0
+                                                                              Shown.Add(Plot.Grid.Text)
+                                                                              Plot.Grid.Col = 7
+                                                                              Shown.Add(Plot.Grid.Text)
+                                                                              Dim Before As Bitmap = Snapshot(Plot.Pic)
+                                                                              Red = Count(Before, QBColor(12))
+                                                                              EglEnabled = Plot.EGLBox.Enabled
+                                                                              Plot.EGLBox.Checked = True
+                                                                              Application.DoEvents()
+                                                                              EglChanges = Not Same(Before, Snapshot(Plot.Pic))
+                                                                              Plot.EGLBox.Checked = False
+                                                                              Application.DoEvents()
+                                                                              EglGoes = Same(Before, Snapshot(Plot.Pic))
+                                                                              Plot.EXITBUT.PerformClick()
+                                                                          End Sub))
+                Window.Panel1.PLOTBUT.PerformClick()
+            End Using
+            ' The form was shown modally from the one instance the program keeps; the next test
+            ' starts with a new one.
+            Storm.My.MyProject.Forms.PLOTLINE = Nothing
+            Assert.StartsWith(String.Format(Storm.My.Resources.StormApp_Line__0_, "2"), Shown(0))
+            Assert.Equal({"2", 102.8F.ToString(UnitFormat)}, Shown.Skip(1).ToArray())
+            Assert.True(Red > 100)
+            Assert.True(EglEnabled And EglChanges And EglGoes)
             Window.Close()
         End Using
     End Sub

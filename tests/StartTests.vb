@@ -60,6 +60,13 @@ Public Class StartTests
         Dim Folder As String = LocalRootFolder
         mainmenu.InitializeAtStartUp()
         LocalRootFolderStormSewers = Folder & "\StormSewers"
+        ' Each setting is changed before the second start, so that only the file's reading brings it back.
+        SoundEffects = True : PlanLineId = False : GridRowAlt = False : LineFormat = "0"
+        B10 = 0 : D10 = 0 : E10 = 0 : MIN15(5) = 0 : IDFTITLE = "" : MNPS = 0 : VD = 0 : OMIT33 = False
+        HGLOption = HGLOptionType.StormApp_Normal : kJunctionLossMethod = eJunctionLossCalculationMethod.kAuto
+        DCurbOpening = DCurbOpeningType.StormApp_Horiz : DGrateWidth = 0
+        CDescr(2) = "" : CCost(2, 4, 3) = 0 : CSize(2, 4) = 0
+        CustomTitle = "" : CustomColType(0) = CustomColumnTypes.eStormApp_HGL_Up : CustomColUnit(0) = UnitTypes.emainmenu__meterUnit_
         Using Window As New MainWindow
             Window.Show()
             Application.DoEvents()

@@ -49,11 +49,14 @@ End Module
 ''' <summary>
 ''' Answers the modal dialogs (message boxes and forms shown with ShowDialog) that the code opens
 ''' while a test runs, as a user would: Answer picks the button (by its DialogResult) or does the
-''' work on the form and closes it. Message texts are kept in Messages.
+''' work on the form and closes it. An Answer that returns None has begun its work on the form with
+''' BeginInvoke (so that a dialog which that work opens is answered in its turn), and the form is
+''' left to it. Message texts are kept in Messages.
 ''' </summary>
 Friend Class DialogAnswerer
     Implements IDisposable
     Private WithEvents Ticker As New Timer With {.Interval = 50}
+    Private ReadOnly Answering As New HashSet(Of Form)
     Public ReadOnly Messages As New List(Of String)
     Public Answer As Func(Of Form, DialogResult) = Function(f) DialogResult.OK
 
@@ -63,13 +66,16 @@ Friend Class DialogAnswerer
     End Sub
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
+        Answering.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible Then Continue For
+            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible OrElse Answering.Contains(f) Then Continue For
             Ticker.Stop()
             Dim TextField = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If TextField IsNot Nothing Then Messages.Add(CStr(TextField.GetValue(f)))
             Dim Result As DialogResult = Answer(f)
-            If Not f.IsDisposed AndAlso f.Visible Then
+            If Result = DialogResult.None Then
+                Answering.Add(f)
+            ElseIf Not f.IsDisposed AndAlso f.Visible Then
                 ' A message box's own buttons are not all marked with their results under Mono.
                 Dim Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Result)
                 If Button IsNot Nothing And TextField Is Nothing Then Button.PerformClick() Else f.DialogResult = Result
@@ -78,6 +84,12 @@ Friend Class DialogAnswerer
             Exit For
         Next
     End Sub
+
+    ''' <summary>An answer that does its Work on the form in the form's own loop.</summary>
+    Public Shared Function Later(ByVal f As Form, ByVal Work As Action) As DialogResult
+        f.BeginInvoke(Work)
+        Return DialogResult.None
+    End Function
 
     ''' <summary>
     ''' An answer that picks a file in a file dialog (typed into its name box and accepted) and

@@ -38,12 +38,16 @@ Public Class UnitsTests
     Public Sub TheOptionsAndUnitsMenusShowTheSettings()
         Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow()
             Dim Panel As mainmenu = Window.Panel1
-            SoundEffects = False : LineFormat = "0.0"
-            Panel.MNUOPTIONS.PerformClick()
-            Assert.False(Panel.MNUSOUND.Checked, "sound")
-            Assert.True(Panel.MNULine1Dec.Checked And Not Panel.MNULine0Dec.Checked, "decimals")
-            Panel.MNUUNITS.PerformClick()
-            Assert.True(Panel.MNUENGLISH.Checked And Not Panel.MNUMETRIC.Checked)
+            For Each Sound As Boolean In {False, True}
+                SoundEffects = Sound : LineFormat = If(Sound, "0", "0.0")
+                Panel.MNUOPTIONS.PerformClick()
+                Assert.Equal(Sound, Panel.MNUSOUND.Checked)
+                Assert.True(Panel.MNULine0Dec.Checked = Sound And Panel.MNULine1Dec.Checked = Not Sound, "decimals")
+                GoMetric = Sound
+                Panel.MNUUNITS.PerformClick()
+                Assert.True(Panel.MNUMETRIC.Checked = Sound And Panel.MNUENGLISH.Checked = Not Sound)
+            Next
+            GoMetric = False
             Window.Close()
         End Using
     End Sub

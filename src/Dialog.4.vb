@@ -295,7 +295,7 @@ Partial Friend Class Dialog
     ''' Cancel, the title bar's close box or Escape: nothing more is stored and the main window
     ''' leaves the dialog mode.
     ''' </summary>
-    Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
         currentMenuMode = mainmenu.MenuMode.NONE
     End Sub
 
@@ -388,7 +388,7 @@ Partial Friend Class Dialog
         EditLine()
     End Sub
 
-    Private Sub ListField_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BYPASS.Enter, Barrels.Enter, PType.Enter, StrShape.Enter
+    Private Sub ListField_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BYPASS.Enter, Barrels.Enter, PType.Enter, StrShape.Enter, StrShape.Click
         EditLine()
     End Sub
 
@@ -422,6 +422,11 @@ Partial Friend Class Dialog
             C.Text = RC(EL).ToString("0.00")
             C.Focus()
         End If
+    End Sub
+
+    Private Sub DA_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DA.Leave
+        ' A negative area counts as none, as in composite C.
+        If HHVal(DA.Text) < 0 Then DA.Text = (0).ToString(UnitFormat)
     End Sub
 
     Private Sub DNLN_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DNLN.Leave
@@ -487,6 +492,11 @@ Partial Friend Class Dialog
         ' A zero size or capacity is designed, as InletSet shows it.
         Dim Field As TextBox = CType(eventSender, TextBox)
         If HHVal(Field.Text) = 0 Then Field.Text = My.Resources.StormApp_Design
+    End Sub
+
+    Private Sub StrLength_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles StrLength.Leave
+        ' A structure length of zero or less is replaced by the default one.
+        If HHVal(StrLength.Text) <= 0 Then StrLength.Text = DStrLen.ToString(UnitFormat)
     End Sub
 
     Private Sub StrShape_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles StrShape.SelectedIndexChanged

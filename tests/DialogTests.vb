@@ -570,4 +570,37 @@ Public Class DialogTests
         Assert.Equal(2100.0F, XCRDD(3), 2)
         Assert.Equal(4900.0F, YCRD(3), 2)
     End Sub
+
+    <Fact>
+    Public Sub ANegativeAreaOrStructureLengthIsResetAndCancelLeavesTheDialog()
+        EL = 2
+        StrLen(2) = 5
+        Using New DialogAnswerer()
+            Dim D As Dialog = ShowDialogForm()
+            ' A click on the structure shape starts an edit, as on the other fields.
+            D.SSTab1.SelectedIndex = 1
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D.StrShape, {EventArgs.Empty})
+            Assert.False(D.AddBut.Enabled)
+            ' A structure length of zero or less takes the default (4 ft); a negative area is none.
+            D.StrLength.Focus()
+            D.StrLength.Text = "-3"
+            D.INLETIDTXT.Focus()
+            Assert.Equal("4.00", D.StrLength.Text)
+            D.SSTab1.SelectedIndex = 0
+            D.DA.Focus()
+            D.DA.Text = "-2"
+            D.KnownQ.Focus()
+            Assert.Equal("0.00", D.DA.Text)
+            D.OKButton.PerformClick()
+            Wait()
+            Assert.Equal(0.0F, A(2))
+            Assert.Equal(4.0F, StrLen(2))
+            ' Cancel itself leaves the dialog mode, before the dialog closes.
+            D = ShowDialogForm()
+            Assert.Equal(mainmenu.MenuMode.DIALOG, currentMenuMode)
+            D.CancelButton_Renamed.PerformClick()
+            Assert.Equal(mainmenu.MenuMode.NONE, currentMenuMode)
+            D.Close()
+        End Using
+    End Sub
 End Class

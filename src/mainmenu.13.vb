@@ -56,6 +56,13 @@ Partial Public Class mainmenu
         DialgBut_ClickEvent(DialgBut, New System.EventArgs())
     End Sub
 
+    ''' <summary>
+    ''' The first click of the double-click picked the line there (EL), whose dialog opens.
+    ''' </summary>
+    Private Sub PlanPic_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PlanPic.DoubleClick
+        If EL > 0 Then DialgBut_ClickEvent(DialgBut, New System.EventArgs())
+    End Sub
+
     Private Sub Image1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
         ' Integer division turns the MouseButtons flags into small codes, with Left giving 1 and
         ' Right giving 2. The same is done for the modifier keys, where Shift gives 1.

@@ -510,8 +510,9 @@ JumpOn:
 
     Private Sub DialgBut_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DialgBut.Click
         ' The dialog opens on the current line when nothing is being edited (NONE or VIEWING) and
-        ' on the line being added (ADDFIRST), and not during a text edit. Anything else beeps.
-        If currentMenuMode <> MenuMode.NONE And currentMenuMode <> MenuMode.ADDFIRST And currentMenuMode <> MenuMode.VIEWING Then
+        ' on the line being added (ADDFIRST), and not during a text edit nor with no lines, when
+        ' the Edit menu's Dialog is off too. Anything else beeps.
+        If LOP = 0 Or currentMenuMode <> MenuMode.NONE And currentMenuMode <> MenuMode.ADDFIRST And currentMenuMode <> MenuMode.VIEWING Then
             Beep()
             Exit Sub
         End If

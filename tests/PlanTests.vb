@@ -151,4 +151,26 @@ Public Class PlanTests
             Window.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ADoubleClickedLineOpensItsDialogAndAnEmptyProjectNone()
+        Dim Shown As New List(Of String)
+        Using Answerer As New DialogAnswerer(Function(f)
+                                                 If Not TypeOf f Is Dialog Then Return DialogResult.No
+                                                 Shown.Add(DirectCast(f, Dialog).LineNo(1).Text)
+                                                 Return DialogResult.Cancel
+                                             End Function), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Dim Panel As mainmenu = Window.Panel1
+            ' The double-click's first click picks line 2.
+            Drag(Panel, {New Single() {1140, 1000}})
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Panel.PlanPic, {EventArgs.Empty})
+            Application.DoEvents()
+            Assert.Equal({"2"}, Shown)
+            ' With no lines, as the Edit menu's Dialog, the button opens none.
+            Panel.MNUNEW.PerformClick()
+            Panel.DialgBut.PerformClick()
+            Assert.Equal({"2"}, Shown)
+            Window.Close()
+        End Using
+    End Sub
 End Class

@@ -52,6 +52,7 @@ Partial Public Class mainmenu
         If PlanIcons Then Exit Sub
 
         Dim tempA, tempX, tempY As Object
+        Dim Fore As Integer = PlanPic.ForeColor
 
         Select Case INLTYPE(ELine)
             Case 0, 1, 2, 3, 4, 7, 8
@@ -136,8 +137,9 @@ Partial Public Class mainmenu
                 PlanPic.Line(True, 0.0F, 0.0F, True, tempX, tempY, -1, False, False)
                 PlanPic.DrawWidth = LineWidth
         End Select
-        ' Reset to black so later drawing does not inherit EColor.
-        PlanPic.ForeColor = RGB(0, 0, 0)
+        ' Put back the caller's colour (DrawPlan's white on black) so later drawing does not
+        ' inherit EColor.
+        PlanPic.ForeColor = Fore
     End Sub
 
     Private Sub INIT()

@@ -152,6 +152,26 @@ Public Class PlanTests
         End Using
     End Sub
 
+    ''' <summary>The pixels of the plan's picture in the given colour.</summary>
+    Friend Shared Function Pixels(ByVal Panel As mainmenu, ByVal Colour As Drawing.Color) As Integer
+        Using Image As New Drawing.Bitmap(Panel.PlanPic.Image)
+            Return Enumerable.Range(0, Image.Width * Image.Height).Count(Function(i) Image.GetPixel(i Mod Image.Width, i \ Image.Width).ToArgb() = Colour.ToArgb())
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub OnBlackTheLineNumbersTheOutfallAndItsDotAreWhite()
+        Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Dim Panel As mainmenu = Window.Panel1
+            ' With no icons the structures are drawn first; the numbers, "Outfall" and its dot after them.
+            Panel.MNUBackBlk.PerformClick()
+            Dim WithNumbers As Integer = Pixels(Panel, Drawing.Color.White)
+            Panel.MNUPLANLINENUMBERS.PerformClick()
+            Assert.InRange(Pixels(Panel, Drawing.Color.White), 1, WithNumbers - 1)
+            Window.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ADoubleClickedLineOpensItsDialogAndAnEmptyProjectNone()
         Dim Shown As New List(Of String)

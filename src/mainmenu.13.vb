@@ -793,6 +793,9 @@ Jump:
         Else
             MNUDXFOptionsAuto.Checked = True
         End If
+        ' Off, the plan is drawn without its DXF or LandXML background.
+        DXFAutoOff = Not MNUDXFOptionsAuto.Checked
+        DrawPlan()
 
     End Sub
 

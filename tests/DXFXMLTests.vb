@@ -413,4 +413,26 @@ Public Class DXFXMLTests
             CloseUnsaved(Window)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AutomaticColorsOffHidesTheBackgroundAndOnShowsIt()
+        Using Window As MainWindow = OpenPlan()
+            Dim Panel As mainmenu = Window.Panel1
+            Dim FileName = WriteTemp("back.dxf", Dxf("0", "SECTION", "2", "ENTITIES",
+                "0", "LINE", "8", "0", "10", "0.0", "20", "0.0", "11", "200.0", "21", "100.0", "62", "1",
+                "0", "ENDSEC", "0", "EOF"))
+            Using Answerer As New DialogAnswerer(Function(f) ChooseFile(f, FileName))
+                Panel.MNUDXFBACK_Click(Panel.MNUDXFBACK, EventArgs.Empty)
+            End Using
+            Panel._REDRAWDXF_0.PerformClick()
+            ' The line is drawn in its colour, red (QBColor 12), while the option is on.
+            Dim Red As Drawing.Color = Drawing.ColorTranslator.FromOle(QBColor(12))
+            Assert.True(PlanTests.Pixels(Panel, Red) > 0)
+            Panel.MNUDXFOptionsAuto.PerformClick()
+            Assert.Equal(0, PlanTests.Pixels(Panel, Red))
+            Panel.MNUDXFOptionsAuto.PerformClick()
+            Assert.True(PlanTests.Pixels(Panel, Red) > 0)
+            CloseUnsaved(Window)
+        End Using
+    End Sub
 End Class

@@ -756,7 +756,12 @@ Partial Public Class mainmenu
     Private Sub PlaceToolBar()
         MNUTOOLL.Checked = Not ToolBarRight
         MNUTOOLR.Checked = ToolBarRight
-        ToolPanel.Dock = IIf(ToolBarRight, DockStyle.Right, DockStyle.Left)
+        ' The toolbar's column of the main table (86 wide) and the plan's change places.
+        Dim Tool As Integer = IIf(ToolBarRight, 1, 0)
+        MainTableLayoutPanel.ColumnStyles(Tool) = New ColumnStyle(SizeType.Absolute, 86)
+        MainTableLayoutPanel.ColumnStyles(1 - Tool) = New ColumnStyle(SizeType.Percent, 100)
+        MainTableLayoutPanel.SetColumn(ToolContainerLayoutPanel2, Tool)
+        MainTableLayoutPanel.SetColumn(Tab1, 1 - Tool)
     End Sub
 
     Private Sub RedrawPlanView()

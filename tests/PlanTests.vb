@@ -133,7 +133,8 @@ Public Class PlanTests
                 Assert.True(Before <> Picture(Panel), Item.Name)
             Next
             Panel.MNUTOOLR.PerformClick()
-            Assert.True(ToolBarRight And Panel.ToolPanel.Dock = DockStyle.Right)
+            Application.DoEvents()
+            Assert.True(ToolBarRight And Panel.ToolPanel.PointToScreen(Drawing.Point.Empty).X > Panel.PlanPic.PointToScreen(Drawing.Point.Empty).X + Panel.PlanPic.Width)
             Window.Close()
         End Using
     End Sub

@@ -21,7 +21,7 @@ Partial Public Class mainmenu
             My.Resources.StormApp_Deflection_Angle, My.Resources.StormApp_Junction_Type, My.Resources.StormApp_Known_Q & vbCrLf & unitTypeMap.lookUpDisplayString(UnitQ),
             My.Resources.StormApp_Drainage_Area & vbCrLf & unitTypeMap.lookUpDisplayString(UnitAcre), My.Resources.StormApp_Runoff_Coeff__C_,
             My.Resources.StormApp_Tc, My.Resources.StormApp_Inlet_Time, My.Resources.StormApp_Invert_Dn & vbCrLf & unitTypeMap.lookUpDisplayString(UnitFeet),
-            My.Resources.StormApp_Line_Slope & vbCrLf & unitTypeMap.lookUpDisplayString(UnitSlope), My.Resources.StormApp_Invert_Up & vbCrLf & unitTypeMap.lookUpDisplayString(UnitFeet),
+            My.Resources.StormApp_Line_Slope & vbCrLf & My.Resources.StormApp_PercentBracket, My.Resources.StormApp_Invert_Up & vbCrLf & unitTypeMap.lookUpDisplayString(UnitFeet),
             My.Resources.StormApp_Rise & vbCrLf & unitTypeMap.lookUpDisplayString(UnitIn), My.Resources.StormApp_Line_Type,
             My.Resources.StormApp_Span & vbCrLf & unitTypeMap.lookUpDisplayString(UnitIn), My.Resources.StormApp_Barrels, My.Resources.mainmenu_n_value,
             My.Resources.StormApp_J_Loss & vbCrLf & My.Resources.StormApp_Coeff, My.Resources.StormApp_Ground_Rim_Elev_Dn & vbCrLf & unitTypeMap.lookUpDisplayString(UnitFeet),

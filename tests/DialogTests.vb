@@ -134,6 +134,9 @@ Public Class DialogTests
         Menu.TDBGrid1.Bookmark = 3
         Assert.Equal("120.00", Menu.TDBGrid1.Columns(3).Text)
         Assert.Equal("103.70", Menu.TDBGrid1.Columns(13).Text)
+        ' The slope, 0.6 / 120 = 0.005, shows in percent under a percent heading.
+        Assert.Equal("0.50", Menu.TDBGrid1.Columns(12).Text)
+        Assert.EndsWith(Texts.StormApp_PercentBracket, CStr(Menu.TDBGrid1.GetType().GetMethod("CellText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Menu.TDBGrid1, {0, 12})))
         Menu.Tab1.SelectedIndex = 2
         Application.DoEvents()
         Menu.TDBGrid2.Bookmark = 3

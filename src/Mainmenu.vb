@@ -103,7 +103,7 @@ Partial Public Class mainmenu
     Private DEY As Single
     Private LOPBACKUP As Short
     Private DNLNBACKUP As Short
-    Private RLCBACKUP As Short
+    Private RLCBACKUP As Single
     Private ANGBACKUP As Single
     Private DNINLBACKUP As Short
     Private SwitchTabs As Boolean

@@ -194,4 +194,21 @@ Public Class PlanTests
             Window.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CancelOfAPlanEditPutsBackTheLengthAsItWas()
+        Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Dim Panel As mainmenu = Window.Panel1
+            Drag(Panel, {New Single() {1140, 1000}})
+            Panel.EDITBUT.PerformClick()
+            Panel.Length.Text = "50.4"
+            Panel.GOKBUT.PerformClick()
+            Drag(Panel, {New Single() {1140, 1000}})
+            Panel.EDITBUT.PerformClick()
+            Panel.Length.Text = "70"
+            Panel.CANCELBUT.PerformClick()
+            Assert.Equal(50.4F, RLC(2))
+            Window.Close()
+        End Using
+    End Sub
 End Class

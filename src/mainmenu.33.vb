@@ -21,7 +21,7 @@ Partial Public Class mainmenu
             My.Resources.StormApp_Deflection_Angle, My.Resources.StormApp_Junction_Type, My.Resources.StormApp_Known_Q & vbCrLf & unitTypeMap.lookUpDisplayString(UnitQ),
             My.Resources.StormApp_Drainage_Area & vbCrLf & unitTypeMap.lookUpDisplayString(UnitAcre), My.Resources.StormApp_Runoff_Coeff__C_,
             My.Resources.StormApp_Tc, My.Resources.StormApp_Inlet_Time, My.Resources.StormApp_Invert_Dn & vbCrLf & unitTypeMap.lookUpDisplayString(UnitFeet),
-            My.Resources.StormApp_Line_Slope & vbCrLf & unitTypeMap.lookUpDisplayString(UnitSlope), My.Resources.StormApp_Invert_Up & vbCrLf & unitTypeMap.lookUpDisplayString(UnitFeet),
+            My.Resources.StormApp_Line_Slope & vbCrLf & My.Resources.StormApp_PercentBracket, My.Resources.StormApp_Invert_Up & vbCrLf & unitTypeMap.lookUpDisplayString(UnitFeet),
             My.Resources.StormApp_Rise & vbCrLf & unitTypeMap.lookUpDisplayString(UnitIn), My.Resources.StormApp_Line_Type,
             My.Resources.StormApp_Span & vbCrLf & unitTypeMap.lookUpDisplayString(UnitIn), My.Resources.StormApp_Barrels, My.Resources.mainmenu_n_value,
             My.Resources.StormApp_J_Loss & vbCrLf & My.Resources.StormApp_Coeff, My.Resources.StormApp_Ground_Rim_Elev_Dn & vbCrLf & unitTypeMap.lookUpDisplayString(UnitFeet),
@@ -756,7 +756,12 @@ Partial Public Class mainmenu
     Private Sub PlaceToolBar()
         MNUTOOLL.Checked = Not ToolBarRight
         MNUTOOLR.Checked = ToolBarRight
-        ToolPanel.Dock = IIf(ToolBarRight, DockStyle.Right, DockStyle.Left)
+        ' The toolbar's column of the main table (86 wide) and the plan's change places.
+        Dim Tool As Integer = IIf(ToolBarRight, 1, 0)
+        MainTableLayoutPanel.ColumnStyles(Tool) = New ColumnStyle(SizeType.Absolute, 86)
+        MainTableLayoutPanel.ColumnStyles(1 - Tool) = New ColumnStyle(SizeType.Percent, 100)
+        MainTableLayoutPanel.SetColumn(ToolContainerLayoutPanel2, Tool)
+        MainTableLayoutPanel.SetColumn(Tab1, 1 - Tool)
     End Sub
 
     Private Sub RedrawPlanView()

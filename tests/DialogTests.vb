@@ -134,6 +134,9 @@ Public Class DialogTests
         Menu.TDBGrid1.Bookmark = 3
         Assert.Equal("120.00", Menu.TDBGrid1.Columns(3).Text)
         Assert.Equal("103.70", Menu.TDBGrid1.Columns(13).Text)
+        ' The slope, 0.6 / 120 = 0.005, shows in percent under a percent heading.
+        Assert.Equal("0.50", Menu.TDBGrid1.Columns(12).Text)
+        Assert.EndsWith(Texts.StormApp_PercentBracket, CStr(Menu.TDBGrid1.GetType().GetMethod("CellText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Menu.TDBGrid1, {0, 12})))
         Menu.Tab1.SelectedIndex = 2
         Application.DoEvents()
         Menu.TDBGrid2.Bookmark = 3
@@ -577,5 +580,38 @@ Public Class DialogTests
         Assert.Equal(2100.0F, XCRD(1), 2)
         Assert.Equal(2100.0F, XCRDD(3), 2)
         Assert.Equal(4900.0F, YCRD(3), 2)
+    End Sub
+
+    <Fact>
+    Public Sub ANegativeAreaOrStructureLengthIsResetAndCancelLeavesTheDialog()
+        EL = 2
+        StrLen(2) = 5
+        Using New DialogAnswerer()
+            Dim D As Dialog = ShowDialogForm()
+            ' A click on the structure shape starts an edit, as on the other fields.
+            D.SSTab1.SelectedIndex = 1
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D.StrShape, {EventArgs.Empty})
+            Assert.False(D.AddBut.Enabled)
+            ' A structure length of zero or less takes the default (4 ft); a negative area is none.
+            D.StrLength.Focus()
+            D.StrLength.Text = "-3"
+            D.INLETIDTXT.Focus()
+            Assert.Equal("4.00", D.StrLength.Text)
+            D.SSTab1.SelectedIndex = 0
+            D.DA.Focus()
+            D.DA.Text = "-2"
+            D.KnownQ.Focus()
+            Assert.Equal("0.00", D.DA.Text)
+            D.OKButton.PerformClick()
+            Wait()
+            Assert.Equal(0.0F, A(2))
+            Assert.Equal(4.0F, StrLen(2))
+            ' Cancel itself leaves the dialog mode, before the dialog closes.
+            D = ShowDialogForm()
+            Assert.Equal(mainmenu.MenuMode.DIALOG, currentMenuMode)
+            D.CancelButton_Renamed.PerformClick()
+            Assert.Equal(mainmenu.MenuMode.NONE, currentMenuMode)
+            D.Close()
+        End Using
     End Sub
 End Class

@@ -133,7 +133,8 @@ Public Class PlanTests
                 Assert.True(Before <> Picture(Panel), Item.Name)
             Next
             Panel.MNUTOOLR.PerformClick()
-            Assert.True(ToolBarRight And Panel.ToolPanel.Dock = DockStyle.Right)
+            Application.DoEvents()
+            Assert.True(ToolBarRight And Panel.ToolPanel.PointToScreen(Drawing.Point.Empty).X > Panel.PlanPic.PointToScreen(Drawing.Point.Empty).X + Panel.PlanPic.Width)
             Window.Close()
         End Using
     End Sub
@@ -148,6 +149,65 @@ Public Class PlanTests
             Assert.Equal({0S, 1S, 2S, 1S}, {DNSLN(1), DNSLN(2), DNSLN(3), DNSLN(4)})
             Assert.Equal(80.0F, RLC(2) + RLC(3), 3)
             Assert.Equal(1180.0F, XCRD(3), 3)
+            Window.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The pixels of the plan's picture in the given colour.</summary>
+    Friend Shared Function Pixels(ByVal Panel As mainmenu, ByVal Colour As Drawing.Color) As Integer
+        Using Image As New Drawing.Bitmap(Panel.PlanPic.Image)
+            Return Enumerable.Range(0, Image.Width * Image.Height).Count(Function(i) Image.GetPixel(i Mod Image.Width, i \ Image.Width).ToArgb() = Colour.ToArgb())
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub OnBlackTheLineNumbersTheOutfallAndItsDotAreWhite()
+        Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Dim Panel As mainmenu = Window.Panel1
+            ' With no icons the structures are drawn first; the numbers, "Outfall" and its dot after them.
+            Panel.MNUBackBlk.PerformClick()
+            Dim WithNumbers As Integer = Pixels(Panel, Drawing.Color.White)
+            Panel.MNUPLANLINENUMBERS.PerformClick()
+            Assert.InRange(Pixels(Panel, Drawing.Color.White), 1, WithNumbers - 1)
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ADoubleClickedLineOpensItsDialogAndAnEmptyProjectNone()
+        Dim Shown As New List(Of String)
+        Using Answerer As New DialogAnswerer(Function(f)
+                                                 If Not TypeOf f Is Dialog Then Return DialogResult.No
+                                                 Shown.Add(DirectCast(f, Dialog).LineNo(1).Text)
+                                                 Return DialogResult.Cancel
+                                             End Function), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Dim Panel As mainmenu = Window.Panel1
+            ' The double-click's first click picks line 2.
+            Drag(Panel, {New Single() {1140, 1000}})
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Panel.PlanPic, {EventArgs.Empty})
+            Application.DoEvents()
+            Assert.Equal({"2"}, Shown)
+            ' With no lines, as the Edit menu's Dialog, the button opens none.
+            Panel.MNUNEW.PerformClick()
+            Panel.DialgBut.PerformClick()
+            Assert.Equal({"2"}, Shown)
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancelOfAPlanEditPutsBackTheLengthAsItWas()
+        Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Dim Panel As mainmenu = Window.Panel1
+            Drag(Panel, {New Single() {1140, 1000}})
+            Panel.EDITBUT.PerformClick()
+            Panel.Length.Text = "50.4"
+            Panel.GOKBUT.PerformClick()
+            Drag(Panel, {New Single() {1140, 1000}})
+            Panel.EDITBUT.PerformClick()
+            Panel.Length.Text = "70"
+            Panel.CANCELBUT.PerformClick()
+            Assert.Equal(50.4F, RLC(2))
             Window.Close()
         End Using
     End Sub

@@ -325,6 +325,8 @@ Friend Class INITIAL
 	Private Sub OK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OK.Click
 		' FollowGrade is cleared first so it stays True only in FULL mode.
 		FollowGrade = False
+		' The run starts here: the results stay out of date until it finishes.
+		CurrentCalc = False
 		If ANAL.Checked = True Then CAP = 1
 		If EMS.Checked = True Then CAP = 2
 		If FULL.Checked = True Then

@@ -376,4 +376,25 @@ Public Class InteractTests
         Assert.True(HGUP(3) > INVU(3))
         Assert.True(CurrentCalc)
     End Sub
+
+    <Fact>
+    Public Sub ExitAfterAFinishedRunLeavesItsResultsOutOfDate()
+        Dim Finish As Boolean = True
+        Using Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            Network()
+            Panel.Tab1.SelectedIndex = 3
+            Using New InteractAnswerer(Sub(Form) If Finish Then Form.ENDBUT.PerformClick() Else Form.EXITBUT.PerformClick())
+                Panel.MNUANAL_Click(Panel.MNUANAL, EventArgs.Empty)
+                Assert.True(CurrentCalc)
+                Finish = False
+                Panel.MNUANAL_Click(Panel.MNUANAL, EventArgs.Empty)
+            End Using
+            Assert.False(CurrentCalc)
+            Assert.True(Panel.CalcBox.Visible)
+            Storm.My.MyProject.Forms.INTERACT = Nothing
+            INeedSaved = False
+            Window.Close()
+        End Using
+    End Sub
 End Class

@@ -172,6 +172,8 @@ Partial Module Module1
         End If
         If First < 1 Then First = 1
         If Last > LOP Then Last = LOP
+        ' The approximate method's K values follow the main inflows of this run's flows.
+        If kJunctionLossMethod = eJunctionLossCalculationMethod.kAuto Then JLCalc_Approximate()
 
         Try
             For X = First To Last

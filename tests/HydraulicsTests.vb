@@ -383,6 +383,8 @@ Public Class HydraulicsTests
         Public ReadOnly Messages As New List(Of String)
         Public ReadOnly Errors As New List(Of Exception)
         Public InitialSeen As Integer
+        ' What the user sets in INITIAL before OK.
+        Public OnInitial As Action(Of INITIAL)
 
         Public Sub New()
             Ticker.Start()
@@ -403,6 +405,7 @@ Public Class HydraulicsTests
                 InitialSeen += 1
                 Dim Dialog As INITIAL = DirectCast(Top, INITIAL)
                 Dialog.InteractCheck.CheckState = CheckState.Unchecked
+                If OnInitial IsNot Nothing Then OnInitial(Dialog)
                 Click = If(InitialSeen = 1, Dialog.OK, Dialog.CANCEL)
             Else
                 Click = Top.Controls.OfType(Of Button)().First()
@@ -623,6 +626,44 @@ Public Class HydraulicsTests
             Assert.False(CurrentCalc)
             Assert.Equal(1S, CAP)
             Assert.Equal(0.0F, HGUP(1))
+            Window.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Runs a compute command of the panel with its dialogs answered as a user would.</summary>
+    Private Shared Function RunFrom(ByVal Panel As mainmenu, ByVal Command As EventHandler, Optional ByVal OnInitial As Action(Of INITIAL) = Nothing) As List(Of String)
+        Using Answerer As New RunAnswerer With {.OnInitial = OnInitial}
+            Command(Panel, EventArgs.Empty)
+            Assert.True(Answerer.Errors.Count = 0, String.Join(vbLf, Answerer.Errors.Select(Function(x) x.ToString())))
+            Return Answerer.Messages
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub EachRunTakesTheJunctionLossesOfItsOwnFlowsAndAStoppedRunLeavesNoCurrentResults()
+        Using Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            TwoBranches(104)
+            Panel.Tab1.SelectedIndex = 3
+            ' At 8 cfs line 3 is junction 1's main inflow, turning through 60 deg: K = 0.85 (access
+            ' hole); back at 2.5 cfs it is line 2 again, through 30 deg: K = 0.55. All runs full.
+            For Each Run In {New With {.Q3 = 8.0F, .K = 0.85}, New With {.Q3 = 2.5F, .K = 0.55}}
+                DQ(3) = Run.Q3
+                Assert.Empty(RunFrom(Panel, AddressOf Panel.MNUANAL_Click))
+                Dim Q1 As Double = 0.5 + 5.5 + Run.Q3, A1 As Double = CircArea(2, 2)
+                Panel._REPBUT_4.PerformClick()
+                Assert.Equal(Run.K.ToString("0.00"), Cell(Panel, 1, 22))
+                Panel._REPBUT_0.PerformClick()
+                Near(104 + FullRise(Q1, 2, 200) + Run.K * HV(Q1, A1), Cell(Panel, 1, 12))
+            Next
+            Assert.True(CurrentCalc)
+            Assert.False(Panel.CalcBox.Visible)
+
+            ' Line 4 without flow: the run stops at its check and the results are out of date.
+            DQ(4) = 0
+            Assert.Equal({String.Format(Global.Storm.My.Resources.mainmenu_Line_0__has_no_flow__Cannot_continue_, Str(4))}, RunFrom(Panel, AddressOf Panel.MNUANAL_Click))
+            Assert.False(CurrentCalc)
+            Assert.True(Panel.CalcBox.Visible)
             Window.Close()
         End Using
     End Sub

@@ -182,7 +182,7 @@ Module MAINMOD
 	Public CurrentCalc As Boolean
 	Public ProjectName As String
 	Public PI As Single
-	Public RTNP As Object
+	Public RTNP As String
 	Public max_index As Short
 	Public UnitQ As UnitTypes
 	Public LineFormat As String

@@ -240,7 +240,7 @@ Module Module1
         ProF = 0
         ' Picks the IDF B coefficient for the selected period. A coefficient of zero or less stops
         ' the run.
-        If TypeOf RTNP Is Integer Then
+        If IsNumeric(RTNP) Then
             Dim h1 As Single = HHVal(CStr(RTNP))
             If h1 = 1 Then
                 ProF = B1

@@ -311,7 +311,7 @@ Partial Module PRINTMOD
                 If MAINMOD.HHVal(MAINMOD.RTNP) < 1 Then
                     Text = My.Resources.Resources.printmod_NOTES___Known_Qs_only
                 Else
-                    Text = String.Format(My.Resources.Resources.printmod_NOTES___Return_period____0__Yrs_, Format(MAINMOD.RTNP, "0"))
+                    Text = String.Format(My.Resources.Resources.printmod_NOTES___Return_period____0__Yrs_, Format(MAINMOD.HHVal(MAINMOD.RTNP), "0"))
                 End If
                 If Note1 Then Text = Text & My.Resources.Resources.printmod______Surcharged__HGL_above_crown__
                 If Note2 Then Text = Text & My.Resources.Resources.printmod_____i___Inlet_control_

@@ -37,7 +37,7 @@ Partial Class mainmenu
         End If
 
         If HHVal(RTNP) >= 1 Then
-            NoLines.Text = String.Format(My.Resources.mainmenu_Freq_____0__yrs, RTNP.ToString("0"))
+            NoLines.Text = String.Format(My.Resources.mainmenu_Freq_____0__yrs, HHVal(RTNP).ToString("0"))
         Else
             NoLines.Text = My.Resources.StormApp_Known_Qs_only
         End If

@@ -818,7 +818,11 @@ Jump:
 
         ProgressBar.Value = 10
 
-
+        ' The Tc-HGL balance: SYST counts its passes. The first takes its travel times from the
+        ' design velocity, each later one from the velocities of the grades before it.
+        SYST = 1
+Balance:
+        Dim PassTc() As Single = TC
         FlowCalc()
         ProgressBar.Value = 25
 
@@ -852,12 +856,11 @@ Jump:
             mainmenu_Activated()
             Exit Sub
         End If
+        ' Flows and grades again until no time of concentration moves (50 passes at most).
+        If SYST = 1 OrElse (SYST < 50 AndAlso TC.Zip(PassTc, Function(T, P) Math.Abs(T - P)).Max() > 0.001) Then SYST += 1 : GoTo Balance
 
         CostCalc()
         ProgressBar.Value = 100
-
-        ' SYST is set only after flows, CALC and costs have all finished without error.
-        SYST = 1
 
         ProgressBar.Value = 0
 

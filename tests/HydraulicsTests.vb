@@ -667,5 +667,43 @@ Public Class HydraulicsTests
             Window.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TcHglBalanceTakesTheTravelTimesOfTheComputedVelocities()
+        Using Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            ' Lines 3, 2 and 1 in a row, 18 in and 300 ft each, each draining 0.5 ac at C 0.5 with
+            ' a 10 min inlet time, all full under a 108 ft tailwater; i = 100 / (Tc + 10)^0.8.
+            LOP = 3
+            RTNP = 10 : B10 = 100 : D10 = 10 : E10 = 0.8F
+            For L As Short = 1 To 3
+                SetLine(L, L - 1S, 1.5F, 300, 99.4F + 0.6F * L, 100 + 0.6F * L, MANHOLE)
+                LID(L) = "L" & L : INLID(L) = "I" & L : A(L) = 0.5F : RC(L) = 0.5F : INTM(L) = 10
+                GED(L) = 106 : GE(L) = 107
+            Next
+            ReDim XCRD(LOP) : ReDim YCRD(LOP) : ReDim XCRDD(LOP) : ReDim YCRDD(LOP) : ReDim LXC(LOP) : ReDim LYC(LOP)
+            ComputeCoords(1)
+            HGDN(1) = 108
+            UseInteract = False
+            Panel.Tab1.SelectedIndex = 3
+            Assert.Empty(RunFrom(Panel, AddressOf Panel.MNUEMS_Click))
+
+            ' Balanced, each line's travel time is its length over the full-flow velocity of its
+            ' own flow, L A / (60 Q), and that flow follows from the Tc the times upstream give.
+            Dim Area As Double = CircArea(1.5, 1.5)
+            Dim I10 As Func(Of Double, Double) = Function(T) 100 / (T + 10) ^ 0.8
+            Dim Tc3 As Double = 10, Q3 As Double = 0.25 * I10(Tc3)
+            Dim Tc2 As Double = Tc3 + 300 * Area / (60 * Q3), Q2 As Double = 0.5 * I10(Tc2)
+            Dim Tc1 As Double = Tc2 + 300 * Area / (60 * Q2), Q1 As Double = 0.75 * I10(Tc1)
+            Panel._REPBUT_1.PerformClick()
+            For Each Line In {New With {.L = 1, .Tc = Tc1, .Q = Q1}, New With {.L = 2, .Tc = Tc2, .Q = Q2}, New With {.L = 3, .Tc = Tc3, .Q = Q3}}
+                Near(Line.Tc, Cell(Panel, Line.L, 9), 0.051)
+                Near(Line.Q, Cell(Panel, Line.L, 13))
+            Next
+            ' The status bar names the return period of the run.
+            Assert.Equal(String.Format(Global.Storm.My.Resources.mainmenu_Freq_____0__yrs, 10), Panel.NoLines.Text)
+            Window.Close()
+        End Using
+    End Sub
 #End Region
 End Class

@@ -176,9 +176,10 @@ Partial Module Module1
         If kJunctionLossMethod = eJunctionLossCalculationMethod.kAuto Then JLCalc_Approximate()
 
         Try
-            For X = First To Last
+            For X = Last To First Step -1
                 ' Analysis runs design what the line lacks: a zero size or invert is filled by
-                ' DESIGN3, keeping an outfall's given downstream invert.
+                ' DESIGN3, keeping an outfall's given downstream invert. As in a Complete Redesign
+                ' the last line goes first, so the lines draining into a line have their inverts.
                 If (CAP = 1 Or CAP = 2) And (PRISE(X) <= 0 Or INVU(X) = 0 Or INVD(X) = 0) Then
                     HeldInvert = 0
                     If DNSLN(X) = 0 Then HeldInvert = INVD(X)
@@ -188,6 +189,8 @@ Partial Module Module1
                         INVD(X) = HeldInvert
                     End If
                 End If
+            Next X
+            For X = First To Last
                 If LTYPE(X) = LineType.NONE Then LTYPE(X) = LineType.StormApp_Cir
                 If PSPAN(X) <= 0 Then PSPAN(X) = PRISE(X)
                 If Nb(X) < 1 Then Nb(X) = 1

@@ -705,5 +705,33 @@ Public Class HydraulicsTests
             Window.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AnAnalysisWithResetInvertsDesignsThemAsACompleteRedesignDoes()
+        Using Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            TwoBranches(104)
+            Panel.Tab1.SelectedIndex = 3
+            Assert.Empty(RunFrom(Panel, AddressOf Panel.MNUANAL_Click, Sub(D) D.CheckResetInv.CheckState = CheckState.Checked))
+            ' The sizes of the design run (18, 18, 12, 15 in). From the last line down: the upper
+            ' end 4 ft under the rim or, below a line draining in, crown to crown with it; the
+            ' slope for full flow at 3 ft/s, S = (3 n / (1.486 (D/4)^(2/3)))^2 (all above 0.2 %);
+            ' the whole line lowered where its lower end lacks 4 ft of cover. The outfall line is
+            ' then moved to keep its given invert, 100. (The design takes R^0.667 for R^(2/3),
+            ' which moves the shown hundredths by up to one.)
+            Dim Slope As Func(Of Double, Double) = Function(D) (3 * 0.013 / (1.486 * (D / 4) ^ (2 / 3))) ^ 2
+            Dim Dn4 As Double = Math.Min(108 - 4 - 1.25 - 100 * Slope(1.25), 107 - 4 - 1.25), Up4 As Double = Dn4 + 100 * Slope(1.25)
+            Dim Dn3 As Double = Math.Min(107 - 4 - 1 - 120 * Slope(1), 106 - 4 - 1), Up3 As Double = Dn3 + 120 * Slope(1)
+            Dim Top2 As Double = Math.Min(Dn4 + 1.25 - 1.5, 107 - 4 - 1.5)
+            Dim Dn2 As Double = Math.Min(Top2 - 150 * Slope(1.5), 106 - 4 - 1.5), Up2 As Double = Dn2 + 150 * Slope(1.5)
+            Dim Up1 As Double = 100 + 200 * Slope(1.5)
+            Panel._REPBUT_1.PerformClick()
+            For Each Line In {New With {.L = 1, .Dn = 100.0, .Up = Up1}, New With {.L = 2, .Dn = Dn2, .Up = Up2}, New With {.L = 3, .Dn = Dn3, .Up = Up3}, New With {.L = 4, .Dn = Dn4, .Up = Up4}}
+                Near(Line.Dn, Cell(Panel, Line.L, 18), 0.011)
+                Near(Line.Up, Cell(Panel, Line.L, 19), 0.011)
+            Next
+            Window.Close()
+        End Using
+    End Sub
 #End Region
 End Class

@@ -269,7 +269,7 @@ Partial Friend Class COST
     End Sub
     Private Sub INCRDEPTH_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles INCRDEPTH.Leave
 
-        INCRDEPTH.Text = Format(INCRDEPTH.Text, "0")
+        INCRDEPTH.Text = Format(HHVal(INCRDEPTH.Text), "0")
         ' Rebuilds the table so the band captions follow the new increment before Apply.
         TABLEGRID()
     End Sub
@@ -281,7 +281,7 @@ Partial Friend Class COST
     End Sub
     Private Sub INITDEPTH_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles INITDEPTH.Leave
 
-        INITDEPTH.Text = Format(INITDEPTH.Text, "0")
+        INITDEPTH.Text = Format(HHVal(INITDEPTH.Text), "0")
         ' Rebuilds the table so the band captions follow the new starting depth before Apply.
         TABLEGRID()
     End Sub

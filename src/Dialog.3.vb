@@ -226,7 +226,7 @@ Partial Friend Class Dialog
 	End Sub
 	
 	Private Sub INVDN_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles INVDN.Click
-		INVDN.Text = Format(INVDN.Text, UnitFormat)
+		INVDN.Text = Format(HHVal(INVDN.Text), UnitFormat)
 		' A zero downstream invert is filled from INVU of the line number in DNLN. If that is also
 		' zero the Design text is shown.
 		If HHVal(INVDN.Text) = 0 Then INVDN.Text = INVU(HHVal(DNLN.Text))
@@ -246,7 +246,7 @@ Partial Friend Class Dialog
 	End Sub
 	
 	Private Sub INVUP_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles INVUP.Click
-		INVUP.Text = Format(INVUP.Text, UnitFormat)
+		INVUP.Text = Format(HHVal(INVUP.Text), UnitFormat)
 		' With a slope given, the upstream invert is recomputed and any typed value is
 		' overwritten. Example: 100.00 + 250 × 1.0 / 100 = 102.50.
 		If HHVal(SINV.Text) <> 0 Then INVUP.Text = CStr((HHVal(INVDN.Text) + (HHVal(LineLength.Text) * HHVal(SINV.Text) / 100)).ToString(UnitFormat))

@@ -90,4 +90,29 @@ Public Class CodesCostTests
         Assert.Equal(Storm.My.Resources.cost_PVC, CDescr(3))
         Assert.Equal(5.0F, CDepth(2))
     End Sub
+
+    <Fact>
+    Public Sub DepthsTypedIntoTheCostCodesKeepTheirNumbersWhenLeft()
+        ReportNetwork.Begin()
+        Dim Shown As New List(Of String)
+        Using New DialogAnswerer(Function(f)
+                                     Dim Cost = CType(f, COST)
+                                     Cost.INITDEPTH.Focus()
+                                     Cost.INITDEPTH.Text = "4"
+                                     Cost.INCRDEPTH.Focus()
+                                     Cost.INCRDEPTH.Text = "2.4"
+                                     Cost.DESCR.Focus()
+                                     Shown.AddRange({Cost.INITDEPTH.Text, Cost.INCRDEPTH.Text})
+                                     Cost.APPLYBUT.PerformClick()
+                                     Return DialogResult.Cancel
+                                 End Function)
+            Storm.My.MyProject.Forms.COST.ShowDialog()
+        End Using
+        Assert.Equal({"4", "2"}, Shown)
+        ' Bands from 4 ft in steps of 2: both 18 in lines and their upstream structures (9 and
+        ' 8.8 ft deep) lie in the band 8 to 10 ft.
+        CostCalc()
+        Assert.Equal(200.0F, CClass(1, 3, 4))
+        Assert.Equal(2.0F, CClass(1, 0, 4))
+    End Sub
 End Class

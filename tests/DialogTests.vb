@@ -570,4 +570,23 @@ Public Class DialogTests
         Assert.Equal(2100.0F, XCRDD(3), 2)
         Assert.Equal(4900.0F, YCRD(3), 2)
     End Sub
+
+    <Fact>
+    Public Sub AClickOnAnInvertBoxKeepsTheElevationTypedInIt()
+        EL = 2
+        Using New DialogAnswerer()
+            Dim D As Dialog = ShowDialogForm()
+            D.INVDN.Text = "100.5"
+            D.INVDN.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D.INVDN, {EventArgs.Empty})
+            Assert.Equal("100.50", D.INVDN.Text)
+            ' Without a slope the upper invert is the one typed.
+            D.SINV.Text = Texts.StormApp_Design
+            D.INVUP.Text = "101"
+            D.INVUP.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D.INVUP, {EventArgs.Empty})
+            Assert.Equal("101.00", D.INVUP.Text)
+            D.CancelButton_Renamed.PerformClick()
+            D.Close()
+            Wait()
+        End Using
+    End Sub
 End Class

@@ -383,6 +383,8 @@ Public Class HydraulicsTests
         Public ReadOnly Messages As New List(Of String)
         Public ReadOnly Errors As New List(Of Exception)
         Public InitialSeen As Integer
+        ' What the user sets in INITIAL before OK.
+        Public OnInitial As Action(Of INITIAL)
 
         Public Sub New()
             Ticker.Start()
@@ -403,6 +405,7 @@ Public Class HydraulicsTests
                 InitialSeen += 1
                 Dim Dialog As INITIAL = DirectCast(Top, INITIAL)
                 Dialog.InteractCheck.CheckState = CheckState.Unchecked
+                If OnInitial IsNot Nothing Then OnInitial(Dialog)
                 Click = If(InitialSeen = 1, Dialog.OK, Dialog.CANCEL)
             Else
                 Click = Top.Controls.OfType(Of Button)().First()
@@ -623,6 +626,110 @@ Public Class HydraulicsTests
             Assert.False(CurrentCalc)
             Assert.Equal(1S, CAP)
             Assert.Equal(0.0F, HGUP(1))
+            Window.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Runs a compute command of the panel with its dialogs answered as a user would.</summary>
+    Private Shared Function RunFrom(ByVal Panel As mainmenu, ByVal Command As EventHandler, Optional ByVal OnInitial As Action(Of INITIAL) = Nothing) As List(Of String)
+        Using Answerer As New RunAnswerer With {.OnInitial = OnInitial}
+            Command(Panel, EventArgs.Empty)
+            Assert.True(Answerer.Errors.Count = 0, String.Join(vbLf, Answerer.Errors.Select(Function(x) x.ToString())))
+            Return Answerer.Messages
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub EachRunTakesTheJunctionLossesOfItsOwnFlowsAndAStoppedRunLeavesNoCurrentResults()
+        Using Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            TwoBranches(104)
+            Panel.Tab1.SelectedIndex = 3
+            ' At 8 cfs line 3 is junction 1's main inflow, turning through 60 deg: K = 0.85 (access
+            ' hole); back at 2.5 cfs it is line 2 again, through 30 deg: K = 0.55. All runs full.
+            For Each Run In {New With {.Q3 = 8.0F, .K = 0.85}, New With {.Q3 = 2.5F, .K = 0.55}}
+                DQ(3) = Run.Q3
+                Assert.Empty(RunFrom(Panel, AddressOf Panel.MNUANAL_Click))
+                Dim Q1 As Double = 0.5 + 5.5 + Run.Q3, A1 As Double = CircArea(2, 2)
+                Panel._REPBUT_4.PerformClick()
+                Assert.Equal(Run.K.ToString("0.00"), Cell(Panel, 1, 22))
+                Panel._REPBUT_0.PerformClick()
+                Near(104 + FullRise(Q1, 2, 200) + Run.K * HV(Q1, A1), Cell(Panel, 1, 12))
+            Next
+            Assert.True(CurrentCalc)
+            Assert.False(Panel.CalcBox.Visible)
+
+            ' Line 4 without flow: the run stops at its check and the results are out of date.
+            DQ(4) = 0
+            Assert.Equal({String.Format(Global.Storm.My.Resources.mainmenu_Line_0__has_no_flow__Cannot_continue_, Str(4))}, RunFrom(Panel, AddressOf Panel.MNUANAL_Click))
+            Assert.False(CurrentCalc)
+            Assert.True(Panel.CalcBox.Visible)
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TcHglBalanceTakesTheTravelTimesOfTheComputedVelocities()
+        Using Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            ' Lines 3, 2 and 1 in a row, 18 in and 300 ft each, each draining 0.5 ac at C 0.5 with
+            ' a 10 min inlet time, all full under a 108 ft tailwater; i = 100 / (Tc + 10)^0.8.
+            LOP = 3
+            RTNP = 10 : B10 = 100 : D10 = 10 : E10 = 0.8F
+            For L As Short = 1 To 3
+                SetLine(L, L - 1S, 1.5F, 300, 99.4F + 0.6F * L, 100 + 0.6F * L, MANHOLE)
+                LID(L) = "L" & L : INLID(L) = "I" & L : A(L) = 0.5F : RC(L) = 0.5F : INTM(L) = 10
+                GED(L) = 106 : GE(L) = 107
+            Next
+            ReDim XCRD(LOP) : ReDim YCRD(LOP) : ReDim XCRDD(LOP) : ReDim YCRDD(LOP) : ReDim LXC(LOP) : ReDim LYC(LOP)
+            ComputeCoords(1)
+            HGDN(1) = 108
+            UseInteract = False
+            Panel.Tab1.SelectedIndex = 3
+            Assert.Empty(RunFrom(Panel, AddressOf Panel.MNUEMS_Click))
+
+            ' Balanced, each line's travel time is its length over the full-flow velocity of its
+            ' own flow, L A / (60 Q), and that flow follows from the Tc the times upstream give.
+            Dim Area As Double = CircArea(1.5, 1.5)
+            Dim I10 As Func(Of Double, Double) = Function(T) 100 / (T + 10) ^ 0.8
+            Dim Tc3 As Double = 10, Q3 As Double = 0.25 * I10(Tc3)
+            Dim Tc2 As Double = Tc3 + 300 * Area / (60 * Q3), Q2 As Double = 0.5 * I10(Tc2)
+            Dim Tc1 As Double = Tc2 + 300 * Area / (60 * Q2), Q1 As Double = 0.75 * I10(Tc1)
+            Panel._REPBUT_1.PerformClick()
+            For Each Line In {New With {.L = 1, .Tc = Tc1, .Q = Q1}, New With {.L = 2, .Tc = Tc2, .Q = Q2}, New With {.L = 3, .Tc = Tc3, .Q = Q3}}
+                Near(Line.Tc, Cell(Panel, Line.L, 9), 0.051)
+                Near(Line.Q, Cell(Panel, Line.L, 13))
+            Next
+            ' The status bar names the return period of the run.
+            Assert.Equal(String.Format(Global.Storm.My.Resources.mainmenu_Freq_____0__yrs, 10), Panel.NoLines.Text)
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnAnalysisWithResetInvertsDesignsThemAsACompleteRedesignDoes()
+        Using Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            TwoBranches(104)
+            Panel.Tab1.SelectedIndex = 3
+            Assert.Empty(RunFrom(Panel, AddressOf Panel.MNUANAL_Click, Sub(D) D.CheckResetInv.CheckState = CheckState.Checked))
+            ' The sizes of the design run (18, 18, 12, 15 in). From the last line down: the upper
+            ' end 4 ft under the rim or, below a line draining in, crown to crown with it; the
+            ' slope for full flow at 3 ft/s, S = (3 n / (1.486 (D/4)^(2/3)))^2 (all above 0.2 %);
+            ' the whole line lowered where its lower end lacks 4 ft of cover. The outfall line is
+            ' then moved to keep its given invert, 100. (The design takes R^0.667 for R^(2/3),
+            ' which moves the shown hundredths by up to one.)
+            Dim Slope As Func(Of Double, Double) = Function(D) (3 * 0.013 / (1.486 * (D / 4) ^ (2 / 3))) ^ 2
+            Dim Dn4 As Double = Math.Min(108 - 4 - 1.25 - 100 * Slope(1.25), 107 - 4 - 1.25), Up4 As Double = Dn4 + 100 * Slope(1.25)
+            Dim Dn3 As Double = Math.Min(107 - 4 - 1 - 120 * Slope(1), 106 - 4 - 1), Up3 As Double = Dn3 + 120 * Slope(1)
+            Dim Top2 As Double = Math.Min(Dn4 + 1.25 - 1.5, 107 - 4 - 1.5)
+            Dim Dn2 As Double = Math.Min(Top2 - 150 * Slope(1.5), 106 - 4 - 1.5), Up2 As Double = Dn2 + 150 * Slope(1.5)
+            Dim Up1 As Double = 100 + 200 * Slope(1.5)
+            Panel._REPBUT_1.PerformClick()
+            For Each Line In {New With {.L = 1, .Dn = 100.0, .Up = Up1}, New With {.L = 2, .Dn = Dn2, .Up = Up2}, New With {.L = 3, .Dn = Dn3, .Up = Up3}, New With {.L = 4, .Dn = Dn4, .Up = Up4}}
+                Near(Line.Dn, Cell(Panel, Line.L, 18), 0.011)
+                Near(Line.Up, Cell(Panel, Line.L, 19), 0.011)
+            Next
             Window.Close()
         End Using
     End Sub

@@ -30,12 +30,17 @@ Public Class CodesCostTests
     <Fact>
     Public Sub CostCodesGiveAnEstimateThatTheTableConfirms()
         Dim Window As MainWindow = ReportNetwork.OpenWindow()
-        ' Bands from 4 ft in steps of 2: both 18 in lines lie 8 to 10 ft deep (band 4), and so do
-        ' their upstream structures (9 and 8.8 ft).
+        ' Bands from 4 ft in steps of 2 (2.4 typed is shown and kept as 2 when left): both 18 in
+        ' lines lie 8 to 10 ft deep (band 4), and so do their upstream structures (9 and 8.8 ft).
+        Dim Shown As New List(Of String)
         Using New DialogAnswerer(Function(f)
                                      Dim Cost = CType(f, COST)
+                                     Cost.INITDEPTH.Focus()
                                      Cost.INITDEPTH.Text = "4"
-                                     Cost.INCRDEPTH.Text = "2"
+                                     Cost.INCRDEPTH.Focus()
+                                     Cost.INCRDEPTH.Text = "2.4"
+                                     Cost.DESCR.Focus()
+                                     Shown.AddRange({Cost.INITDEPTH.Text, Cost.INCRDEPTH.Text})
                                      Cost.TDBGrid1.Bookmark = 0
                                      Cost.TDBGrid1.Columns(4).Text = "2000"
                                      Cost.TDBGrid1.Bookmark = 3
@@ -46,6 +51,7 @@ Public Class CodesCostTests
                                  End Function)
             Window.Panel1.MNUCostCodes.PerformClick()
         End Using
+        Assert.Equal({"4", "2"}, Shown)
         Assert.Equal(18S, CSize(1, 3))
         Assert.Equal(50.0F, CCost(1, 3, 4))
 
@@ -89,30 +95,5 @@ Public Class CodesCostTests
         Assert.Equal("Ductile iron", CDescr(2))
         Assert.Equal(Storm.My.Resources.cost_PVC, CDescr(3))
         Assert.Equal(5.0F, CDepth(2))
-    End Sub
-
-    <Fact>
-    Public Sub DepthsTypedIntoTheCostCodesKeepTheirNumbersWhenLeft()
-        ReportNetwork.Begin()
-        Dim Shown As New List(Of String)
-        Using New DialogAnswerer(Function(f)
-                                     Dim Cost = CType(f, COST)
-                                     Cost.INITDEPTH.Focus()
-                                     Cost.INITDEPTH.Text = "4"
-                                     Cost.INCRDEPTH.Focus()
-                                     Cost.INCRDEPTH.Text = "2.4"
-                                     Cost.DESCR.Focus()
-                                     Shown.AddRange({Cost.INITDEPTH.Text, Cost.INCRDEPTH.Text})
-                                     Cost.APPLYBUT.PerformClick()
-                                     Return DialogResult.Cancel
-                                 End Function)
-            Storm.My.MyProject.Forms.COST.ShowDialog()
-        End Using
-        Assert.Equal({"4", "2"}, Shown)
-        ' Bands from 4 ft in steps of 2: both 18 in lines and their upstream structures (9 and
-        ' 8.8 ft deep) lie in the band 8 to 10 ft.
-        CostCalc()
-        Assert.Equal(200.0F, CClass(1, 3, 4))
-        Assert.Equal(2.0F, CClass(1, 0, 4))
     End Sub
 End Class

@@ -300,6 +300,8 @@ Friend Class DXF
             ' give 50.
             RLC(J) = CSng((XCRD(J) - XCRDD(J)) ^ 2 + (YCRD(J) - YCRDD(J)) ^ 2)
             RLC(J) = CSng(RLC(J) ^ 0.5)
+            LXC(J) = XCRD(J) - (XCRD(J) - XCRDD(J)) * 0.5
+            LYC(J) = YCRD(J) - (YCRD(J) - YCRDD(J)) * 0.5
             If (ELEVATION.Checked = True) Then
                 INVD(J) = Z30(J)
                 INVU(J) = Z31(J)

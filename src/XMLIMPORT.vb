@@ -1497,6 +1497,10 @@ ErrorHandler2:
 				Next j
 			End If
 		Next K
+		For K = 1 To LOP
+			LXC(K) = XCRD(K) - (XCRD(K) - XCRDD(K)) * 0.5
+			LYC(K) = YCRD(K) - (YCRD(K) - YCRDD(K)) * 0.5
+		Next K
 
 		K = LOP
 		Exit Sub

@@ -66,6 +66,8 @@ Partial Public Class mainmenu
                 XCRD(i) = XCRD(i) / SIFeet
                 YCRDD(i) = YCRDD(i) / SIFeet
                 YCRD(i) = YCRD(i) / SIFeet
+                LXC(i) = LXC(i) / SIFeet
+                LYC(i) = LYC(i) / SIFeet
                 RLC(i) = RLC(i) / SIFeet 'ground elev-left
                 ' Example: 0.283 cms / 0.0283 = 10 cfs.
                 DQ(i) = DQ(i) / SIQ
@@ -108,6 +110,10 @@ Partial Public Class mainmenu
                 StrLen(i) = StrLen(i) / SIFeet
                 StrWid(i) = StrWid(i) / SIFeet
 
+            Next i
+            For i = 1 To max_index
+                UserLab(i).X = UserLab(i).X / SIFeet
+                UserLab(i).Y = UserLab(i).Y / SIFeet
             Next i
             ' Background drawing coordinates are rescaled only while this background is on.
             ' Otherwise they keep their old units.
@@ -278,6 +284,8 @@ Partial Public Class mainmenu
                 XCRD(i) = XCRD(i) * SIFeet
                 YCRDD(i) = YCRDD(i) * SIFeet
                 YCRD(i) = YCRD(i) * SIFeet
+                LXC(i) = LXC(i) * SIFeet
+                LYC(i) = LYC(i) * SIFeet
                 RLC(i) = RLC(i) * SIFeet 'ground elev-left
                 DQ(i) = DQ(i) * SIQ
                 A(i) = A(i) * SIAcre
@@ -311,6 +319,10 @@ Partial Public Class mainmenu
                 DEPINL(i) = DEPINL(i) * SIInch
                 StrLen(i) = StrLen(i) * SIFeet
                 StrWid(i) = StrWid(i) * SIFeet
+            Next i
+            For i = 1 To max_index
+                UserLab(i).X = UserLab(i).X * SIFeet
+                UserLab(i).Y = UserLab(i).Y * SIFeet
             Next i
             If DXFBackOn Then
                 DXFMaxX = DXFMaxX * SIFeet

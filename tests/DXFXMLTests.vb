@@ -138,6 +138,8 @@ Public Class DXFXMLTests
             Assert.Equal(-36.87, ANG(2), 2)
             Assert.Equal(90.0, ANG(3), 2)
             Assert.Equal({30.0, 100.0}, {XCRDD(3), YCRDD(3)})
+            ' The line numbers stand at the lines' midpoints.
+            Assert.Equal({15.0F, 20.0F, 30.0F, 70.0F, 60.0F, 100.0F}, {LXC(1), LYC(1), LXC(2), LYC(2), LXC(3), LYC(3)})
             Assert.Equal(Global.Storm.My.Resources.mainmenu_No__Lines___0_.Replace("{0}", Str(3)), Window.Panel1.NoLines.Text)
             CloseUnsaved(Window)
         End Using
@@ -160,6 +162,7 @@ Public Class DXFXMLTests
             Assert.Equal(2S, DNSLN(4))
             Assert.Equal({30.0, 100.0, 5.0, 100.0}, {XCRDD(4), YCRDD(4), XCRD(4), YCRD(4)})
             Assert.Equal(25.0F, RLC(4))
+            Assert.Equal({17.5F, 100.0F}, {LXC(4), LYC(4)})
             Assert.Equal(-90.0, ANG(4), 2)
             CloseUnsaved(Window)
         End Using
@@ -323,6 +326,7 @@ Public Class DXFXMLTests
             ' Centres are "northing easting".
             Assert.Equal({5000.0, 1000.0, 5030.0, 1040.0, 5090.0, 1040.0}, {XCRDD(1), YCRDD(1), XCRD(1), YCRD(1), XCRD(2), YCRD(2)})
             Assert.Equal({50.0F, 60.0F}, {RLC(1), RLC(2)})
+            Assert.Equal({5015.0F, 1020.0F, 5060.0F, 1040.0F}, {LXC(1), LYC(1), LXC(2), LYC(2)})
             Assert.Equal(53.13, ANG(2), 2)
             Assert.Equal({100.0F, 101.0F, 101.2F, 102.0F}, {INVD(1), INVU(1), INVD(2), INVU(2)})
             Assert.Equal({105.0F, 107.0F, 107.0F, 108.0F}, {GED(1), GE(1), GED(2), GE(2)})

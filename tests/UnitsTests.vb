@@ -23,6 +23,8 @@ Public Class UnitsTests
             Assert.Equal(1.5F * 0.0283F, DQ(3), 4)
             Assert.Equal(0.5F * 0.4047F, A(1), 4)
             Assert.Equal(0.45F, PRISE(1), 3)
+            ' Line 1's number at its midpoint (1050, 1000) and label 2 at (1150, 960), in metres.
+            Assert.Equal({320.04, 304.8, 350.52, 292.608}, {LXC(1), LYC(1), UserLab(2).X, UserLab(2).Y}.Select(Function(v) Math.Round(v, 3)))
             Assert.Equal(UnitTypes.emainmenu__meterUnit_, UnitFeet)
             Panel.MNUENGLISH.PerformClick()
             Assert.False(GoMetric)
@@ -30,6 +32,7 @@ Public Class UnitsTests
             Assert.Equal(100.0F, INVD(1), 2)
             Assert.Equal(1.5F, DQ(3), 3)
             Assert.Equal(1.5F, PRISE(1), 3)
+            Assert.Equal({1050.0, 1000.0, 1150.0, 960.0}, {LXC(1), LYC(1), UserLab(2).X, UserLab(2).Y}.Select(Function(v) Math.Round(v, 2)))
             Window.Close()
         End Using
     End Sub

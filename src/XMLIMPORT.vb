@@ -830,6 +830,7 @@ ErrorHandler2:
 																		SInletType(S) = "Manhole"
 																		StructShape(S) = StructureType.StormApp_Cir
 																		StructL(S) = CSng(EL6.attributes.getNamedItem("diameter").text)
+																		SJLC(S) = CSng(EL6.attributes.getNamedItem("lossCoeff").text)
 																		StructW(S) = StructL(S)
 																	Case "RectStruct"
 																		'set information for reference to input array
@@ -838,6 +839,7 @@ ErrorHandler2:
 																		StructShape(S) = StructureType.StormApp_Rect
 																		StructL(S) = CSng(EL6.attributes.getNamedItem("length").text)
 																		StructW(S) = CSng(EL6.attributes.getNamedItem("width").text)
+																		SJLC(S) = CSng(EL6.attributes.getNamedItem("lossCoeff").text)
 																	Case "InletStruct"
 																		'nada
 																	Case "Connection"

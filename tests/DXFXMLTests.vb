@@ -337,6 +337,8 @@ Public Class DXFXMLTests
             Assert.Equal({4.0F, 4.0F, 5.0F, 3.0F}, {StrLen(1), StrWid(1), StrLen(2), StrWid(2)})
             Assert.Equal({0S, 2S}, {INLTYPE(1), INLTYPE(2)})
             Assert.Equal(1S, INLSAG(2))
+            ' Each line takes its upstream structure's loss coefficient.
+            Assert.Equal({0.5F, 0.2F}, {JL(1), JL(2)})
 
             Said.Clear()
             Exported = IO.Path.Combine(LocalRootFolder, "out.xml")
@@ -345,13 +347,13 @@ Public Class DXFXMLTests
             CloseUnsaved(Window)
         End Using
 
-        Dim First = Enumerable.Range(1, 2).Select(Function(k) New Object() {LID(k), INLID(k), DNSLN(k), XCRDD(k), YCRDD(k), XCRD(k), YCRD(k), RLC(k), INVD(k), INVU(k), GE(k), GED(k), PRISE(k), NVC(k), StrType(k), StrLen(k), StrWid(k), INLTYPE(k), INLSAG(k)}).ToArray()
+        Dim First = Enumerable.Range(1, 2).Select(Function(k) New Object() {LID(k), INLID(k), DNSLN(k), XCRDD(k), YCRDD(k), XCRD(k), YCRD(k), RLC(k), INVD(k), INVU(k), GE(k), GED(k), PRISE(k), NVC(k), StrType(k), StrLen(k), StrWid(k), INLTYPE(k), INLSAG(k), JL(k)}).ToArray()
         Using Window As MainWindow = OpenPlan()
             Said.Clear()
             LandXmlDialog(Window.Panel1, Exported, "", Said)
             Assert.Equal(2S, LOP)
             For k = 1 To 2
-                Assert.Equal(First(k - 1), New Object() {LID(k), INLID(k), DNSLN(k), XCRDD(k), YCRDD(k), XCRD(k), YCRD(k), RLC(k), INVD(k), INVU(k), GE(k), GED(k), PRISE(k), NVC(k), StrType(k), StrLen(k), StrWid(k), INLTYPE(k), INLSAG(k)})
+                Assert.Equal(First(k - 1), New Object() {LID(k), INLID(k), DNSLN(k), XCRDD(k), YCRDD(k), XCRD(k), YCRD(k), RLC(k), INVD(k), INVU(k), GE(k), GED(k), PRISE(k), NVC(k), StrType(k), StrLen(k), StrWid(k), INLTYPE(k), INLSAG(k), JL(k)})
             Next
             CloseUnsaved(Window)
         End Using

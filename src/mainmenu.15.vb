@@ -589,7 +589,7 @@ Partial Public Class mainmenu
         End If
 
         If MNUPLANLINENUMBERS.Checked = True Then
-
+            Dim TextAngle(LOP), TextX(LOP), TextY(LOP) As Single
             For K = 1 To LOP
                 DELTAY = YCRD(K) - YCRDD(K)
                 DELTAX = XCRD(K) - XCRDD(K)
@@ -598,26 +598,26 @@ Partial Public Class mainmenu
                     Angle = 90
                 Else
                     ' Atan keeps the angle within -90 to 90, so line numbers always read left to
-                    ' right; 57.29578 is degrees per radian. BEARING keeps these slope angles
-                    ' after the export returns.
+                    ' right; 57.29578 is degrees per radian. These angles and the places below
+                    ' are the export's own: the lines' bearings and number points stay as they were.
                     Angle = System.Math.Atan(DELTAY / DELTAX)
                     Angle = Angle * 57.29578
                 End If
-                BEARING(K) = Angle
+                TextAngle(K) = Angle
             Next K
             ' set location of ID (rotated)
             For K = 1 To LOP
-                LXC(K) = XCRD(K) - (XCRD(K) - XCRDD(K)) * 0.5
+                TextX(K) = XCRD(K) - (XCRD(K) - XCRDD(K)) * 0.5
                 ' Steep lines move their number one text height sideways and shallow ones move it
                 ' up, so the text clears the pipe. Exactly 45 counts as shallow.
-                If BEARING(K) > 45 Then
-                    LXC(K) = LXC(K) - THT
-                ElseIf BEARING(K) < -45 Then
-                    LXC(K) = LXC(K) + THT
+                If TextAngle(K) > 45 Then
+                    TextX(K) = TextX(K) - THT
+                ElseIf TextAngle(K) < -45 Then
+                    TextX(K) = TextX(K) + THT
                 End If
-                LYC(K) = YCRD(K) - (YCRD(K) - YCRDD(K)) * 0.5
-                If BEARING(K) <= 45 Then
-                    LYC(K) = LYC(K) + THT
+                TextY(K) = YCRD(K) - (YCRD(K) - YCRDD(K)) * 0.5
+                If TextAngle(K) <= 45 Then
+                    TextY(K) = TextY(K) + THT
                 End If
             Next K
 
@@ -633,15 +633,15 @@ Partial Public Class mainmenu
                 PrintLine(1, "  8")
                 PrintLine(1, "STORM LINE NUMBERS")
                 PrintLine(1, " 10")
-                PrintLine(1, LXC(K))
+                PrintLine(1, TextX(K))
                 PrintLine(1, " 20")
-                PrintLine(1, LYC(K))
+                PrintLine(1, TextY(K))
                 PrintLine(1, " 40")
                 PrintLine(1, THT)
                 PrintLine(1, "  1")
                 PrintLine(1, IDA(K))
                 PrintLine(1, " 50")
-                PrintLine(1, BEARING(K))
+                PrintLine(1, TextAngle(K))
 
             Next K
 

@@ -227,6 +227,11 @@ Public Class DXFXMLTests
                 Panel.MNUEXPORT_Click(Panel.MNUEXPORT, EventArgs.Empty)
                 Assert.Equal({Global.Storm.My.Resources.mainmenu_Export_to__DXF_completed_}, Answerer.Messages.ToArray())
             End Using
+            ' The line numbers were exported; the bearings stay -53.13, -90 and 0, the numbers'
+            ' points at the midpoints.
+            Assert.True(Panel.MNUPLANLINENUMBERS.Checked)
+            Assert.Equal({-53.13, -90.0, 0.0}, {Math.Round(BEARING(1), 2), Math.Round(BEARING(2), 2), Math.Round(BEARING(3), 2)})
+            Assert.Equal({15.0F, 20.0F, 60.0F, 100.0F}, {LXC(1), LYC(1), LXC(3), LYC(3)})
             Dim Text As String = IO.File.ReadAllText(Plan)
             Assert.Contains(vbCrLf & "CIRCLE" & vbCrLf, Text)
 

@@ -40,7 +40,7 @@ Partial Friend Class PLANPROF
         ' one column's width.
         UnitRhY = HHVal(ProfExp.VSCALE.Text)
         '
-        StartY = CShort(StartY \ UnitRhY * UnitRhY)
+        StartY = CShort((StartY \ UnitRhY) * UnitRhY)
         '
         YmaxScalePF = CShort((HHVal(YScaleMax.Text) - StartY) \ UnitRhY)
         ' The row count is rounded up so the top elevation fits. StartY was first snapped to a

@@ -411,6 +411,11 @@ Public Class PlotProfileTests
                 Assert.Contains(Hgl, Function(e) Math.Abs(CSng(e("21")) - CSng(e("20")) - Rise) < 0.01)
             Next X
             Assert.Contains(Drawn, Function(e) e("0") = "TEXT" AndAlso e("1") = "Sta 0+00.00 - Ln: 1")
+            ' The plot starts at 97 (lowest invert 100, less a quarter of the 9.5 up to the highest
+            ' rim, rounded, less 1) and ends at 117 (four ticks of 5); the grid's rows of 5 run from
+            ' 95 to 120, their elevations written at the left (justified right, 72 = 2).
+            Dim Rows = Drawn.Where(Function(e) e("8") = "STORMGRID" AndAlso e.ContainsKey("72") AndAlso e("72") = "2")
+            Assert.Equal({"95.00", "100.00", "105.00", "110.00", "115.00", "120.00"}, Rows.Select(Function(e) e("1")).ToArray())
             Prof.Close()
             Window.Close()
         End Using

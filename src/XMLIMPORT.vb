@@ -830,6 +830,7 @@ ErrorHandler2:
 																		SInletType(S) = "Manhole"
 																		StructShape(S) = StructureType.StormApp_Cir
 																		StructL(S) = CSng(EL6.attributes.getNamedItem("diameter").text)
+																		SJLC(S) = CSng(EL6.attributes.getNamedItem("lossCoeff").text)
 																		StructW(S) = StructL(S)
 																	Case "RectStruct"
 																		'set information for reference to input array
@@ -838,6 +839,7 @@ ErrorHandler2:
 																		StructShape(S) = StructureType.StormApp_Rect
 																		StructL(S) = CSng(EL6.attributes.getNamedItem("length").text)
 																		StructW(S) = CSng(EL6.attributes.getNamedItem("width").text)
+																		SJLC(S) = CSng(EL6.attributes.getNamedItem("lossCoeff").text)
 																	Case "InletStruct"
 																		'nada
 																	Case "Connection"
@@ -1496,6 +1498,10 @@ ErrorHandler2:
 					End If
 				Next j
 			End If
+		Next K
+		For K = 1 To LOP
+			LXC(K) = XCRD(K) - (XCRD(K) - XCRDD(K)) * 0.5
+			LYC(K) = YCRD(K) - (YCRD(K) - YCRDD(K)) * 0.5
 		Next K
 
 		K = LOP

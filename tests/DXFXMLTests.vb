@@ -138,6 +138,8 @@ Public Class DXFXMLTests
             Assert.Equal(-36.87, ANG(2), 2)
             Assert.Equal(90.0, ANG(3), 2)
             Assert.Equal({30.0, 100.0}, {XCRDD(3), YCRDD(3)})
+            ' The line numbers stand at the lines' midpoints.
+            Assert.Equal({15.0F, 20.0F, 30.0F, 70.0F, 60.0F, 100.0F}, {LXC(1), LYC(1), LXC(2), LYC(2), LXC(3), LYC(3)})
             Assert.Equal(Global.Storm.My.Resources.mainmenu_No__Lines___0_.Replace("{0}", Str(3)), Window.Panel1.NoLines.Text)
             CloseUnsaved(Window)
         End Using
@@ -160,6 +162,7 @@ Public Class DXFXMLTests
             Assert.Equal(2S, DNSLN(4))
             Assert.Equal({30.0, 100.0, 5.0, 100.0}, {XCRDD(4), YCRDD(4), XCRD(4), YCRD(4)})
             Assert.Equal(25.0F, RLC(4))
+            Assert.Equal({17.5F, 100.0F}, {LXC(4), LYC(4)})
             Assert.Equal(-90.0, ANG(4), 2)
             CloseUnsaved(Window)
         End Using
@@ -224,6 +227,11 @@ Public Class DXFXMLTests
                 Panel.MNUEXPORT_Click(Panel.MNUEXPORT, EventArgs.Empty)
                 Assert.Equal({Global.Storm.My.Resources.mainmenu_Export_to__DXF_completed_}, Answerer.Messages.ToArray())
             End Using
+            ' The line numbers were exported; the bearings stay -53.13, -90 and 0, the numbers'
+            ' points at the midpoints.
+            Assert.True(Panel.MNUPLANLINENUMBERS.Checked)
+            Assert.Equal({-53.13, -90.0, 0.0}, {Math.Round(BEARING(1), 2), Math.Round(BEARING(2), 2), Math.Round(BEARING(3), 2)})
+            Assert.Equal({15.0F, 20.0F, 60.0F, 100.0F}, {LXC(1), LYC(1), LXC(3), LYC(3)})
             Dim Text As String = IO.File.ReadAllText(Plan)
             Assert.Contains(vbCrLf & "CIRCLE" & vbCrLf, Text)
 
@@ -323,6 +331,7 @@ Public Class DXFXMLTests
             ' Centres are "northing easting".
             Assert.Equal({5000.0, 1000.0, 5030.0, 1040.0, 5090.0, 1040.0}, {XCRDD(1), YCRDD(1), XCRD(1), YCRD(1), XCRD(2), YCRD(2)})
             Assert.Equal({50.0F, 60.0F}, {RLC(1), RLC(2)})
+            Assert.Equal({5015.0F, 1020.0F, 5060.0F, 1040.0F}, {LXC(1), LYC(1), LXC(2), LYC(2)})
             Assert.Equal(53.13, ANG(2), 2)
             Assert.Equal({100.0F, 101.0F, 101.2F, 102.0F}, {INVD(1), INVU(1), INVD(2), INVU(2)})
             Assert.Equal({105.0F, 107.0F, 107.0F, 108.0F}, {GED(1), GE(1), GED(2), GE(2)})
@@ -333,6 +342,8 @@ Public Class DXFXMLTests
             Assert.Equal({4.0F, 4.0F, 5.0F, 3.0F}, {StrLen(1), StrWid(1), StrLen(2), StrWid(2)})
             Assert.Equal({0S, 2S}, {INLTYPE(1), INLTYPE(2)})
             Assert.Equal(1S, INLSAG(2))
+            ' Each line takes its upstream structure's loss coefficient.
+            Assert.Equal({0.5F, 0.2F}, {JL(1), JL(2)})
 
             Said.Clear()
             Exported = IO.Path.Combine(LocalRootFolder, "out.xml")
@@ -341,13 +352,13 @@ Public Class DXFXMLTests
             CloseUnsaved(Window)
         End Using
 
-        Dim First = Enumerable.Range(1, 2).Select(Function(k) New Object() {LID(k), INLID(k), DNSLN(k), XCRDD(k), YCRDD(k), XCRD(k), YCRD(k), RLC(k), INVD(k), INVU(k), GE(k), GED(k), PRISE(k), NVC(k), StrType(k), StrLen(k), StrWid(k), INLTYPE(k), INLSAG(k)}).ToArray()
+        Dim First = Enumerable.Range(1, 2).Select(Function(k) New Object() {LID(k), INLID(k), DNSLN(k), XCRDD(k), YCRDD(k), XCRD(k), YCRD(k), RLC(k), INVD(k), INVU(k), GE(k), GED(k), PRISE(k), NVC(k), StrType(k), StrLen(k), StrWid(k), INLTYPE(k), INLSAG(k), JL(k)}).ToArray()
         Using Window As MainWindow = OpenPlan()
             Said.Clear()
             LandXmlDialog(Window.Panel1, Exported, "", Said)
             Assert.Equal(2S, LOP)
             For k = 1 To 2
-                Assert.Equal(First(k - 1), New Object() {LID(k), INLID(k), DNSLN(k), XCRDD(k), YCRDD(k), XCRD(k), YCRD(k), RLC(k), INVD(k), INVU(k), GE(k), GED(k), PRISE(k), NVC(k), StrType(k), StrLen(k), StrWid(k), INLTYPE(k), INLSAG(k)})
+                Assert.Equal(First(k - 1), New Object() {LID(k), INLID(k), DNSLN(k), XCRDD(k), YCRDD(k), XCRD(k), YCRD(k), RLC(k), INVD(k), INVU(k), GE(k), GED(k), PRISE(k), NVC(k), StrType(k), StrLen(k), StrWid(k), INLTYPE(k), INLSAG(k), JL(k)})
             Next
             CloseUnsaved(Window)
         End Using

@@ -57,6 +57,9 @@ Friend Class DialogAnswerer
     Implements IDisposable
     Private WithEvents Ticker As New Timer With {.Interval = 50}
     Private ReadOnly Answering As New HashSet(Of Form)
+    ' Mono's mark that a form's Load has ended: a form whose Load is still running (its DoEvents
+    ' lets the ticker in) is answered only after it.
+    Private Shared ReadOnly Loaded As Reflection.FieldInfo = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
     Public ReadOnly Messages As New List(Of String)
     Public Answer As Func(Of Form, DialogResult) = Function(f) DialogResult.OK
 
@@ -68,7 +71,7 @@ Friend Class DialogAnswerer
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         Answering.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible OrElse Answering.Contains(f) Then Continue For
+            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible OrElse Answering.Contains(f) OrElse (Loaded IsNot Nothing AndAlso Not CBool(Loaded.GetValue(f))) Then Continue For
             Ticker.Stop()
             Dim TextField = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If TextField IsNot Nothing Then Messages.Add(CStr(TextField.GetValue(f)))

@@ -151,10 +151,11 @@ Partial Module Module1
     ''' junction is lower, and raised by StartingHG to the junction's energy when the EGL may not
     ''' break (EGLDisc off). The upstream HGL balances the energy equation over the line with the
     ''' average of the friction slopes at its two ends (EGL up = EGL down + L (Sf dn + Sf up)/2).
-    ''' When no subcritical depth balances, flow is supercritical: critical depth is taken at the
-    ''' upstream end and SuperCrit looks for a jump. The junction at the upstream end then adds the
-    ''' minor loss JL * HVUP (none at or below critical depth or with a jump), or takes the inlet
-    ''' control headwater when that is higher (InletCheck).
+    ''' When no subcritical depth balances, a mild line (normal depth above critical) has reached
+    ''' normal depth at its upstream end; a steep one runs supercritical: critical depth is taken
+    ''' at the upstream end and SuperCrit looks for a jump. The junction at the upstream end then
+    ''' adds the minor loss JL * HVUP (none at or below critical depth or with a jump), or takes the
+    ''' inlet control headwater when that is higher (InletCheck).
     ''' </summary>
     Public Sub CALC()
         Dim First, Last As Short
@@ -270,7 +271,9 @@ Partial Module Module1
                         Depth = CD(X)
                         Target = EGD(X) + RLC(X) * (SEDN(X) + FrictionSlope(X, Depth)) / 2
                         If INVU(X) + Depth + VelocityHead(X, Depth) >= Target Then
-                            Balanced = False
+                            ' On a mild slope the profile has reached normal depth within the
+                            ' line; on a steep one the flow is supercritical.
+                            If NDepth(X) > CD(X) Then HGUP(X) = INVU(X) + NDepth(X) Else Balanced = False
                         Else
                             Lo = CD(X)
                             Hi = PRISE(X)

@@ -177,6 +177,19 @@ Partial Public Class mainmenu
         H35 = 0
         NOAA = 0
         IDFType = IntensityDurationFrequencyType.StormApp_FHA
+        ClearNetwork()
+        ReDim Centroid(100)
+        ReDim EachInletCheck(3)
+        LoadCentroid()
+        LineColor = 0
+        InitializeTypeStringMap()
+    End Sub
+
+    ''' <summary>
+    ''' Empties the network as a new project has it: every per-line array, the starting HGLs and
+    ''' the background drawing.
+    ''' </summary>
+    Public Shared Sub ClearNetwork()
         gNetworkNames.Clear()
         ReDim DNSLN(Max)
         ReDim ANG(Max)
@@ -311,11 +324,6 @@ Partial Public Class mainmenu
         ReDim JmpLoc(Max)
         ReDim JmpLen(Max)
         ReDim Jump(Max)
-        ReDim Centroid(100)
-        ReDim EachInletCheck(3)
-        LoadCentroid()
-        LineColor = 0
-        InitializeTypeStringMap()
     End Sub
 
 #End Region

@@ -465,7 +465,7 @@ Partial Public Class mainmenu
             RemoveHandler FileSystemWatcher1.Changed, AddressOf OnSTMFileChanged
         End If
         ClearBackground()
-        gNetworkNames.Clear()
+        ClearNetwork()
         FILN = String.Empty
         Title = My.Resources.StormApp_New_stm
         ProjectName = String.Empty

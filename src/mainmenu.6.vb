@@ -74,10 +74,10 @@ Partial Public Class mainmenu
             Case 0 To 200 * SIFeet
                 PlanPic.FontSize = 12
                 LineWidth = 2
-            Case 200 To 300 * SIFeet
+            Case 200 * SIFeet To 300 * SIFeet
                 PlanPic.FontSize = 10
                 LineWidth = 2
-            Case 300 To 500 * SIFeet
+            Case 300 * SIFeet To 500 * SIFeet
                 PlanPic.FontSize = 10
                 LineWidth = 1
             Case 500 * SIFeet To 750 * SIFeet

@@ -13,35 +13,35 @@ Public Class HydraulicsTests
 
 #Region "Hand calculation"
     ' Circular section of diameter D at depth y (US customary).
-    Private Shared Function Theta(ByVal D As Double, ByVal y As Double) As Double
+    Friend Shared Function Theta(ByVal D As Double, ByVal y As Double) As Double
         If y >= D Then Return 2 * Math.PI
         Return 2 * Math.Acos(1 - 2 * y / D)
     End Function
 
-    Private Shared Function CircArea(ByVal D As Double, ByVal y As Double) As Double
+    Friend Shared Function CircArea(ByVal D As Double, ByVal y As Double) As Double
         Dim t As Double = Theta(D, y)
         Return D * D / 8 * (t - Math.Sin(t))
     End Function
 
-    Private Shared Function CircRadius(ByVal D As Double, ByVal y As Double) As Double
+    Friend Shared Function CircRadius(ByVal D As Double, ByVal y As Double) As Double
         Return CircArea(D, y) / (D * Theta(D, y) / 2)
     End Function
 
     ''' <summary>Manning's friction slope, Sf = (Q n / (1.486 A R^(2/3)))^2.</summary>
-    Private Shared Function Sf(ByVal Q As Double, ByVal n As Double, ByVal Area As Double, ByVal R As Double) As Double
+    Friend Shared Function Sf(ByVal Q As Double, ByVal n As Double, ByVal Area As Double, ByVal R As Double) As Double
         Return (Q * n / (1.486 * Area * R ^ (2 / 3))) ^ 2
     End Function
 
-    Private Shared Function CircSf(ByVal Q As Double, ByVal n As Double, ByVal D As Double, ByVal y As Double) As Double
+    Friend Shared Function CircSf(ByVal Q As Double, ByVal n As Double, ByVal D As Double, ByVal y As Double) As Double
         Return Sf(Q, n, CircArea(D, y), CircRadius(D, y))
     End Function
 
-    Private Shared Function HV(ByVal Q As Double, ByVal Area As Double) As Double
+    Friend Shared Function HV(ByVal Q As Double, ByVal Area As Double) As Double
         Return (Q / Area) ^ 2 / (2 * Grav)
     End Function
 
     ''' <summary>Critical depth of a circular pipe: Q^2/g = A^3/T.</summary>
-    Private Shared Function CircCritical(ByVal Q As Double, ByVal D As Double) As Double
+    Friend Shared Function CircCritical(ByVal Q As Double, ByVal D As Double) As Double
         Dim Lo As Double = 0.000001, Hi As Double = D * 0.999999
         For k = 1 To 200
             Dim y As Double = (Lo + Hi) / 2
@@ -52,7 +52,7 @@ Public Class HydraulicsTests
     End Function
 
     ''' <summary>Root of an increasing function by bisection.</summary>
-    Private Shared Function Solve(ByVal F As Func(Of Double, Double), ByVal Lo As Double, ByVal Hi As Double) As Double
+    Friend Shared Function Solve(ByVal F As Func(Of Double, Double), ByVal Lo As Double, ByVal Hi As Double) As Double
         For k = 1 To 200
             Dim m As Double = (Lo + Hi) / 2
             If F(m) < 0 Then Lo = m Else Hi = m
@@ -61,12 +61,12 @@ Public Class HydraulicsTests
     End Function
 
     ''' <summary>HEC-22 composite gutter: flow for spread T (Ku 0.56), eq. 4-2 and 4-4.</summary>
-    Private Shared Function GutterEo(ByVal T As Double, ByVal W As Double, ByVal Sw As Double, ByVal Sx As Double) As Double
+    Friend Shared Function GutterEo(ByVal T As Double, ByVal W As Double, ByVal Sw As Double, ByVal Sx As Double) As Double
         If T <= W Then Return 1
         Return 1 / (1 + (Sw / Sx) / ((1 + (Sw / Sx) / (T / W - 1)) ^ 2.67 - 1))
     End Function
 
-    Private Shared Function GutterQ(ByVal T As Double, ByVal W As Double, ByVal Sw As Double, ByVal Sx As Double, ByVal n As Double, ByVal SL As Double) As Double
+    Friend Shared Function GutterQ(ByVal T As Double, ByVal W As Double, ByVal Sw As Double, ByVal Sx As Double, ByVal n As Double, ByVal SL As Double) As Double
         Dim Qs As Double = 0.56 / n * Sx ^ 1.67 * SL ^ 0.5 * (T - W) ^ 2.67
         Return Qs / (1 - GutterEo(T, W, Sw, Sx))
     End Function
@@ -74,12 +74,12 @@ Public Class HydraulicsTests
 
 #Region "Set-up"
     ''' <summary>US customary constants as the main window's INIT sets them.</summary>
-    Private Shared Sub UsUnits()
+    Friend Shared Sub UsUnits()
         GoMetric = False : InchPerFt = 12 : g = 32.16 : ManEq = 1.486 : RatK = 1 : Cw = 2.3 : CurbK = 0.6
         CWw = 3.0 : ManDia = 2.16 : GutterKc = 0.56 : SIFeet = 1 : SIQ = 1 : SIInch = 1 : UnitFormat = "0.00"
     End Sub
 
-    Private Shared Sub SetLine(ByVal L As Short, ByVal Dn As Short, ByVal Rise As Single, ByVal Length As Single, ByVal InvDn As Single, ByVal InvUp As Single, ByVal Junction As Short, Optional ByVal Angle As Single = 0)
+    Friend Shared Sub SetLine(ByVal L As Short, ByVal Dn As Short, ByVal Rise As Single, ByVal Length As Single, ByVal InvDn As Single, ByVal InvUp As Single, ByVal Junction As Short, Optional ByVal Angle As Single = 0)
         DNSLN(L) = Dn : LTYPE(L) = LineType.StormApp_Cir : PRISE(L) = Rise : PSPAN(L) = Rise : Nb(L) = 1
         RLC(L) = Length : INVD(L) = InvDn : INVU(L) = InvUp : NVC(L) = 0.013F : INLTYPE(L) = Junction : ANG(L) = Angle
         StrType(L) = StructureType.StormApp_Cir : StrLen(L) = 4 : StrWid(L) = 4
@@ -376,7 +376,7 @@ Public Class HydraulicsTests
     ''' topmost modal form is answered, so a message box raised while INITIAL's OK runs is answered
     ''' in its turn; its text is kept in Messages.
     ''' </summary>
-    Private Class RunAnswerer
+    Friend Class RunAnswerer
         Implements IDisposable
         Private WithEvents Ticker As New Timer With {.Interval = 50}
         Private ReadOnly Busy As New HashSet(Of Form)
@@ -434,7 +434,7 @@ Public Class HydraulicsTests
     ''' on grade, both bypassing to the curb opening in sag at line 2; line 1 starts at an access
     ''' hole. The tailwater at the outfall is Tw.
     ''' </summary>
-    Private Shared Sub TwoBranches(ByVal Tw As Single)
+    Friend Shared Sub TwoBranches(ByVal Tw As Single)
         LOP = 4
         RTNP = Global.Storm.My.Resources.ResourceManager.GetString("StormApp_Known_Qs_only", Globalization.CultureInfo.InvariantCulture)
         SetLine(1, 0, 2, 200, 100, 101, MANHOLE)
@@ -631,7 +631,7 @@ Public Class HydraulicsTests
     End Sub
 
     ''' <summary>Runs a compute command of the panel with its dialogs answered as a user would.</summary>
-    Private Shared Function RunFrom(ByVal Panel As mainmenu, ByVal Command As EventHandler, Optional ByVal OnInitial As Action(Of INITIAL) = Nothing) As List(Of String)
+    Friend Shared Function RunFrom(ByVal Panel As mainmenu, ByVal Command As EventHandler, Optional ByVal OnInitial As Action(Of INITIAL) = Nothing) As List(Of String)
         Using Answerer As New RunAnswerer With {.OnInitial = OnInitial}
             Command(Panel, EventArgs.Empty)
             Assert.True(Answerer.Errors.Count = 0, String.Join(vbLf, Answerer.Errors.Select(Function(x) x.ToString())))

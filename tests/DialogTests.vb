@@ -499,43 +499,43 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub ComputeCoordAndComputePolarConvertAngleAndLengthToTheUpperEnd()
+    Public Sub LeavingTheAngleLengthOrEndPointFieldsConvertsOneIntoTheOther()
         EL = 3
-        Using New DialogAnswerer()
-            Dim D As Dialog = ShowDialogForm()
-            ' Line 3 starts at line 1's upper end (1100, 1000) and turns off line 1's bearing of 0.
-            D.AngleTXT.Text = "90"
-            D.LineLength.Text = "100"
-            D.ComputeCoord()
-            Assert.Equal("900.00", D.Northing.Text)
-            Assert.Equal("1100.00", D.Easting.Text)
-            D.Northing.Text = "960"
-            D.Easting.Text = "1130"
-            D.ComputePolar()
-            Assert.Equal("53.13", D.AngleTXT.Text)
-            Assert.Equal("50.00", D.LineLength.Text)
-            ' Both deltas negative: the third quadrant.
-            D.Northing.Text = "1040"
-            D.Easting.Text = "1070"
-            D.ComputePolar()
-            Assert.Equal("-126.87", D.AngleTXT.Text)
-            ' Along the x axis, backwards: the axis case.
-            D.Northing.Text = "1000"
-            D.Easting.Text = "1000"
-            D.ComputePolar()
-            Assert.Equal("180.00", D.AngleTXT.Text)
-            Assert.Equal("100.00", D.LineLength.Text)
-            ' The angle is measured from the downstream line's bearing and kept within +-180.
-            BEARING(1) = 170
-            D.Northing.Text = "1010"
-            D.Easting.Text = "1100"
-            D.ComputePolar()
-            Assert.Equal("100.00", D.AngleTXT.Text)
-            D.ComputeCoord()
-            Assert.Equal("1010.00", D.Northing.Text)
-            Assert.Equal("1100.00", D.Easting.Text)
-            D.Close()
+        Dim Shown As New List(Of String)
+        Using New DialogAnswerer(Function(f)
+                                     If Not TypeOf f Is Dialog Then Return DialogResult.OK
+                                     Dim D As Dialog = DirectCast(f, Dialog)
+                                     ' A field typed in and left, as a user tabs on to the next one.
+                                     Dim Type = Sub(Field As TextBox, Text As String)
+                                                    Field.Focus()
+                                                    Field.Text = Text
+                                                    D.DA.Focus()
+                                                End Sub
+                                     Dim Look = Sub() Shown.AddRange({D.AngleTXT.Text, D.LineLength.Text, D.Northing.Text, D.Easting.Text})
+                                     ' Line 3 starts at line 1's upper end (1100, 1000) and turns off line 1's bearing of 0.
+                                     Type(D.AngleTXT, "90") : Type(D.LineLength, "100") : Look()
+                                     Type(D.Northing, "960") : Type(D.Easting, "1130") : Look()
+                                     ' Both deltas negative: the third quadrant.
+                                     Type(D.Northing, "1040") : Type(D.Easting, "1070") : Look()
+                                     ' Along the x axis, backwards: the axis case.
+                                     Type(D.Northing, "1000") : Type(D.Easting, "1000") : Look()
+                                     ' The angle is measured from the downstream line's bearing and kept within +-180.
+                                     BEARING(1) = 170
+                                     Type(D.Northing, "1010") : Type(D.Easting, "1100") : Look()
+                                     Type(D.AngleTXT, "100") : Look()
+                                     D.CancelButton_Renamed.PerformClick()
+                                     D.Close()
+                                     Return DialogResult.Cancel
+                                 End Function)
+            Menu.DialgBut.PerformClick()
+            Wait()
         End Using
+        Assert.Equal({"90", "100", "900.00", "1100.00",
+                      "53.13", "50.00", "960", "1130",
+                      "-126.87", "50.00", "1040", "1070",
+                      "180.00", "100.00", "1000", "1000",
+                      "100.00", "10.00", "1010", "1100",
+                      "100", "10.00", "1010.00", "1100.00"}, Shown.ToArray())
     End Sub
 
     <Fact>
@@ -618,19 +618,26 @@ Public Class DialogTests
     <Fact>
     Public Sub AClickOnAnInvertBoxKeepsTheElevationTypedInIt()
         EL = 2
-        Using New DialogAnswerer()
-            Dim D As Dialog = ShowDialogForm()
-            D.INVDN.Text = "100.5"
-            D.INVDN.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D.INVDN, {EventArgs.Empty})
-            Assert.Equal("100.50", D.INVDN.Text)
-            ' Without a slope the upper invert is the one typed.
-            D.SINV.Text = Texts.StormApp_Design
-            D.INVUP.Text = "101"
-            D.INVUP.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D.INVUP, {EventArgs.Empty})
-            Assert.Equal("101.00", D.INVUP.Text)
-            D.CancelButton_Renamed.PerformClick()
-            D.Close()
+        Dim Shown As New List(Of String)
+        Dim Click = Sub(Box As TextBox) Box.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, {EventArgs.Empty})
+        Using New DialogAnswerer(Function(f)
+                                     If Not TypeOf f Is Dialog Then Return DialogResult.OK
+                                     Dim D As Dialog = DirectCast(f, Dialog)
+                                     D.INVDN.Text = "100.5"
+                                     Click(D.INVDN)
+                                     Shown.Add(D.INVDN.Text)
+                                     ' Without a slope the upper invert is the one typed.
+                                     D.SINV.Text = Texts.StormApp_Design
+                                     D.INVUP.Text = "101"
+                                     Click(D.INVUP)
+                                     Shown.Add(D.INVUP.Text)
+                                     D.CancelButton_Renamed.PerformClick()
+                                     D.Close()
+                                     Return DialogResult.Cancel
+                                 End Function)
+            Menu.DialgBut.PerformClick()
             Wait()
         End Using
+        Assert.Equal({"100.50", "101.00"}, Shown.ToArray())
     End Sub
 End Class

@@ -80,12 +80,22 @@ Public Class FileTests
 
     <Fact>
     Public Sub NewEmptiesTheProject()
-        Using Window As MainWindow = OpenMainWindow(HandMadeProject())
-            Window.Panel1.MNUNEW_Click(Nothing, EventArgs.Empty)
+        Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Dim Panel As mainmenu = Window.Panel1
+            StartHG(1).startHGValue = 103
+            Panel.MNUNEW_Click(Nothing, EventArgs.Empty)
             Assert.Equal(0S, LOP)
             Assert.Equal(String.Empty, FILN)
             Assert.Equal(R.StormApp_New_stm, Title)
             Assert.Equal(0S, max_index)
+            ' A line drawn in the new project starts where it is drawn, with none of the old line 1's
+            ' values (0.5 ac at C 0.9, 18 in, from (1000, 1000)) nor its starting HGL.
+            Panel._JTYPEBUT_0.PerformClick()
+            PlanTests.Drag(Panel, {New Single() {200, 500}, New Single() {300, 500}})
+            Panel.GOKBUT.PerformClick()
+            Assert.Equal(1S, LOP)
+            Assert.Equal({200.0F, 500.0F, 300.0F, 500.0F}, {XCRDD(1), YCRDD(1), XCRD(1), YCRD(1)}.Select(Function(v) CSng(Math.Round(v / 5) * 5)).ToArray())
+            Assert.Equal({0.0F, 0.0F, 0.0F, 0.0F}, {A(1), RC(1), PRISE(1), StartHG(1).startHGValue})
             Window.Close()
         End Using
     End Sub

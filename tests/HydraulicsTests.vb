@@ -221,6 +221,25 @@ Public Class HydraulicsTests
     End Sub
 
     <Fact>
+    Public Sub AMildLineThatNoOneStepBalanceFitsReachesNormalDepthWithoutAJump()
+        ' 12 in at 0.5 %, 0.3 cfs (normal depth above critical), under a tailwater 0.3957 ft deep:
+        ' even critical depth upstream holds more energy than the one-step balance allows, so the
+        ' backwater has died out within the line and its upper end is at normal depth.
+        OneLine(0.3F, 103.8957F)
+        SetLine(1, 0, 1, 100, 103.5F, 104, MANHOLE)
+        CALC()
+        Dim yc As Double = CircCritical(0.3, 1)
+        Dim yn As Double = Solve(Function(d) 1.486 / 0.013 * CircArea(1, d) * CircRadius(1, d) ^ (2 / 3) * 0.005 ^ 0.5 - 0.3, 0.01, 0.99)
+        Dim Edn As Double = 103.8957 + HV(0.3, CircArea(1, 0.3957))
+        Assert.True(yn > yc)
+        Assert.True(104 + yc + HV(0.3, CircArea(1, yc)) > Edn + 100 * (CircSf(0.3, 0.013, 1, 0.3957) + CircSf(0.3, 0.013, 1, yc)) / 2)
+        Assert.False(Jump(1))
+        Assert.Equal(104 + yn, HGUP(1), 3)
+        ' The junction takes its loss (an access hole on a straight run, K 0.15).
+        Assert.Equal(104 + yn + 0.15 * HV(0.3, CircArea(1, yn)), HGJ(1), 3)
+    End Sub
+
+    <Fact>
     Public Sub JunctionLossCoefficientsByTheApproximateAndCompositeMethods()
         BeginBehindLicenceCheck()
         UsUnits()

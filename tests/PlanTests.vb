@@ -8,7 +8,7 @@ Public Class PlanTests
     ''' What a user's mouse does on the plan: a press, moves and a release (with the click that
     ''' Windows Forms raises before the release), at points given in the plan's own units.
     ''' </summary>
-    Private Shared Sub Drag(ByVal Panel As mainmenu, ByVal Points()() As Single, Optional ByVal Button As MouseButtons = MouseButtons.Left)
+    Friend Shared Sub Drag(ByVal Panel As mainmenu, ByVal Points()() As Single, Optional ByVal Button As MouseButtons = MouseButtons.Left)
         Dim Raise = Sub(Name As String, P() As Single, B As MouseButtons)
                         Dim Px As Integer = CInt(Panel.PlanPic.ScaleX(P(0) - Panel.PlanPic.ScaleLeft, Panel.PlanPic.ScaleMode, 3))
                         Dim Py As Integer = CInt(Panel.PlanPic.ScaleY(P(1) - Panel.PlanPic.ScaleTop, Panel.PlanPic.ScaleMode, 3))

@@ -111,7 +111,7 @@ Public Class ReportTests
                                          End Using
                                          Return DialogResult.Cancel
                                      End Function)
-                Storm.My.MyProject.Forms.CustomReport.ShowDialog()
+                Window.Panel1.MNUCustomReport.PerformClick()
             End Using
             Assert.True(IO.File.Exists(File))
 
@@ -129,7 +129,7 @@ Public Class ReportTests
                                          Assert.Equal(3, Custom.Grid.Cols)
                                          Return DialogResult.Cancel
                                      End Function)
-                Storm.My.MyProject.Forms.CustomReport.ShowDialog()
+                Window.Panel1.MNUCustomReport.PerformClick()
             End Using
             Assert.Equal("Pipes and HGL", CustomTitle)
             Assert.Equal(3S, CustomCols)

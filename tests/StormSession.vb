@@ -35,13 +35,18 @@ Friend Module StormSession
     End Sub
 
     ''' <summary>
-    ''' The main window as the program shows it (its Load runs mainmenu_Load).
+    ''' The main window as the program shows it (its Load runs mainmenu_Load), returned once it is
+    ''' shown and laid out, as a user's first click comes after it: the panel's first Resize sets
+    ''' the plan view (X1 to X2).
     ''' </summary>
     Friend Function OpenMainWindow(Optional ByVal ProjectFile As String = "") As MainWindow
         BeginBehindLicenceCheck(ProjectFile)
         Dim Window As New MainWindow
         Window.Show()
-        Application.DoEvents()
+        Dim Until As Date = Date.Now.AddSeconds(10)
+        Do
+            Application.DoEvents()
+        Loop Until (Window.Visible And X2 <> X1) Or Window.IsDisposed Or Date.Now > Until
         Return Window
     End Function
 End Module

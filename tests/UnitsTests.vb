@@ -15,7 +15,13 @@ Public Class UnitsTests
     Public Sub AProjectConvertsToSIAndBack()
         Using Answerer As New DialogAnswerer(Function(f) DialogResult.Yes), Window As MainWindow = OpenMainWindow(HandMadeProject())
             Dim Panel As mainmenu = Window.Panel1
+            ' With the labels hidden, the plan's own text (line numbers, IDs, "Outfall") takes the
+            ' size of the plan's width band: 216 ft (65.8 m) wide, 10 pt in either unit.
+            If Panel.MNUShowUserLab.Checked Then Panel.MNUShowUserLab.PerformClick()
+            Assert.Equal(216.0F, X2 - X1, 1)
+            Assert.Equal(10.0F, Panel.PlanPic.FontSize)
             Panel.MNUMETRIC.PerformClick()
+            Assert.Equal(10.0F, Panel.PlanPic.FontSize)
             Assert.Equal(R.mainmenu_Convert_data_, Answerer.Messages(0))
             Assert.True(GoMetric)
             Assert.Equal(30.48F, RLC(1), 3)

@@ -11,12 +11,37 @@ Imports Storm
 ''' </summary>
 Public Class InteractTests
 
-#Region "Set-up"
-    Private Shared Sub UsUnits()
-        GoMetric = False : InchPerFt = 12 : g = 32.16 : ManEq = 1.486 : RatK = 1 : Cw = 2.3 : CurbK = 0.6
-        CWw = 3.0 : ManDia = 2.16 : GutterKc = 0.56 : SIFeet = 1 : SIQ = 1 : SIInch = 1 : UnitFormat = "0.00"
+#Region "Hand calculation"
+    ' From the published equations, with HydraulicsTests' helpers, not by the routines under test.
+
+    ''' <summary>Normal depth of a circular line by Manning: Q = 1.486/n A R^(2/3) S^(1/2), n 0.013.</summary>
+    Private Shared Function NormalDepth(ByVal Q As Double, ByVal D As Double, ByVal S As Double) As Double
+        Return HydraulicsTests.Solve(Function(y) 1.486 / 0.013 * HydraulicsTests.CircArea(D, y) * HydraulicsTests.CircRadius(D, y) ^ (2 / 3) * S ^ 0.5 - Q, 0.000001, D)
+    End Function
+
+    ''' <summary>
+    ''' HEC-22 curb opening on grade taking Q in the network's composite gutter (W 2 ft, Sw 0.1033,
+    ''' Sx 0.02, n 0.016, SL 0.01): captured Q (1 - (1 - L/LT)^1.8), LT = 0.6 Q^0.42 SL^0.3
+    ''' (1/(n Se))^0.6, Se = Sx + (Sw - Sx) Eo at the spread T that carries Q.
+    ''' </summary>
+    Private Shared Function CurbCaptured(ByVal Q As Double, ByVal Length As Double) As Double
+        Dim T As Double = HydraulicsTests.Solve(Function(s) HydraulicsTests.GutterQ(s, 2, 0.1033, 0.02, 0.016, 0.01) - Q, 2.001, 50)
+        Dim LT As Double = 0.6 * Q ^ 0.42 * 0.01 ^ 0.3 * (1 / (0.016 * (0.02 + (0.1033 - 0.02) * HydraulicsTests.GutterEo(T, 2, 0.1033, 0.02)))) ^ 0.6
+        Return Q * (1 - (1 - Length / LT) ^ 1.8)
+    End Function
+
+    ''' <summary>A value is the hand value within Tolerance (the program works in Single).</summary>
+    Private Shared Sub Near(ByVal Expected As Double, ByVal Actual As Double, Optional ByVal Tolerance As Double = 0.001)
+        Assert.InRange(Actual, Expected - Tolerance, Expected + Tolerance)
     End Sub
 
+    ''' <summary>A grid cell shows the hand value to its two decimals (the last may round either way).</summary>
+    Private Shared Sub Near(ByVal Expected As Double, ByVal Text As String)
+        Near(Expected, Double.Parse(Text, Globalization.CultureInfo.InvariantCulture), 0.0051)
+    End Sub
+#End Region
+
+#Region "Set-up"
     Private Shared Sub SetLine(ByVal L As Short, ByVal Dn As Short, ByVal Rise As Single, ByVal Length As Single, ByVal InvDn As Single, ByVal InvUp As Single, ByVal Junction As Short, ByVal Angle As Single)
         DNSLN(L) = Dn : LTYPE(L) = LineType.StormApp_Cir : PRISE(L) = Rise : PSPAN(L) = Rise : Nb(L) = 1
         RLC(L) = Length : INVD(L) = InvDn : INVU(L) = InvUp : NVC(L) = 0.013F : INLTYPE(L) = Junction : ANG(L) = Angle
@@ -30,7 +55,7 @@ Public Class InteractTests
     ''' opening in sag at line 2; lines 1 and 3 end at access holes. The run order is 1, 2, 4, 3.
     ''' </summary>
     Private Shared Sub Network()
-        UsUnits()
+        HydraulicsTests.UsUnits()
         LOP = 4
         RTNP = Global.Storm.My.Resources.ResourceManager.GetString("StormApp_Known_Qs_only", Globalization.CultureInfo.InvariantCulture)
         SetLine(1, 0, 2, 200, 100, 101, MANHOLE, 0)
@@ -200,7 +225,7 @@ Public Class InteractTests
     <Fact>
     Public Sub TheLinesAreSteppedInRunOrderAndEachIsComputedOnTheWay()
         Dim Lines As New List(Of Short), Shown As New List(Of String)
-        Dim Up2Before As Single = -1, HglDn2 As String = Nothing
+        Dim Up2Before As Single = -1, HglDn2 As String = Nothing, HglUp2 As String = Nothing
         Run(False, Sub(Form)
                        ' An analysis run hands over the flows only: line 1 is computed on opening.
                        Up2Before = HGUP(2)
@@ -209,16 +234,19 @@ Public Class InteractTests
                            B.PerformClick()
                            Lines.Add(PlotLineNo)
                            Shown.Add(Cell(Form.Grid, 2, 0))
-                           If PlotLineNo = 2 And HglDn2 Is Nothing Then HglDn2 = Cell(Form.Grid, 2, 8)
+                           If PlotLineNo = 2 And HglDn2 Is Nothing Then HglDn2 = Cell(Form.Grid, 2, 8) : HglUp2 = Cell(Form.Grid, 2, 9)
                        Next B
                    End Sub)
         Assert.Equal(0.0F, Up2Before)
         ' 1, 2, 4 up one branch, then 3; Continue at the last line and Back at the first stay put.
         Assert.Equal(New Short() {1, 2, 4, 3, 3, 4, 1, 1, 3}, Lines.ToArray())
         Assert.Equal({"2", "4", "3", "3", "4", "1", "1", "3"}, Shown.ToArray())
-        ' Line 2, computed on the way, starts no lower than the junction grade of line 1 below it.
-        Assert.Equal(HGDN(2).ToString("0.00"), HglDn2)
-        Assert.True(HGDN(2) >= HGJ(1) And HGUP(2) > INVU(2))
+        ' Line 2 (18 in, 0.5 %, 5.5 cfs), computed on the way: the junction grade of line 1 below
+        ' it (about 102.04, line 1 running near critical depth) is under normal depth, which is
+        ' above critical (0.96 > 0.90), so the line starts at normal depth and, uniform, ends at it.
+        Dim Yn2 As Double = NormalDepth(5.5, 1.5, 0.005)
+        Near(101.5 + Yn2, HglDn2)
+        Near(102.25 + Yn2, HglUp2)
         ' Exit leaves the run unfinished.
         Assert.False(CurrentCalc)
         Assert.False(ErrorCalcStop)
@@ -339,19 +367,21 @@ Public Class InteractTests
 
     <Fact>
     Public Sub TheInletViewShowsTheCapturedFlowAsTheInletChanges()
-        Dim Captured As New List(Of String), Expected As New List(Of String)
+        Dim Captured As New List(Of String)
         Run(True, Sub(Form)
                       Form.CONTINUEBUT.PerformClick()
                       Form.CONTINUEBUT.PerformClick()
                       Form.RadioButtonInlet.Checked = True
                       Application.DoEvents()
-                      Captured.Add(Cell(Form.Grid, 2, 3)) : Expected.Add(QC(4).ToString(UnitFormat))
+                      Captured.Add(Cell(Form.Grid, 2, 3))
                       ' The curb opening of line 4 one step (0.1 ft) longer captures more.
                       PickColumn(Form, 0)
                       Form.SPINBUTUP.PerformClick()
-                      Captured.Add(Cell(Form.Grid, 2, 3)) : Expected.Add(QC(4).ToString(UnitFormat))
+                      Captured.Add(Cell(Form.Grid, 2, 3))
                   End Sub)
-        Assert.Equal(Expected, Captured)
+        ' Line 4's curb opening on grade takes its 4 cfs (HEC-22): 1.94 at 5 ft, 1.97 at 5.1 ft.
+        Near(CurbCaptured(4, 5), Captured(0))
+        Near(CurbCaptured(4, 5.1), Captured(1))
         Assert.True(Double.Parse(Captured(1)) > Double.Parse(Captured(0)))
         Assert.Equal(5.1F, INL(4), 4)
     End Sub
@@ -370,8 +400,15 @@ Public Class InteractTests
                        Form.ENDBUT.PerformClick()
                    End Sub)
         Assert.Equal(0.0F, Up4Before)
-        Assert.True(HGUP(4) > INVU(4))
-        Assert.True(HGUP(3) > INVU(3))
+        ' Lines 3 and 4 (15 in, 0.5 %; 2.5 and 4 cfs), not reached before Finish, start at normal
+        ' depth (above critical, and above the junction grades of lines 1 and 2 below them) and
+        ' keep it; their junctions add K V^2/2g at that depth: access hole 0.15, inlet 0.5.
+        Dim Yn3 As Double = NormalDepth(2.5, 1.25, 0.005), Yn4 As Double = NormalDepth(4, 1.25, 0.005)
+        Near(101.75 + Yn3, HGDN(3))
+        Near(102.35 + Yn3, HGUP(3))
+        Near(102.35 + Yn3 + 0.15 * HydraulicsTests.HV(2.5, HydraulicsTests.CircArea(1.25, Yn3)), HGJ(3))
+        Near(103 + Yn4, HGUP(4))
+        Near(103 + Yn4 + 0.5 * HydraulicsTests.HV(4, HydraulicsTests.CircArea(1.25, Yn4)), HGJ(4))
         Assert.True(CurrentCalc)
     End Sub
 

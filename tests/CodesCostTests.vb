@@ -9,21 +9,25 @@ Public Class CodesCostTests
 
     <Fact>
     Public Sub DesignCodesChangeTheDesignedPipe()
-        Dim Window As MainWindow = ReportNetwork.OpenWindow()
-        ' Line 3 (no line drains into it) carries 10 cfs. With the design codes reset and a
-        ' design velocity of 3 ft/s it needs 24.7 in, a 24 in pipe.
+        ReportNetwork.FreshForms()
+        Dim Window As MainWindow = OpenMainWindow()
+        Dim Panel As mainmenu = Window.Panel1
+        HydraulicsTests.TwoBranches(104)
+        ' A design velocity of 5 ft/s in place of the start's 3.
         Using New DialogAnswerer(Function(f)
                                      Dim Codes = CType(f, codes)
-                                     Codes.RESET_Renamed.PerformClick()
-                                     Codes.DVEL.Text = "3"
+                                     Codes.DVEL.Text = "5"
                                      Codes.OK.PerformClick()
                                      Return DialogResult.OK
                                  End Function)
-            Window.Panel1.MNUCODES.PerformClick()
+            Panel.MNUCODES.PerformClick()
         End Using
-        Assert.Equal(3.0F, VD)
-        DESIGN3(3)
-        Assert.Equal(24.0F, PRISE(3) * 12)
+        Panel.Tab1.SelectedIndex = 3
+        Assert.Empty(HydraulicsTests.RunFrom(Panel, AddressOf Panel.MNUDESIGN_Click))
+        ' By hand, D = (4 Q / (pi 5))^0.5 x 12 in, down to a multiple of 3 in, at least 12 in and
+        ' never below a line draining in: line 4 (4 cfs) 12.11, 12 in; line 3 (2.5 cfs) 9.57, 12 in;
+        ' line 2 (5.5 cfs) 14.20, 12 in; line 1 (8.5 cfs) 17.65, 15 in (at 3 ft/s: 18, 18, 12, 15).
+        Assert.Equal({15.0F, 12.0F, 12.0F, 12.0F}, {PRISE(1) * 12, PRISE(2) * 12, PRISE(3) * 12, PRISE(4) * 12})
         ReportNetwork.CloseWindow(Window)
     End Sub
 

@@ -101,26 +101,6 @@ Public Class IDFTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub AnEditOfTheIntensitiesRefitsTheCurveAndOkMakesItTheProjects()
-        StartProject()
-        Dim F As IDFCOEFF = OpenEditor()
-        Using New DialogAnswerer()
-            ' The 2-year row gets the intensities of i = 60 / (Tc + 10)^0.75.
-            EnterCurve(F, 2, 60, 10, 0.75)
-            Assert.Equal("60.00", Cell(F.CoefGrid, 2, 1).Substring(0, 5))
-            F.OKBUT.PerformClick()
-        End Using
-        Assert.True(F.IsDisposed Or Not F.Visible)
-        Assert.Equal(60, B2, 1)
-        Assert.Equal(10, D2, 1)
-        Assert.Equal(0.75, E2, 3)
-        Assert.Equal(Fha(60, 10, 0.75, 5), MIN5(2), 4)
-        Assert.Equal(100.0F, B10)
-        Assert.False(CurrentCalc)
-        Assert.True(INeedSaved)
-    End Sub
-
     ' One line, C = 0.5 on 2 acres, the 10-year storm.
     Private Shared Sub OneLine(ByVal InletTime As Single)
         LOP = 1
@@ -277,25 +257,30 @@ Public Class IDFTests
     ' ---- the fits ----
 
     <Fact>
-    Public Sub TheFhaFitIsTheLeastSquaresLineOfScatteredIntensities()
-        ' Intensities off any one curve: the fit leaves less squared error (of ln i) than its
-        ' neighbours in D.
-        Dim I() As Double = {6.1, 4.3, 2.9, 1.85}
-        Dim B, D, E As Double
-        Assert.True(IDFCOEFF.FitFHA(I, B, D, E))
-        Dim Err = Function(Dx As Double)
-                      Dim Bx, Ex As Double
-                      Dim X() As Double = {5, 15, 30, 60}
-                      Dim Ln() As Double = X.Select(Function(t) Math.Log(t + Dx)).ToArray()
-                      Dim Y() As Double = I.Select(Function(v) Math.Log(v)).ToArray()
-                      Dim Slope As Double = (4 * Ln.Zip(Y, Function(p, q) p * q).Sum() - Ln.Sum() * Y.Sum()) / (4 * Ln.Select(Function(p) p * p).Sum() - Ln.Sum() ^ 2)
-                      Dim Icept As Double = (Y.Sum() - Slope * Ln.Sum()) / 4
-                      Bx = Math.Exp(Icept) : Ex = -Slope
-                      Return Enumerable.Range(0, 4).Sum(Function(k) (Y(k) - Math.Log(Bx / (X(k) + Dx) ^ Ex)) ^ 2)
-                  End Function
-        Assert.True(Err(D) <= Err(D + 0.5))
-        Assert.True(D < 0.5 OrElse Err(D) <= Err(D - 0.5))
-        Assert.True(E > 0)
+    Public Sub TheFhaFitOfScatteredIntensitiesIsTheLeastSquaresCurveAndOkMakesItTheProjects()
+        Using Window As MainWindow = OpenWindow()
+            ' Intensities on no one curve in the 10-year row, entered from 60 min down (each edit
+            ' refits the row, and intensities must fall with duration).
+            Using Answerer As New DialogAnswerer(Function(f) DialogAnswerer.Later(f, Sub()
+                                                                                           Dim Editor As IDFCOEFF = CType(f, IDFCOEFF)
+                                                                                           Edit(Editor, 5, 4, "1.85") : Edit(Editor, 5, 3, "2.9") : Edit(Editor, 5, 2, "4.3") : Edit(Editor, 5, 1, "6.1")
+                                                                                           Editor.OKBUT.PerformClick()
+                                                                                       End Sub))
+                Window.Panel1.IDFBUT.PerformClick()
+                Assert.Empty(Answerer.Messages)
+            End Using
+            ' By hand (python, mpmath at 40 digits): for each D the least-squares line of ln i on
+            ' ln(Tc + D) gives ln B and -E; its squared error, scanned over D = 0 to 100 in steps of
+            ' 0.001 and refined at the root of its derivative, is least (0.000355; 0.000379 at
+            ' D - 1, 0.000376 at D + 1) at D = 15.47999, B = 98.67988, E = 0.920636.
+            Assert.Equal(98.67988, B10, 0.001)
+            Assert.Equal(15.47999, D10, 0.001)
+            Assert.Equal(0.920636, E10, 0.00001)
+            Assert.Equal({6.1F, 4.3F, 2.9F, 1.85F}, {MIN5(5), MIN15(5), MIN30(5), MIN60(5)})
+            Assert.False(CurrentCalc)
+            Assert.True(INeedSaved)
+            ReportNetwork.CloseWindow(Window)
+        End Using
     End Sub
 
     <Fact>

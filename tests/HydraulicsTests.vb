@@ -13,7 +13,7 @@ Public Class HydraulicsTests
 
 #Region "Hand calculation"
     ' Circular section of diameter D at depth y (US customary).
-    Friend Shared Function Theta(ByVal D As Double, ByVal y As Double) As Double
+    Private Shared Function Theta(ByVal D As Double, ByVal y As Double) As Double
         If y >= D Then Return 2 * Math.PI
         Return 2 * Math.Acos(1 - 2 * y / D)
     End Function
@@ -28,11 +28,11 @@ Public Class HydraulicsTests
     End Function
 
     ''' <summary>Manning's friction slope, Sf = (Q n / (1.486 A R^(2/3)))^2.</summary>
-    Friend Shared Function Sf(ByVal Q As Double, ByVal n As Double, ByVal Area As Double, ByVal R As Double) As Double
+    Private Shared Function Sf(ByVal Q As Double, ByVal n As Double, ByVal Area As Double, ByVal R As Double) As Double
         Return (Q * n / (1.486 * Area * R ^ (2 / 3))) ^ 2
     End Function
 
-    Friend Shared Function CircSf(ByVal Q As Double, ByVal n As Double, ByVal D As Double, ByVal y As Double) As Double
+    Private Shared Function CircSf(ByVal Q As Double, ByVal n As Double, ByVal D As Double, ByVal y As Double) As Double
         Return Sf(Q, n, CircArea(D, y), CircRadius(D, y))
     End Function
 
@@ -41,7 +41,7 @@ Public Class HydraulicsTests
     End Function
 
     ''' <summary>Critical depth of a circular pipe: Q^2/g = A^3/T.</summary>
-    Friend Shared Function CircCritical(ByVal Q As Double, ByVal D As Double) As Double
+    Private Shared Function CircCritical(ByVal Q As Double, ByVal D As Double) As Double
         Dim Lo As Double = 0.000001, Hi As Double = D * 0.999999
         For k = 1 To 200
             Dim y As Double = (Lo + Hi) / 2
@@ -79,7 +79,7 @@ Public Class HydraulicsTests
         CWw = 3.0 : ManDia = 2.16 : GutterKc = 0.56 : SIFeet = 1 : SIQ = 1 : SIInch = 1 : UnitFormat = "0.00"
     End Sub
 
-    Friend Shared Sub SetLine(ByVal L As Short, ByVal Dn As Short, ByVal Rise As Single, ByVal Length As Single, ByVal InvDn As Single, ByVal InvUp As Single, ByVal Junction As Short, Optional ByVal Angle As Single = 0)
+    Private Shared Sub SetLine(ByVal L As Short, ByVal Dn As Short, ByVal Rise As Single, ByVal Length As Single, ByVal InvDn As Single, ByVal InvUp As Single, ByVal Junction As Short, Optional ByVal Angle As Single = 0)
         DNSLN(L) = Dn : LTYPE(L) = LineType.StormApp_Cir : PRISE(L) = Rise : PSPAN(L) = Rise : Nb(L) = 1
         RLC(L) = Length : INVD(L) = InvDn : INVU(L) = InvUp : NVC(L) = 0.013F : INLTYPE(L) = Junction : ANG(L) = Angle
         StrType(L) = StructureType.StormApp_Cir : StrLen(L) = 4 : StrWid(L) = 4
@@ -395,7 +395,7 @@ Public Class HydraulicsTests
     ''' topmost modal form is answered, so a message box raised while INITIAL's OK runs is answered
     ''' in its turn; its text is kept in Messages.
     ''' </summary>
-    Friend Class RunAnswerer
+    Private Class RunAnswerer
         Implements IDisposable
         Private WithEvents Ticker As New Timer With {.Interval = 50}
         Private ReadOnly Busy As New HashSet(Of Form)

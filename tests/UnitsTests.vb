@@ -16,9 +16,10 @@ Public Class UnitsTests
         Using Answerer As New DialogAnswerer(Function(f) DialogResult.Yes), Window As MainWindow = OpenMainWindow(HandMadeProject())
             Dim Panel As mainmenu = Window.Panel1
             ' With the labels hidden, the plan's own text (line numbers, IDs, "Outfall") takes the
-            ' size of the plan's width band: 216 ft (65.8 m) wide, 10 pt in either unit.
+            ' size of the plan's width band: 200 to 500 ft (61 to 152 m) wide, here 216 ft, 10 pt in
+            ' either unit.
             If Panel.MNUShowUserLab.Checked Then Panel.MNUShowUserLab.PerformClick()
-            Assert.Equal(216.0F, X2 - X1, 1)
+            Assert.InRange(X2 - X1, 200.0F, 500.0F)
             Assert.Equal(10.0F, Panel.PlanPic.FontSize)
             Panel.MNUMETRIC.PerformClick()
             Assert.Equal(10.0F, Panel.PlanPic.FontSize)

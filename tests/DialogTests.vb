@@ -94,6 +94,21 @@ Public Class DialogTests
         End While
     End Sub
 
+    ''' <summary>The line dialog opened on line EL as a user opens it (DialgBut), Work done on it, then cancelled.</summary>
+    Private Sub OnLineDialog(ByVal Work As Action(Of Dialog))
+        Using New DialogAnswerer(Function(f)
+                                     If Not TypeOf f Is Dialog Then Return DialogResult.OK
+                                     Dim D As Dialog = DirectCast(f, Dialog)
+                                     Work(D)
+                                     D.CancelButton_Renamed.PerformClick()
+                                     D.Close()
+                                     Return DialogResult.Cancel
+                                 End Function)
+            Menu.DialgBut.PerformClick()
+            Wait()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub OkStoresTheLineSeenInTheGridsAndTheSavedFile()
         ' A curb inlet line drawn on the plan: the dialog opens on it while it is being added.
@@ -502,34 +517,26 @@ Public Class DialogTests
     Public Sub LeavingTheAngleLengthOrEndPointFieldsConvertsOneIntoTheOther()
         EL = 3
         Dim Shown As New List(Of String)
-        Using New DialogAnswerer(Function(f)
-                                     If Not TypeOf f Is Dialog Then Return DialogResult.OK
-                                     Dim D As Dialog = DirectCast(f, Dialog)
-                                     ' A field typed in and left, as a user tabs on to the next one.
-                                     Dim Type = Sub(Field As TextBox, Text As String)
-                                                    Field.Focus()
-                                                    Field.Text = Text
-                                                    D.DA.Focus()
-                                                End Sub
-                                     Dim Look = Sub() Shown.AddRange({D.AngleTXT.Text, D.LineLength.Text, D.Northing.Text, D.Easting.Text})
-                                     ' Line 3 starts at line 1's upper end (1100, 1000) and turns off line 1's bearing of 0.
-                                     Type(D.AngleTXT, "90") : Type(D.LineLength, "100") : Look()
-                                     Type(D.Northing, "960") : Type(D.Easting, "1130") : Look()
-                                     ' Both deltas negative: the third quadrant.
-                                     Type(D.Northing, "1040") : Type(D.Easting, "1070") : Look()
-                                     ' Along the x axis, backwards: the axis case.
-                                     Type(D.Northing, "1000") : Type(D.Easting, "1000") : Look()
-                                     ' The angle is measured from the downstream line's bearing and kept within +-180.
-                                     BEARING(1) = 170
-                                     Type(D.Northing, "1010") : Type(D.Easting, "1100") : Look()
-                                     Type(D.AngleTXT, "100") : Look()
-                                     D.CancelButton_Renamed.PerformClick()
-                                     D.Close()
-                                     Return DialogResult.Cancel
-                                 End Function)
-            Menu.DialgBut.PerformClick()
-            Wait()
-        End Using
+        OnLineDialog(Sub(D)
+            ' A field typed in and left, as a user tabs on to the next one.
+            Dim Type = Sub(Field As TextBox, Text As String)
+                           Field.Focus()
+                           Field.Text = Text
+                           D.DA.Focus()
+                       End Sub
+            Dim Look = Sub() Shown.AddRange({D.AngleTXT.Text, D.LineLength.Text, D.Northing.Text, D.Easting.Text})
+            ' Line 3 starts at line 1's upper end (1100, 1000) and turns off line 1's bearing of 0.
+            Type(D.AngleTXT, "90") : Type(D.LineLength, "100") : Look()
+            Type(D.Northing, "960") : Type(D.Easting, "1130") : Look()
+            ' Both deltas negative: the third quadrant.
+            Type(D.Northing, "1040") : Type(D.Easting, "1070") : Look()
+            ' Along the x axis, backwards: the axis case.
+            Type(D.Northing, "1000") : Type(D.Easting, "1000") : Look()
+            ' The angle is measured from the downstream line's bearing and kept within +-180.
+            BEARING(1) = 170
+            Type(D.Northing, "1010") : Type(D.Easting, "1100") : Look()
+            Type(D.AngleTXT, "100") : Look()
+        End Sub)
         Assert.Equal({"90", "100", "900.00", "1100.00",
                       "53.13", "50.00", "960", "1130",
                       "-126.87", "50.00", "1040", "1070",
@@ -620,24 +627,16 @@ Public Class DialogTests
         EL = 2
         Dim Shown As New List(Of String)
         Dim Click = Sub(Box As TextBox) Box.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, {EventArgs.Empty})
-        Using New DialogAnswerer(Function(f)
-                                     If Not TypeOf f Is Dialog Then Return DialogResult.OK
-                                     Dim D As Dialog = DirectCast(f, Dialog)
-                                     D.INVDN.Text = "100.5"
-                                     Click(D.INVDN)
-                                     Shown.Add(D.INVDN.Text)
-                                     ' Without a slope the upper invert is the one typed.
-                                     D.SINV.Text = Texts.StormApp_Design
-                                     D.INVUP.Text = "101"
-                                     Click(D.INVUP)
-                                     Shown.Add(D.INVUP.Text)
-                                     D.CancelButton_Renamed.PerformClick()
-                                     D.Close()
-                                     Return DialogResult.Cancel
-                                 End Function)
-            Menu.DialgBut.PerformClick()
-            Wait()
-        End Using
+        OnLineDialog(Sub(D)
+            D.INVDN.Text = "100.5"
+            Click(D.INVDN)
+            Shown.Add(D.INVDN.Text)
+            ' Without a slope the upper invert is the one typed.
+            D.SINV.Text = Texts.StormApp_Design
+            D.INVUP.Text = "101"
+            Click(D.INVUP)
+            Shown.Add(D.INVUP.Text)
+        End Sub)
         Assert.Equal({"100.50", "101.00"}, Shown.ToArray())
     End Sub
 End Class

@@ -60,6 +60,11 @@ Public Class HydraulicsTests
         Return (Lo + Hi) / 2
     End Function
 
+    ''' <summary>Normal depth of a circular line by Manning: Q = 1.486/n A R^(2/3) S^(1/2), n 0.013.</summary>
+    Friend Shared Function NormalDepth(ByVal Q As Double, ByVal D As Double, ByVal S As Double) As Double
+        Return Solve(Function(y) 1.486 / 0.013 * CircArea(D, y) * CircRadius(D, y) ^ (2 / 3) * S ^ 0.5 - Q, 0.000001, D)
+    End Function
+
     ''' <summary>HEC-22 composite gutter: flow for spread T (Ku 0.56), eq. 4-2 and 4-4.</summary>
     Friend Shared Function GutterEo(ByVal T As Double, ByVal W As Double, ByVal Sw As Double, ByVal Sx As Double) As Double
         If T <= W Then Return 1
@@ -69,6 +74,17 @@ Public Class HydraulicsTests
     Friend Shared Function GutterQ(ByVal T As Double, ByVal W As Double, ByVal Sw As Double, ByVal Sx As Double, ByVal n As Double, ByVal SL As Double) As Double
         Dim Qs As Double = 0.56 / n * Sx ^ 1.67 * SL ^ 0.5 * (T - W) ^ 2.67
         Return Qs / (1 - GutterEo(T, W, Sw, Sx))
+    End Function
+
+    ''' <summary>
+    ''' HEC-22 curb opening on grade taking Q in a composite gutter of W 2 ft, Sw 0.1033, Sx 0.02,
+    ''' n 0.016 at SL 0.01: captured Q (1 - (1 - L/LT)^1.8), LT = 0.6 Q^0.42 SL^0.3 (1/(n Se))^0.6,
+    ''' Se = Sx + (Sw - Sx) Eo at the spread T that carries Q.
+    ''' </summary>
+    Friend Shared Function CurbCaptured(ByVal Q As Double, ByVal Length As Double) As Double
+        Dim T As Double = Solve(Function(s) GutterQ(s, 2, 0.1033, 0.02, 0.016, 0.01) - Q, 2.001, 50)
+        Dim LT As Double = 0.6 * Q ^ 0.42 * 0.01 ^ 0.3 * (1 / (0.016 * (0.02 + (0.1033 - 0.02) * GutterEo(T, 2, 0.1033, 0.02)))) ^ 0.6
+        Return Q * (1 - (1 - Length / LT) ^ 1.8)
     End Function
 #End Region
 
@@ -179,7 +195,7 @@ Public Class HydraulicsTests
         StartHG(1).startHGCode = StartHGType.StormApp_Critical
         CALC()
         Dim yc As Double = CircCritical(10, 2)
-        Dim yn As Double = Solve(Function(d) 1.486 / 0.013 * CircArea(2, d) * CircRadius(2, d) ^ (2 / 3) * 0.05 ^ 0.5 - 10, 0.01, 1.5)
+        Dim yn As Double = NormalDepth(10, 2, 0.05)
         Assert.Equal(yn, NDepth(1), 2)
         Assert.True(yn < yc)
         Assert.Equal(110 + yc, HGUP(1), 3)
@@ -229,7 +245,7 @@ Public Class HydraulicsTests
         SetLine(1, 0, 1, 100, 103.5F, 104, MANHOLE)
         CALC()
         Dim yc As Double = CircCritical(0.3, 1)
-        Dim yn As Double = Solve(Function(d) 1.486 / 0.013 * CircArea(1, d) * CircRadius(1, d) ^ (2 / 3) * 0.005 ^ 0.5 - 0.3, 0.01, 0.99)
+        Dim yn As Double = NormalDepth(0.3, 1, 0.005)
         Dim Edn As Double = 103.8957 + HV(0.3, CircArea(1, 0.3957))
         Assert.True(yn > yc)
         Assert.True(104 + yc + HV(0.3, CircArea(1, yc)) > Edn + 100 * (CircSf(0.3, 0.013, 1, 0.3957) + CircSf(0.3, 0.013, 1, yc)) / 2)
@@ -491,7 +507,7 @@ Public Class HydraulicsTests
     ''' A table cell shows Expected to its two decimals (the program works in Single, the hand
     ''' calculation in Double, so the last digit may round either way).
     ''' </summary>
-    Private Shared Sub Near(ByVal Expected As Double, ByVal Text As String, Optional ByVal Tolerance As Double = 0.0051)
+    Friend Shared Sub Near(ByVal Expected As Double, ByVal Text As String, Optional ByVal Tolerance As Double = 0.0051)
         Assert.InRange(Number(Text), Expected - Tolerance, Expected + Tolerance)
     End Sub
 
@@ -547,8 +563,7 @@ Public Class HydraulicsTests
             ' Inlets: the curb opening on grade (line 4) and the grate on grade (line 3) bypass
             ' to the curb opening in sag (line 2), which takes its own flow and both bypasses.
             Dim T As Double = Solve(Function(s) GutterQ(s, 2, 0.1033, 0.02, 0.016, 0.01) - 4, 2.001, 50)
-            Dim LT As Double = 0.6 * 4 ^ 0.42 * 0.01 ^ 0.3 * (1 / (0.016 * (0.02 + (0.1033 - 0.02) * GutterEo(T, 2, 0.1033, 0.02)))) ^ 0.6
-            Dim Captured4 As Double = 4 * (1 - (1 - 5 / LT) ^ 1.8)
+            Dim Captured4 As Double = CurbCaptured(4, 5)
             Panel._REPBUT_2.PerformClick()
             Near(4, Cell(Panel, 4, 2))
             Near(Captured4, Cell(Panel, 4, 4))

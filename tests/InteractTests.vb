@@ -14,30 +14,9 @@ Public Class InteractTests
 #Region "Hand calculation"
     ' From the published equations, with HydraulicsTests' helpers, not by the routines under test.
 
-    ''' <summary>Normal depth of a circular line by Manning: Q = 1.486/n A R^(2/3) S^(1/2), n 0.013.</summary>
-    Private Shared Function NormalDepth(ByVal Q As Double, ByVal D As Double, ByVal S As Double) As Double
-        Return HydraulicsTests.Solve(Function(y) 1.486 / 0.013 * HydraulicsTests.CircArea(D, y) * HydraulicsTests.CircRadius(D, y) ^ (2 / 3) * S ^ 0.5 - Q, 0.000001, D)
-    End Function
-
-    ''' <summary>
-    ''' HEC-22 curb opening on grade taking Q in the network's composite gutter (W 2 ft, Sw 0.1033,
-    ''' Sx 0.02, n 0.016, SL 0.01): captured Q (1 - (1 - L/LT)^1.8), LT = 0.6 Q^0.42 SL^0.3
-    ''' (1/(n Se))^0.6, Se = Sx + (Sw - Sx) Eo at the spread T that carries Q.
-    ''' </summary>
-    Private Shared Function CurbCaptured(ByVal Q As Double, ByVal Length As Double) As Double
-        Dim T As Double = HydraulicsTests.Solve(Function(s) HydraulicsTests.GutterQ(s, 2, 0.1033, 0.02, 0.016, 0.01) - Q, 2.001, 50)
-        Dim LT As Double = 0.6 * Q ^ 0.42 * 0.01 ^ 0.3 * (1 / (0.016 * (0.02 + (0.1033 - 0.02) * HydraulicsTests.GutterEo(T, 2, 0.1033, 0.02)))) ^ 0.6
-        Return Q * (1 - (1 - Length / LT) ^ 1.8)
-    End Function
-
     ''' <summary>A value is the hand value within Tolerance (the program works in Single).</summary>
     Private Shared Sub Near(ByVal Expected As Double, ByVal Actual As Double, Optional ByVal Tolerance As Double = 0.001)
         Assert.InRange(Actual, Expected - Tolerance, Expected + Tolerance)
-    End Sub
-
-    ''' <summary>A grid cell shows the hand value to its two decimals (the last may round either way).</summary>
-    Private Shared Sub Near(ByVal Expected As Double, ByVal Text As String)
-        Near(Expected, Double.Parse(Text, Globalization.CultureInfo.InvariantCulture), 0.0051)
     End Sub
 #End Region
 
@@ -244,9 +223,9 @@ Public Class InteractTests
         ' Line 2 (18 in, 0.5 %, 5.5 cfs), computed on the way: the junction grade of line 1 below
         ' it (about 102.04, line 1 running near critical depth) is under normal depth, which is
         ' above critical (0.96 > 0.90), so the line starts at normal depth and, uniform, ends at it.
-        Dim Yn2 As Double = NormalDepth(5.5, 1.5, 0.005)
-        Near(101.5 + Yn2, HglDn2)
-        Near(102.25 + Yn2, HglUp2)
+        Dim Yn2 As Double = HydraulicsTests.NormalDepth(5.5, 1.5, 0.005)
+        HydraulicsTests.Near(101.5 + Yn2, HglDn2)
+        HydraulicsTests.Near(102.25 + Yn2, HglUp2)
         ' Exit leaves the run unfinished.
         Assert.False(CurrentCalc)
         Assert.False(ErrorCalcStop)
@@ -380,8 +359,8 @@ Public Class InteractTests
                       Captured.Add(Cell(Form.Grid, 2, 3))
                   End Sub)
         ' Line 4's curb opening on grade takes its 4 cfs (HEC-22): 1.94 at 5 ft, 1.97 at 5.1 ft.
-        Near(CurbCaptured(4, 5), Captured(0))
-        Near(CurbCaptured(4, 5.1), Captured(1))
+        HydraulicsTests.Near(HydraulicsTests.CurbCaptured(4, 5), Captured(0))
+        HydraulicsTests.Near(HydraulicsTests.CurbCaptured(4, 5.1), Captured(1))
         Assert.True(Double.Parse(Captured(1)) > Double.Parse(Captured(0)))
         Assert.Equal(5.1F, INL(4), 4)
     End Sub
@@ -403,7 +382,7 @@ Public Class InteractTests
         ' Lines 3 and 4 (15 in, 0.5 %; 2.5 and 4 cfs), not reached before Finish, start at normal
         ' depth (above critical, and above the junction grades of lines 1 and 2 below them) and
         ' keep it; their junctions add K V^2/2g at that depth: access hole 0.15, inlet 0.5.
-        Dim Yn3 As Double = NormalDepth(2.5, 1.25, 0.005), Yn4 As Double = NormalDepth(4, 1.25, 0.005)
+        Dim Yn3 As Double = HydraulicsTests.NormalDepth(2.5, 1.25, 0.005), Yn4 As Double = HydraulicsTests.NormalDepth(4, 1.25, 0.005)
         Near(101.75 + Yn3, HGDN(3))
         Near(102.35 + Yn3, HGUP(3))
         Near(102.35 + Yn3 + 0.15 * HydraulicsTests.HV(2.5, HydraulicsTests.CircArea(1.25, Yn3)), HGJ(3))

@@ -7,7 +7,7 @@ Module APIs
     Public ReadOnly SetROP2 As Func(Of IntPtr, Integer, Integer) = AddressOf NativeMethods.Gdi32.SetROP2
     Public ReadOnly SelectObject As Func(Of IntPtr, IntPtr, IntPtr) = AddressOf NativeMethods.Gdi32.SelectObject
     Public ReadOnly GetStockObject As Func(Of IntPtr, IntPtr) = AddressOf NativeMethods.Gdi32.GetStockObject
-    Public Declare Function GetROP2 Lib "gdi32" (ByVal hdc As Integer) As Integer
+    Public Declare Function GetROP2 Lib "gdi32" (ByVal hdc As IntPtr) As Integer
     Public ReadOnly BitBlt As Func(Of IntPtr, Integer, Integer, Integer, Integer, IntPtr, Integer, Integer, Integer, Boolean) = AddressOf NativeMethods.Gdi32.BitBlt
     ''' <summary>
     ''' The returned brush must be freed with DeleteObject. Restore the previous SelectObject result

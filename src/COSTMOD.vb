@@ -110,8 +110,7 @@ Module COSTMOD
                         Next J
                     End If
                 Else
-                    ' This clears this schedule's whole running total.
-                    DesignLineCost(I6) = 0.0!
+                    ' A size missing from this schedule's table adds no pipe cost.
 
 
                 End If
@@ -154,17 +153,17 @@ Module COSTMOD
                             CClass(I6, I3, 8) = CClass(I6, I3, 8) + 1.0!
                         End If
 
-                        If D > CDepth(I6) + 7 * CIncr(I6) And D <= CDepth(I6) + 8 * CIncr(I6) Then
+                        If D > CDepth(I6) + 7 * CIncr(I6) Then
                             CClass(I6, I3, 9) = CClass(I6, I3, 9) + 1.0!
                         End If
 
-							If Designing Then
-								For J = 1 To 9
-                                DesignLineCost(I6) = DesignLineCost(I6) + CCost(I6, I3, J) * CClass(I6, I3, J)
-                            Next J
-                        End If
                     End If
                 Next I4
+                If Designing Then
+                    For J = 1 To 9
+                        DesignLineCost(I6) = DesignLineCost(I6) + CCost(I6, 0, J) * CClass(I6, 0, J)
+                    Next J
+                End If
             Next I6
         ' Network totals are priced once, after every line has been accumulated.
         If Not Designing Then

@@ -145,7 +145,7 @@ Friend Class CustomReport
         Grid.Redraw = C1.Win.C1FlexGrid.Classic.RedrawSettings.flexRDDirect
 
         SAVEBUT.Enabled = False
-        ColCounter.Text = CustomCols.ToString("0")
+        ColCounter.Text = Grid.Cols.ToString("0")
         ' Nothing has changed since load, so OK starts disabled.
         OKBUT.Enabled = False
     End Sub
@@ -214,9 +214,10 @@ Friend Class CustomReport
             Grid.Col = I
             ' The type comes from the header's position in the combo list, not from its text.
             ' Position 0 maps to type 2 and position 5 maps to type 7. A header that matches no
-            ' entry gives -1 + 2 = 1. The list must be trimmed the same way here and in
+            ' entry gives 0. The list must be trimmed the same way here and in
             ' Grid_Enter, or every type shifts.
-            CustomColType(I) = Array.IndexOf(Grid.ComboList.Split("|"c), Grid.Text) + 2
+            Dim comboIndex As Integer = Array.IndexOf(Grid.ComboList.Split("|"c), Grid.Text)
+            CustomColType(I) = If(comboIndex < 0, 0, comboIndex + 2)
 
             ' Sets each column's unit and stores its format text in CustomColName(I, 3). Most
             ' fields use "4". Coordinates, rim elevations and junction type use "5". The jump and
@@ -546,8 +547,9 @@ Friend Class CustomReport
     ''' until OK is pressed again.
     ''' </summary>
     Private Sub SAVEBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SAVEBUT.Click
-        ' With Resume Next, a failure in any step below is skipped silently and the handler
-        ' carries on with the next line.
+        ' With Resume Next, a failure in any step below is skipped and the handler carries on
+        ' with the next line. A failure to open the file is reported at once, one while writing it
+        ' after it is closed.
         On Error Resume Next
         CMDialog1Save.InitialDirectory = LocalRootFolderStormSewers
         CMDialog1Save.Filter = My.Resources.CustomReport__rpt_Files_filter
@@ -558,7 +560,9 @@ Friend Class CustomReport
         If (CMDialog1Save.FileName = "") Then Exit Sub
         ' The False argument overwrites an existing file rather than appending. Encoding.ASCII
         ' writes any non-ASCII character in the title as "?".
+        Err.Clear()
         Dim sw = My.Computer.FileSystem.OpenTextFileWriter(CMDialog1Save.FileName, False, System.Text.Encoding.ASCII)
+        If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : GoTo 100
 
         HHWriteLine(sw, TitleBox.Text)
         HHWriteLine(sw, Grid.Cols)
@@ -571,6 +575,7 @@ Friend Class CustomReport
         Next
 
         sw.Close()
+        If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation)
 100:
         On Error GoTo 0
     End Sub

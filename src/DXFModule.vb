@@ -208,9 +208,24 @@ Module DXFModule
                         ' than separate VERTEX entries. The flags are read once before the vertex
                         ' loop, and a code 70 met inside the loop is handled the same way.
                         Dim C, D As Boolean
+                        Dim LwColor As Short
                         D = False
                         C = True
+                        LwColor = 0
+                        A1 = LineInput(1)
                         Do Until HHVal(A1) = 70
+                            If HHVal(A1) = 8 Then
+                                A1 = LineInput(1)
+                                For X = 1 To UBound(DXFLayer)
+                                    If DXFLayer(X).Equals(A1) Then
+                                        LwColor = ColorConvert(DXFColor(X)) : Exit For
+                                    End If
+                                Next
+                            ElseIf HHVal(A1) = 62 Then
+                                A1 = LineInput(1) : LwColor = ColorConvert(HHVal(A1))
+                            Else
+                                A1 = LineInput(1)
+                            End If
                             A1 = LineInput(1)
                         Loop
                         A1 = LineInput(1) 'flags
@@ -224,13 +239,14 @@ Module DXFModule
                                     A1 = LineInput(1)
                                     For X = 1 To UBound(DXFLayer)
                                         If DXFLayer(X).Equals(A1) Then
-                                            DXFL(5, LineX) = ColorConvert(DXFColor(X)) : Exit For
+                                            LwColor = ColorConvert(DXFColor(X)) : Exit For
                                         End If
                                     Next
                                 Case 10
                                     ' Each code 10 opens a new column before storing its X, so the
                                     ' code 20 that follows writes Y into the same column.
                                     LineX = LineX + 1 : ReDim Preserve DXFL(5, LineX)
+                                    DXFL(5, LineX) = LwColor
                                     A1 = LineInput(1) : DXFL(3, LineX) = HHVal(A1)
                                 Case 20
                                     A1 = LineInput(1) : DXFL(4, LineX) = HHVal(A1)
@@ -243,7 +259,7 @@ Module DXFModule
                                         DXFL(2, LineX) = DXFL(4, LineX - 1)
                                     End If
                                 Case 62
-                                    A1 = LineInput(1) : DXFL(5, LineX) = ColorConvert(HHVal(A1))
+                                    A1 = LineInput(1) : LwColor = ColorConvert(HHVal(A1))
                                 Case 0
                                     StopMe = 1
                                 Case 70
@@ -353,6 +369,8 @@ L1:
                             ' $EXTMAX ends the header scan, so $EXTMIN is picked up only if it
                             ' appears first.
                             StopMe = 1
+                        Case "ENDSEC"
+                            DXFMaxX = 0 : StopMe = 1
                     End Select
                 Loop
             End If
@@ -383,13 +401,13 @@ L1:
             If "ENTITIES".Equals(A1) OrElse "AcDbEntity".Equals(A1) Then
                 E = "ENTITIES"
                 A1 = LineInput(1)
-                Do Until "ENDSEC".Equals(A1)
+                Do Until "ENDSEC".Equals(A1) OrElse EOF(1)
                     A1 = LineInput(1)
                     ' Only LINE, POLYLINE, LWPOLYLINE and ARC widen the extents here. CIRCLE is
                     ' passed over, although DXFBACK still loads it.
                     Select Case A1
                         Case "LINE"
-                            Do Until StopMe = 1
+                            Do Until StopMe = 1 OrElse EOF(1)
                                 A1 = LineInput(1)
                                 Select Case HHVal(A1)
                                     Case 8
@@ -418,10 +436,10 @@ L1:
                             Loop
                             StopMe = 0
                         Case "POLYLINE"
-                            Do Until "SEQEND".Equals(A1)
+                            Do Until "SEQEND".Equals(A1) OrElse EOF(1)
                                 A1 = LineInput(1)
                                 If "VERTEX".Equals(A1) Then
-                                    Do Until StopMe = 1
+                                    Do Until StopMe = 1 OrElse EOF(1)
                                         A1 = LineInput(1)
                                         Select Case HHVal(A1)
                                             Case 8
@@ -444,7 +462,7 @@ L1:
                                 End If
                             Loop
                         Case "LWPOLYLINE"
-                            Do Until StopMe = 1
+                            Do Until StopMe = 1 OrElse EOF(1)
                                 A1 = LineInput(1)
                                 Select Case HHVal(A1)
                                     Case 8
@@ -469,7 +487,7 @@ L1:
                             ' next. Only the centre and the two end points widen the extents, not
                             ' the curve between them.
                             TempX = 0 : TempY = 0 : TempR = 0
-                            Do Until StopMe = 1
+                            Do Until StopMe = 1 OrElse EOF(1)
                                 A1 = LineInput(1)
                                 Select Case HHVal(A1)
                                     Case 8

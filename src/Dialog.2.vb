@@ -346,7 +346,7 @@ Partial Friend Class Dialog
                 CLBUT.Visible = False
                 GABUT.Visible = True
                 GLBUT.Visible = True
-                GLBUT.Visible = False
+                CAPBUT.Visible = False
 
                 ' On grade the open area is not entered and bypass is allowed. In sag the open
                 ' area is entered and bypass is off.

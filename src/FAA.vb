@@ -91,7 +91,7 @@ Friend Class FAA
 
     Private Sub PRINTBUT_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PRINTBut.Click
 
-        ' Any print error jumps to PrintERR, which leaves without a message.
+        ' Any print error jumps to PrintERR, which ends the document and shows the error to the user.
         On Error GoTo PrintERR
         Preview = False
         SetDefaultPrinter(ShowPrinter(Me))
@@ -115,6 +115,13 @@ Friend Class FAA
         System.Windows.Forms.Application.DoEvents()
         Exit Sub
 PrintERR:
+        Msg = Err.Description
+        On Error GoTo -1
+        On Error Resume Next
+        mainmenu.Printer.EndDoc()
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+        On Error GoTo 0
+        MsgBox(Msg, MsgBoxStyle.Exclamation, My.Resources.FAAStorm_Talvavan_Hydrographs)
 
     End Sub
 

@@ -355,7 +355,7 @@ Friend Class GlobalEdit
             ToLineNo = CShort(HHVal(ToLine.Text))
             ' From greater than To is rejected and the dialog stays open. Equal values edit a
             ' single line.
-            If HHVal(FromLine.Text) > HHVal(ToLine.Text) Then
+            If HHVal(FromLine.Text) > HHVal(ToLine.Text) Or FromLineNo < 1 Then
                 Msg = My.Resources.GlobalEdit_Invalid_range_of_lines_
                 MsgBox(Msg, MsgBoxStyle.Critical, My.Resources.StormApp_Data_Error)
                 FromLine.Focus()

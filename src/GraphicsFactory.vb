@@ -134,8 +134,9 @@ Friend Class GraphicsFactory
         ' If the family cannot show the requested combination, the change is dropped and the
         ' current font stays.
         If m_font.FontFamily.IsStyleAvailable(style) Then
+            Dim newFont As Font = New Font(FontName, FontSize, style)
             m_font.Dispose()
-            m_font = New Font(FontName, FontSize, style)
+            m_font = newFont
         End If
     End Sub
 
@@ -272,8 +273,9 @@ Friend Class GraphicsFactory
                     style = MakeFontStyle(style, FontStyle.Strikeout, Not FontStrikethru)
                 End If
 
+                Dim newFont As Font = New Font(family, FontSize, style)
                 m_font.Dispose()
-                m_font = New Font(family, FontSize, style)
+                m_font = newFont
             Catch ex As System.ArgumentException
                 m_font.Dispose()
                 m_font = CType(SystemFonts.DefaultFont.Clone(), Font)
@@ -298,8 +300,9 @@ Friend Class GraphicsFactory
                 Err.Raise(380)
             End If
 
+            Dim newFont As Font = New Font(m_font.Name, value, m_font.Style)
             m_font.Dispose()
-            m_font = New Font(m_font.Name, value, m_font.Style)
+            m_font = newFont
         End Set
     End Property
 

@@ -15,9 +15,9 @@ Friend Partial Class HelpAbout
         Me.SetBounds(CType((Windows.Forms.Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2, Integer), CType((Windows.Forms.Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2, Integer), 0, 0, Windows.Forms.BoundsSpecified.X Or Windows.Forms.BoundsSpecified.Y)
 
         'Display version information from AssemblyInfo.vb
-        Dim VersionString As Object = CDbl(My.Application.Info.Version.Major & "." &
-                            My.Application.Info.Version.Minor &
-                            My.Application.Info.Version.Revision)
+        Dim VersionString As Object = My.Application.Info.Version.Major & "." &
+                            My.Application.Info.Version.Minor & "." &
+                            My.Application.Info.Version.Revision
         TextBox.Text = _
                 My.Resources.StormApp_Talvavan_Storm_Sewers_Extension_for_AutoCAD__Civil_3D__ & vbCr _
                 & String.Format(My.Resources.HelpAbout_Version___0_____by_Autodesk__Inc_, VersionString) & vbCr _

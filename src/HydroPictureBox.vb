@@ -31,6 +31,7 @@ Public Class HydroPictureBox
                 Dim currentImage As Image = Me.Image
                 Dim imageGraphics As Graphics = Graphics.FromImage(currentImage)
                 imageGraphics.Clear(MyBase.BackColor)
+                imageGraphics.Dispose()
                 Me.Image = currentImage
             End If
         End If
@@ -219,6 +220,7 @@ Public Class HydroPictureBox
     ''' </summary>
     Public Sub Print()
         CurrentX = 0
+        If m_hdc <> IntPtr.Zero Then ReleaseHDC()
         CurrentY += m_coordinateSpace.FromPixelsHeight(G.MeasureString("W", Font).Height)
     End Sub
 
@@ -291,13 +293,17 @@ Public Class HydroPictureBox
             pixelPoints(i).X = m_coordinateSpace.ToPixelsX(points(i).X)
             pixelPoints(i).Y = m_coordinateSpace.ToPixelsY(points(i).Y)
         Next
-        G.FillPolygon(New SolidBrush(ColorTranslator.FromOle(color)), pixelPoints)
+        If m_hdc <> IntPtr.Zero Then ReleaseHDC()
+        Using polygonBrush As New SolidBrush(ColorTranslator.FromOle(color))
+            G.FillPolygon(polygonBrush, pixelPoints)
+        End Using
     End Sub
 
     ''' <summary>
     ''' x1 and y1 are pixels, passed to DrawImage without scaling.
     ''' </summary>
     Public Sub PaintPicture(ByVal picture As Image, ByVal x1 As Single, ByVal y1 As Single)
+        If m_hdc <> IntPtr.Zero Then ReleaseHDC()
         G.DrawImage(picture, x1, y1)
     End Sub
 
@@ -351,6 +357,7 @@ Public Class HydroPictureBox
             Dim bmp As New Bitmap(1, 1)
             bmp.SetPixel(0, 0, ColorTranslator.FromOle(color))
             G.DrawImage(bmp, pixelsX, pixelsY)
+            bmp.Dispose()
         Else
             Dim p As Pen = m_graphicsFactory.CreateDrawPen(color)
             G.DrawLine(p, pixelsX, pixelsY, pixelsX + 1, pixelsY)
@@ -812,10 +819,12 @@ Public Class HydroPictureBox
         If m_hdc <> IntPtr.Zero Then ReleaseHDC()
         APIs.BitBlt(NativeMethods.Gdi32.GetHdc(bmpGraphics, m_bmp), 0, 0, m_preWidth, m_preHeight, Me.hdc, 0, 0, 13369376)
         bmpGraphics.ReleaseHdc()
+        bmpGraphics.Dispose()
         If m_hdc <> IntPtr.Zero Then ReleaseHDC()
         ' Frees the brush created by SelectBrush.
         If m_hgdiBrush <> IntPtr.Zero Then
             APIs.DeleteObject(m_hgdiBrush)
+            m_hgdiBrush = IntPtr.Zero
         End If
         Me.Image = m_bmp
     End Sub

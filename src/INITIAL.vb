@@ -335,29 +335,6 @@ Friend Class INITIAL
 		End If
 		If CapOption.Checked Then CAP = 4 'NEWNEW
 
-		' The reset options apply only to CAP 1 and 2. FULL and CapOption disable those check
-		' boxes.
-		If CAP <= 2 Then  '2/11/06
-			If CheckResetPipes.CheckState = CheckState.Checked Then
-				For X = 1 To LOP 'from 4/9/01
-					PRISE(X) = 0
-					PSPAN(X) = 0
-				Next X
-			End If
-			If CheckResetInv.CheckState = CheckState.Checked Then
-				For X = 1 To LOP 'from 4/9/01
-					INVU(X) = 0 'added 5/15/05
-					' Downstream inverts of non-outfall lines are always cleared when resetting
-					' inverts.
-					If DNSLN(X) > 0 Then
-						INVD(X) = 0
-					Else
-						If CheckHoldOutfall.CheckState = CheckState.Checked Then INVD(X) = 0 'added 5/15/05
-					End If
-				Next X
-			End If
-		End If
-
 		Title2 = My.Resources.StormApp_Data_Error
 
 		If RTN.SelectedIndex = 0 Then
@@ -383,6 +360,29 @@ Friend Class INITIAL
 			mainmenu.GetCurrentInstance.MNUUNDO.Enabled = True
 
 			mainmenu.GetCurrentInstance.MNUUNDO.Text = My.Resources.initial_Undo_Compute
+
+			' The reset options apply only to CAP 1 and 2. FULL and CapOption disable those check
+			' boxes.
+			If CAP <= 2 Then  '2/11/06
+				If CheckResetPipes.CheckState = CheckState.Checked Then
+					For X = 1 To LOP 'from 4/9/01
+						PRISE(X) = 0
+						PSPAN(X) = 0
+					Next X
+				End If
+				If CheckResetInv.CheckState = CheckState.Checked Then
+					For X = 1 To LOP 'from 4/9/01
+						INVU(X) = 0 'added 5/15/05
+						' Downstream inverts of non-outfall lines are always cleared when resetting
+						' inverts.
+						If DNSLN(X) > 0 Then
+							INVD(X) = 0
+						Else
+							If CheckHoldOutfall.CheckState <> CheckState.Checked Then INVD(X) = 0 'added 5/15/05
+						End If
+					Next X
+				End If
+			End If
 		End If
 		If CAP <> 10 Then
 			Call TableUpdate()

@@ -98,8 +98,10 @@ Partial Friend Class INTERACT
     Private Sub PlotDirector()
         Dim Txt As String
         Dim X As Short
-        Dim MyFontConstant2 As New System.Drawing.Font(LockInvBut.Font, FontStyle.Bold)
-        LockInvBut.Font = MyFontConstant2
+        If Not LockInvBut.Font.Bold Then
+            Dim MyFontConstant2 As New System.Drawing.Font(LockInvBut.Font, FontStyle.Bold)
+            LockInvBut.Font = MyFontConstant2
+        End If
         Pic.ForeColor = vbBlack
         Pic.BackColor = Color.White
         ' The first two branches exit early; any other selection falls through to the plan setup
@@ -243,13 +245,15 @@ Partial Friend Class INTERACT
             .Print(My.Resources.StormApp_Talvavan_Storm_Sewers_Extension_for_AutoCAD__Civil_3D__)
             .FontSize = 10
         End With
-        ' An error from EndDoc is dropped and the routine returns normally.
+        ' An error from EndDoc is shown to the user and passed on to the caller.
         On Error GoTo L0
         mainmenu.Printer.EndDoc()
         On Error GoTo 0
         Exit Sub
 L0:
-        On Error GoTo 0
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        ' Passed on so QPRINTBUT_ClickEvent does not also report printing complete.
+        Err.Raise(Err.Number, Err.Source, Err.Description)
     End Sub
     Private Sub Profile()
         Dim CU As Short

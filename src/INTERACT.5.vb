@@ -142,8 +142,6 @@ Partial Friend Class INTERACT
         Select Case INLTYPE(SS)
             Case MAINMOD.MANHOLE, MAINMOD.addition, MAINMOD.NOJUNCTION
                 Dim NewFont As Font
-                NewFont = New System.Drawing.Font(Font, System.Drawing.FontStyle.Strikeout)
-                Font = NewFont
                 ' Only lines whose DNSLN is SS are drawn, each from the junction at angle ANG in
                 ' degrees with length RLC.
                 For X = LOP To 1 Step -1 ' plot pipes
@@ -1809,17 +1807,17 @@ Partial Friend Class INTERACT
         ' velocity exceeds it.
         If GutterVel(SS) > InlSplashOverVel(SS) And InlSplashOverVel(SS) > 0 Then
             Pic.FontBold = True
-            Text = My.Resources.resources.StormApp_Warning
+            strText = My.Resources.resources.StormApp_Warning
             Pic.ForeColor = QBColor(4)
             Pic.CurrentX = Pic.ScaleLeft + (0.5 * Pic.TextWidth("A"))
             Pic.CurrentY = Pic.ScaleTop + Pic.ScaleHeight - (Pic.TextHeight("A") * 2)
-            Pic.Print(Text)
-            Text = My.Resources.resources.mainmod_The_gutter_velocity_is_greater_than_the_splash_over_velocity__Please_consider_a_longer_grate_
+            Pic.Print(strText)
+            strText = My.Resources.resources.mainmod_The_gutter_velocity_is_greater_than_the_splash_over_velocity__Please_consider_a_longer_grate_
             Pic.DrawWidth = 1
             Pic.ForeColor = QBColor(0)
             Pic.CurrentX = Pic.ScaleLeft + (0.5 * Pic.TextWidth("A"))
             Pic.CurrentY = Pic.ScaleTop + Pic.ScaleHeight - Pic.TextHeight("A")
-            Pic.Print(Text)
+            Pic.Print(strText)
             Pic.FontBold = False
         End If
 

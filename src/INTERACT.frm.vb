@@ -418,7 +418,7 @@ Partial Friend Class INTERACT
                 Case 3
                     ' Case 3 is the downstream invert. ABUT is enabled only when this line's DNSLN
                     ' is not zero.
-                    If DNSLN(LINUM(PlotLineNo)) = 0 Then
+                    If DNSLN(PlotLineNo) = 0 Then
                         ABUT.Enabled = False
                     Else
                         ABUT.Enabled = True
@@ -427,7 +427,7 @@ Partial Friend Class INTERACT
                     CarryUpBut.Enabled = False
                     ' Carrying a change down needs both a pending elevation change and a nonzero
                     ' DNSLN.
-                    If ElevChange <> 0 And DNSLN(LINUM(PlotLineNo)) > 0 Then
+                    If ElevChange <> 0 And DNSLN(PlotLineNo) > 0 Then
                         CarryDnBut.Enabled = True
                     Else
                         CarryDnBut.Enabled = False
@@ -435,7 +435,7 @@ Partial Friend Class INTERACT
                 Case 4
                     AlignMCVDnBut.Enabled = NatGrd
                     ABUT.Enabled = True
-                    If ElevChange <> 0 And DNSLN(LINUM(PlotLineNo)) > 0 Then
+                    If ElevChange <> 0 And DNSLN(PlotLineNo) > 0 Then
                         CarryDnBut.Enabled = True
                     Else
                         CarryDnBut.Enabled = False

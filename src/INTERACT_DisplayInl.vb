@@ -296,7 +296,7 @@ Partial Friend Class INTERACT
 
 
             For I = 0 To .Cols - 1
-                .ColWidth(I) = ((Grid2.Width - .ColWidth(0)) / (.Cols - 1)) - 1
+                .ColWidth(I) = (Grid2.Width / .Cols) - 1
             Next
 
             .Row = 0

@@ -88,6 +88,7 @@ Partial Friend Class INTERACT
             ' matching the quarter-span window applied on click. On an 800 pixel wide picture it
             ' spans e.X - 200 to e.X + 200.
             imageGraphics.DrawRectangle(Pn1, CInt(e.X - .Width / 4), CInt(e.Y - .Height / 4), CInt(.Width / 2), CInt(.Height / 2))
+            imageGraphics.Dispose()
             .Image = Ima
         End With
     End Sub
@@ -125,9 +126,10 @@ Partial Friend Class INTERACT
         System.Windows.Forms.Application.DoEvents()
         Call PrintPictureToFitPage()
         Me.Cursor = System.Windows.Forms.Cursors.Default
+        Dim PrintFailed As Boolean = (Err.Number <> 0)
         On Error GoTo 0
-        ' No completion message is shown for a print preview.
-        If mainmenu.Printer.PrintAction <> Printing.PrintAction.PrintToPreview Then
+        ' No completion message is shown for a print preview or when printing raised an error.
+        If Not PrintFailed AndAlso mainmenu.Printer.PrintAction <> Printing.PrintAction.PrintToPreview Then
             Msg = My.Resources.StormApp_Printing_complete_
             MsgBox(Msg, MsgBoxStyle.Information, My.Resources.StormApp_Talvavan_Storm_Sewers_Extension)
         End If

@@ -285,7 +285,7 @@ Partial Public Class mainmenu
 
 
                 For I = 7 To 8
-                    If MAINMOD.DA1(I) > 0.0 Or MAINMOD.DA2(I) > 0.0 Or MAINMOD.DA3(I) > 0.0 Then
+                    If MAINMOD.DA1(EL) > 0.0 Or MAINMOD.DA2(EL) > 0.0 Or MAINMOD.DA3(EL) > 0.0 Then
                         TDBGrid1.Splits(0).DisplayColumns(I).Locked = True
                     Else
                         TDBGrid1.Splits(0).DisplayColumns(I).Locked = False
@@ -468,10 +468,12 @@ Partial Public Class mainmenu
                             End If
                         End If
                         ANGL = ANGL - BEARING(DNSLN(I))
-                        ' Only values above 180 are wrapped. For example, a raw 170 minus a
+                        ' Values outside -180 to 180 are wrapped. For example, a raw 170 minus a
                         ' downstream bearing of -170 gives 340, which becomes -20.
                         If ANGL > C180 Then
                             ANGL = ANGL - C360
+                        ElseIf ANGL < -1 * C180 Then
+                            ANGL = ANGL + C360
                         End If
                         ANG(I) = ANGL
                         ' Lines are processed in ascending order. A downstream line with a lower

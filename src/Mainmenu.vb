@@ -186,7 +186,7 @@ Partial Public Class mainmenu
     ''' A Declare with no Ansi, Unicode or Auto modifier marshals its String arguments as ANSI. Text
     ''' outside the system code page does not survive the call unchanged.
     ''' </summary>
-    Private Declare Function ShellExecute Lib "shell.dll" Alias "ShellExecute" (ByVal hWnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
+    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hWnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
     ''' <summary>
     ''' These are bit flags for dwFlags and can be combined with Or. Short widens to the Integer
     ''' parameter implicitly, so no cast is needed at the call.

@@ -904,7 +904,8 @@ oops:
                             Input(1, YCRDD(t3))
                             Input(1, USta(0, t3))
                             Input(1, USta(1, t3))
-                            Input(1, StrType(t3))
+                            Input(1, t4)
+                            StrType(t3) = EnumFuncs.StringToEnum(GetType(StructureType), t4, False)
                             Input(1, StrLen(t3))
                             Input(1, StrWid(t3))
                             Input(1, t4)
@@ -1695,7 +1696,7 @@ oops:
             SegDepUp(J) = HG2 - InvertA
             If SegDepUp(J) > PRISE(X) Then SegDepUp(J) = PRISE(X)
             If LTYPE(X) = LineType.StormApp_Box Then
-                CentroidDepth = SegDepDn(J) * 0.5
+                CentroidDepth = SegDepUp(J) * 0.5
             Else
                 RelDepth = SegDepUp(J) / PRISE(X)
                 CentroidDepth = GetCentroid(RelDepth)
@@ -1778,8 +1779,8 @@ oops:
                     If JmpLen(X) < 0 Then JmpLen(X) = 0
                     HGJ2(X) = INVD(X) + SLINV(X) * JmpLoc(X) + SegDepDn(J)
                     HVJ2(X) = SegHVDn(J)
-                    HGJ1(X) = INVD(X) + SLINV(X) * (JmpLoc(X) + JmpLen(X)) + SegDepUp(J)
-                    HVJ1(X) = SegHVUp(J)
+                    HGJ1(X) = INVD(X) + SLINV(X) * (JmpLoc(X) + JmpLen(X)) + SegDepUp(NSeg - J)
+                    HVJ1(X) = SegHVUp(NSeg - J)
                     Jump(X) = True
                     Exit For
                 End If

@@ -79,9 +79,8 @@ Module Module2
 		sName = LocalRootFolderStormSewers & "\TempStorm.tmp"
 		
 		' Append is False, so each call replaces the earlier snapshot and only the latest state
-		' can be restored. ASCII encoding writes any non-ASCII character in label text or font
-		' names as '?'.
-		fp = My.Computer.FileSystem.OpenTextFileWriter(sName, False, System.Text.Encoding.ASCII)
+		' can be restored. The default encoding is the one FileOpen uses in UndoFromTempFile.
+		fp = My.Computer.FileSystem.OpenTextFileWriter(sName, False, System.Text.Encoding.Default)
 		
 		'UPGRADE_WARNING: Write has been changed to WriteLine which has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="9B7D5ADD-D8FE-4819-A36C-6DEDAF088CC7"'
 		HHWriteLine(fp, Global.Storm.My.Resources.Resources.Module2_Talvavan_Storm_Sewers_Temp_file)
@@ -458,8 +457,8 @@ Module Module2
 
     Public Function GetVersionInfo(ByVal sFile As String) As String
         Dim fvi As System.Diagnostics.FileVersionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(sFile)
-        ' An empty version string is shown as the N/A resource text rather than as a blank.
-        If fvi.FileVersion.Length = 0 Then
+        ' A missing or empty version string is shown as the N/A resource text rather than as a blank.
+        If String.IsNullOrEmpty(fvi.FileVersion) Then
             GetVersionInfo = My.Resources.Module2_N_A
         Else
             GetVersionInfo = fvi.FileVersion

@@ -402,7 +402,7 @@ JUMPOUTofLOOP:
                 ' structures gets a LabelY. It is then printed flat below with a leader. LabelY =
                 ' 0 means the label is printed along the pipe instead. LabelWidthUp is reused
                 ' here, so node placement must already be done.
-                If LabelWidthUp * 1.1 > XCORD(X) - MAINMOD.StrLen(LINUM(X)) * 0.5 - (XCORD(X - 1) + MAINMOD.StrLen(MAINMOD.DNSLN(LINUM(X)))) Then
+                If LabelWidthUp * 1.1 > XCORD(X) - MAINMOD.StrLen(LINUM(X)) * 0.5 - (XCORD(X - 1) + MAINMOD.StrLen(MAINMOD.DNSLN(LINUM(X))) * 0.5) Then
                     If MAINMOD.INVD(LINUM(X)) > StartY + YSCALE Then
                         LabelY(X) = MAINMOD.INVD(LINUM(X)) - YSCALE + System.Math.Abs(PlanPic.TextHeight(LabelWidthUp))
                     Else
@@ -697,7 +697,7 @@ JUMPOUTofLOOP:
                             If XUP = XCORD(X) Then
                                 PlanPic.Line(XUP, YUP + 1.0 * Radi, XUP, GRND + 1.0 * Radi, RGB(0, 0, 0), False, False)
                             Else
-                                PlanPic.Line(XUP, YUP + 1.0 * Radi, XUP, MAINMOD.INVD(LINUM(X)) + (MAINMOD.SLINV(LINUM(X)) * XUP) + (1.25 * MAINMOD.PRISE(LINUM(X))), RGB(0, 0, 0), False, False)
+                                PlanPic.Line(XUP, YUP + 1.0 * Radi, XUP, MAINMOD.INVD(LINUM(X)) + (MAINMOD.SLINV(LINUM(X)) * (XUP - XCORD(X - 1))) + (1.25 * MAINMOD.PRISE(LINUM(X))), RGB(0, 0, 0), False, False)
                             End If
                             Select Case Y
                                 Case 1
@@ -893,7 +893,7 @@ JUMPOUTofLOOP:
                     LabelText = LabelText & My.Resources.StormApp_BlankAtBlank & (MAINMOD.SLINV(LINUM(X)) * 100).ToString(MAINMOD.UnitFormat) & My.Resources.StormApp_PercentMark
                     TextL = XCORD(X) - XCORD(X - 1)
                     LabelText = MAINMOD.RLC(LINUM(X)).ToString(MAINMOD.LineFormat) & LText & My.Resources.StormApp_BlankLinkBlank & LabelText
-                    TextL = PlanPic.TextHeight(LabelText)
+                    TextL = PlanPic.TextWidth(LabelText)
 
                     ' A non-zero LabelY selects a flat label with a leader. Zero selects text
                     ' along the pipe.
@@ -990,6 +990,7 @@ JUMPOUTofLOOP:
 
         Catch ex As Exception
             'Handle error
+            Cursor = System.Windows.Forms.Cursors.Default
             VB.MsgBox(My.Resources.planprof_Invalid_data__Cannot_plot_, VB.MsgBoxStyle.Critical, My.Resources.StormApp_Plotting_Error)
             ' Font and pen settings that may have been changed mid-draw are restored so the next
             ' draw starts the same.

@@ -148,8 +148,8 @@ Error1:
             Else
                 'ok to print...
                 PlanPic.Refresh()
-                ' Errors from here on are ignored, so the cursor is always restored.
-                On Error Resume Next
+                ' Errors from here on go to the handler, so the cursor is always restored.
+                On Error GoTo ErrorHandler
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
                 Plotting = 1
 
@@ -180,6 +180,7 @@ Error1:
         End If
 ErrorHandler:
         Me.Cursor = System.Windows.Forms.Cursors.Default
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.StormApp_Talvavan_Storm_Sewers_Extension)
     End Sub
 
     Private Sub PrintButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintButton.Click
@@ -303,7 +304,7 @@ ExitSub:
             XLock.ImageIndex = 1
         Else
             XCOMBO.Enabled = True
-            XLock.ImageIndex = 1
+            XLock.ImageIndex = 0
         End If
 
         DrawProfile()

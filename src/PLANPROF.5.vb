@@ -87,7 +87,7 @@ Partial Friend Class PLANPROF
                 If XCORD(X + 1) - LabelWidthDn > XCORD(X) + LabelWidthUp Then
                     LabelX(X) = XCORD(X)
                 Else
-                    If XCORD(X) - LabelWidthDn > LabelX(X - 1) + LabelWidthUp Then
+                    If XCORD(X) - LabelWidthUp - LabelWidthDn > LabelX(X - 1) + LabelWidthUp Then
                         LabelX(X) = XCORD(X) - LabelWidthUp
                     Else
                         LabelX(X) = LabelX(X - 1) + LabelWidthUp + LabelWidthDn
@@ -132,7 +132,7 @@ Partial Friend Class PLANPROF
             ' The label text built above is rebuilt the same way in the pipe-label pass. A format
             ' change made in only one place makes this width estimate disagree with the printed
             ' text.
-            LabelWidthUp = CSng(Len(LabelText) * THTL * 0.9 * TextScaleY)
+            LabelWidthUp = CSng(Len(LabelText) * THTL * 0.9)
 
             ' Slope in degrees times the vertical exaggeration gives the drawn angle. Slope 0.01
             ' is 0.573 degrees, which becomes 5.73 at exaggeration 10.
@@ -140,7 +140,7 @@ Partial Friend Class PLANPROF
             Angle = CSng(Angle * 57.29578)
             Angle *= UnitRhXS
             '
-            If LabelWidthUp > (XCORD(X) - StrLen(LINUM(X)) * 0.5 - (XCORD(X - 1) + StrLen(DNSLN(LINUM(X))))) Or Angle >= 45 Then
+            If LabelWidthUp > (XCORD(X) - StrLen(LINUM(X)) * 0.5 - (XCORD(X - 1) + StrLen(DNSLN(LINUM(X))) * 0.5)) Or Angle >= 45 Then
                 ' LabelY values are elevations, so drawing heights are divided by UnitRhXS. A
                 ' leader label sits 5 text heights below the downstream invert. When that invert
                 ' is within one grid row of StartY, it sits 2 text heights above the grid bottom

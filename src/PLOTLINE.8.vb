@@ -129,6 +129,7 @@ Partial Friend Class PLOTLINE
             ' The half-size rectangle centred on the cursor matches the window that a click will
             ' zoom to.
             NewGraphics.DrawRectangle(ZOOMRectangle, CInt(eventArgs.X - Pic.Width / 4), CInt(eventArgs.Y - Pic.Height / 4), CInt(Pic.Width / 2), CInt(Pic.Height / 2))
+            NewGraphics.Dispose()
             Pic.Image = TmpImage
         End If
     End Sub
@@ -399,7 +400,7 @@ ErrHandler:
 
         ' A second click on the zoom button ends zoom mode the same way releasing the mouse does.
         If ZoomOn Then
-            Pic_MouseUp(eventSender, eventArgs)
+            Pic_MouseUp(eventSender, Nothing)
             Cursor = System.Windows.Forms.Cursors.Default
         Else
             ZoomOn = True
@@ -435,6 +436,15 @@ ErrHandler:
                 Beep()
                 Exit Sub
             End If
+        End If
+
+        If ZoomOn Then
+            ImaBuf1.Dispose()
+            ImaBuf1 = Nothing
+            ImaBuf2.Dispose()
+            ImaBuf2 = Nothing
+            oldImage.Dispose()
+            oldImage = Nothing
         End If
 
         ' ZoomOn is True only for the duration of this Plot call.

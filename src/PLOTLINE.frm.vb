@@ -106,7 +106,8 @@ Partial Friend Class PLOTLINE
             PageAspect = PageWidth / PageHeight
             ' The picture is fitted to whichever page side limits it. For a page of 10 by 7.5
             ' (aspect 1.33), a picture of aspect 2 takes the first branch and gets XX = 10, YY =
-            ' 5. A picture of aspect 1 takes the second branch and gets YY = 7.5, XX = 7.5.
+            ' 5. A picture of aspect 1 takes the second branch and gets YY = 6.25, XX = 6.25, so
+            ' that the picture, started a fifth of its height down, still ends at the page bottom.
             If PicAspect >= PageAspect Then
                 'Project's image is generally wider than the page.
                 .ScaleMode = 0
@@ -114,8 +115,8 @@ Partial Friend Class PLOTLINE
                 YY = .ScaleY(CSng(PageWidth / PicAspect), 8, .ScaleMode)
             Else
                 'Project's image is generally taller than the page.
-                YY = .ScaleY(CSng(PageHeight), 8, .ScaleMode)
-                XX = .ScaleX(CSng(PageHeight * PicAspect), 8, .ScaleMode)
+                YY = .ScaleY(CSng(PageHeight / 1.2), 8, .ScaleMode)
+                XX = .ScaleX(CSng(PageHeight / 1.2 * PicAspect), 8, .ScaleMode)
             End If
 
             ' The picture starts 5% of the fitted width in from the left and is drawn at 90% of

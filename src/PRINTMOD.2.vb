@@ -384,6 +384,7 @@ Partial Module PRINTMOD
                 Case hx
                     ' The suffix flags the upstream EGL as set by inlet control.
                     OPr.Write((HGUP(X) + HVUP(X)).ToString(UnitFormat) + My.Resources.Resources.StormApp_i)
+                    Note4 = True
                 Case Else
                     OPr.Write((HGUP(X) + HVUP(X)).ToString(UnitFormat))
             End Select

@@ -63,11 +63,11 @@ Module PRINTTR55
         ' Segments 2 and 3 are ignored.
         OPr.Write(String.Format(My.Resources.PRINTTR5Storm_Flow_length__0_, unitTypeMap.lookUpDisplayString(UnitFeet)))
         OPr.CurrentX = 28
-        OPr.Write("=  " + SHALLOWFL(EL, 1).ToString(UnitFormat))
+        OPr.Print("=  " + SHALLOWFL(EL, 1).ToString(UnitFormat))
         OPr.CurrentX = 5
         OPr.Write(My.Resources.PRINTTR5Storm_Watercourse_slope____)
         OPr.CurrentX = 28
-        OPr.Write("=  " + SHALLOWSLOPE(EL, 1).ToString("0.00"))
+        OPr.Print("=  " + SHALLOWSLOPE(EL, 1).ToString("0.00"))
 
         OPr.CurrentX = 5
         OPr.Write(My.Resources.PRINTTR5Storm_Runoff_coefficient__C_)
@@ -158,7 +158,7 @@ Module PRINTTR55
         OPr.FontBold = True
         OPr.FontUnderline = True
         OPr.CurrentX = 5
-        OPr.Print(My.Resources.PRINTTR5Storm_Description)
+        OPr.Write(My.Resources.PRINTTR5Storm_Description)
         OPr.CurrentX = 30
         OPr.Write(My.Resources.StormApp_A)
 
@@ -390,7 +390,7 @@ Module PRINTTR55
                 OSEG = 0
             End If
 
-            If OSEG > 0 And CHANNELNV(EL, A) > 0 Then
+            If OSEG > 0 And CHANNELNV(EL, A) > 0 And CHANNELSLOPE(EL, A) > 0 Then
                 ' Manning velocity is 1.49 * R^0.67 * S^0.5 / n, with 0.67 standing in for 2/3.
                 ' For example, R=10/8=1.25, S=0.5% and n=0.04 give 3.06. A 1000 ft length then
                 ' takes 1000/(60*3.06) = 5.45 min.

@@ -71,7 +71,11 @@ Partial Friend Class PLOTLINE
 		' VB's And does not short-circuit, so INVU(DNSLN(SS)) is read even when DNSLN(SS) is 0.
 		' Index 0 must therefore exist in these arrays.
 		If INVU(DNSLN(SS)) < YMINV And DNSLN(SS) > 0 Then YMINV = INVU(DNSLN(SS))
-		If I > 0 And INVU(I) < YMINV Then YMINV = INVU(I)
+		I = 0
+		If LineIndex < LOP Then
+			If DNSLN(LINUM(LineIndex + 1)) = SS Then I = LINUM(LineIndex + 1)
+		End If
+		If I > 0 And INVD(I) < YMINV Then YMINV = INVD(I)
 		
 		If GoMetric Then
 			YMINV = CSng(Fix(YMINV - 0.5))

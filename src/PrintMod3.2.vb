@@ -327,9 +327,9 @@ Partial Module PrintMod3
                 W = OPr.TextWidth(Left(LID(X), L))
                 If W <= 9 Then OPr.Print(Left(LID(X), L)) : Exit For
             Next L
-            ' An empty LID skips the loop and leaves W at 0. This Write keeps the cursor handling
+            ' An empty LID skips the loop and leaves W at 0. This Print keeps the cursor handling
             ' the same as when an ID was printed.
-            If W = 0 Then OPr.Write()
+            If W = 0 Then OPr.Print()
             ' Box and ellipse sections get their span on the line under the rise, centred on the
             ' same x = 61. For example, a 2 ft span with InchPerFt = 12 shows as "x 24 b".
             If LTYPE(X) <> LineType.StormApp_Cir Then

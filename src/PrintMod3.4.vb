@@ -404,7 +404,7 @@ Partial Module PrintMod3
                             Else
                                 RR = 0
                             End If
-                            If RR > 0 And CHANNELNV(X, Y) > 0 Then
+                            If RR > 0 And CHANNELNV(X, Y) > 0 And CHANNELSLOPE(X, Y) > 0 Then
                                 ' Manning velocity 1.49*R^0.67*sqrt(S)/n, with slope in percent.
                                 ' For A=10 and WP=8, R=1.25 and 1.25^0.67=1.161; at 1% slope and
                                 ' n=0.013 this gives 1.49*1.161*0.1/0.013 = 13.3.

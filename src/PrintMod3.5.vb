@@ -43,11 +43,11 @@ Partial Module PrintMod3
         NormalizeRectangle((destinationRect))
 
         ' Convert the source rectangle into pixels.
-        sourceRect.X = Math.Round(prt.ScaleX(x2 - prt.ScaleLeft, prt.ScaleMode, VB6.ScaleModeConstants.vbInches) * picture.HorizontalResolution)
-        sourceRect.Y = Math.Round(prt.ScaleY(y2 - prt.ScaleTop, prt.ScaleMode, VB6.ScaleModeConstants.vbInches) * picture.VerticalResolution)
+        sourceRect.X = Math.Round(prt.ScaleX(x2, prt.ScaleMode, VB6.ScaleModeConstants.vbInches) * picture.HorizontalResolution)
+        sourceRect.Y = Math.Round(prt.ScaleY(y2, prt.ScaleMode, VB6.ScaleModeConstants.vbInches) * picture.VerticalResolution)
         sourceRect.Width = Math.Round(prt.ScaleX(width2, prt.ScaleMode, VB6.ScaleModeConstants.vbInches) * picture.HorizontalResolution)
         sourceRect.Height = Math.Round(prt.ScaleY(height2, prt.ScaleMode, VB6.ScaleModeConstants.vbInches) * picture.VerticalResolution)
-        NormalizeRectangle((sourceRect))
+        NormalizeRectangle(sourceRect)
 
         ' Find the visible portion of the picture.
         unclipped.X = 0

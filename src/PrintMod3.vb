@@ -72,10 +72,12 @@ Partial Module PrintMod3
 			
 			Using bm As New Bitmap(CInt(rec.Width), CInt(rec.Height))
 				Using gr As Graphics = Graphics.FromImage(bm)
-					gr.FillPolygon(New SolidBrush(ColorTranslator.FromOle(LineColor)), points)
+					Using br As New SolidBrush(ColorTranslator.FromOle(color))
+						gr.FillPolygon(br, points)
+					End Using
 					
 					
-					OPr.PaintPicture(bm, rec.Left, rec.Top, rec.Width, rec.Height)
+					.PaintPicture(bm, rec.Left, rec.Top, rec.Width, rec.Height)
 				End Using 'gr disposing
 			End Using 'bm disposing
 			

@@ -194,6 +194,11 @@ Friend Class PrintPreview
 		PvIndex = 0
 
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+		If PrintOrigin = My.Resources.StormApp_PlanProfile Then
+			PLANPROF.PrintPP()
+		Else
+			PRINTMOD.REPORTS()
+		End If
 		PvIndex = PvIndexBak
 		Director()
 		Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -238,6 +243,11 @@ Friend Class PrintPreview
 		PvIndex = 0
 
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+		If PrintOrigin = My.Resources.StormApp_PlanProfile Then
+			PLANPROF.PrintPP()
+		Else
+			PRINTMOD.REPORTS()
+		End If
 		PvIndex = PvIndexBak
 		Director()
 		Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -274,6 +284,11 @@ Friend Class PrintPreview
 		PvIndex = 0
 
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+		If PrintOrigin = My.Resources.StormApp_PlanProfile Then
+			PLANPROF.PrintPP()
+		Else
+			PRINTMOD.REPORTS()
+		End If
 		PvIndex = PvIndexBak
 		Director()
 		Me.Cursor = System.Windows.Forms.Cursors.Default

@@ -210,10 +210,10 @@ Module PrinterSelect
         ' if a setting is rejected.
         pd.PrinterSettings.PrinterName = DefaultPrinter.DeviceName
         pd.PrinterSettings.Duplex = CType(DefaultPrinter.Duplex, Drawing.Printing.Duplex)
-        pd.PrinterSettings.DefaultPageSettings.PaperSize.Width = DefaultPrinter.Width
-        ' Orientation 0 is treated as landscape, and the same mapping is written back after the
+        pd.PrinterSettings.DefaultPageSettings.PaperSize.Width = CInt(DefaultPrinter.Width * 100 / 1440)
+        ' Orientation 2 is treated as landscape, and the same mapping is written back after the
         ' dialog.
-        If DefaultPrinter.Orientation = 0 Then
+        If DefaultPrinter.Orientation = 2 Then
             pd.PrinterSettings.DefaultPageSettings.Landscape = True
         Else
             pd.PrinterSettings.DefaultPageSettings.Landscape = False
@@ -243,7 +243,7 @@ Module PrinterSelect
             DefaultPrinter.Copies = pd.PrinterSettings.Copies
             DefaultPrinter.Duplex = pd.PrinterSettings.Duplex
             If (pd.PrinterSettings.DefaultPageSettings.Landscape) Then
-                DefaultPrinter.Orientation = 0
+                DefaultPrinter.Orientation = 2
             Else
                 DefaultPrinter.Orientation = 1
             End If

@@ -189,11 +189,12 @@ Partial Module PRINTMOD
                 End If
             End If
 
-            ' A failure while ending the document only restores the cursor and shows no message.
+            ' A failure while ending the document restores the cursor and shows a message.
             On Error GoTo ErrHandler2
             ' In preview, no page breaks are sent and the document is never ended here.
             If Preview = False Then .EndDoc()
         End With
+        mainmenu.GetCurrentInstance.Cursor = Cursors.Default
         On Error GoTo 0
         Exit Sub
 ErrHandler:
@@ -204,6 +205,7 @@ ErrHandler:
         Exit Sub
 ErrHandler2:
         mainmenu.GetCurrentInstance.Cursor = Cursors.Default
+        MsgBox(My.Resources.printmod_There_was_problem_printing_this_report_, MsgBoxStyle.OkOnly, Nothing)
         On Error GoTo 0
     End Sub
 

@@ -66,7 +66,7 @@ Partial Friend Class ProfExp
     End Sub
 	
 	Private Sub VSCALE_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles VSCALE.Leave
-        ' Rewrites the entry as a whole number; CShort rounds halves to even, so 12.5 becomes 12.
-        VSCALE.Text = CStr(CShort(HHVal(VSCALE.Text)))
+        ' Rewrites the entry as a whole number; Math.Round rounds halves to even, so 12.5 becomes 12.
+        VSCALE.Text = Math.Round(HHVal(VSCALE.Text)).ToString("0")
     End Sub
 End Class

@@ -102,7 +102,9 @@ Friend Class REPOPT
 		Preview = True
 		' Preview shares OK's range checks and closing, so the preview only runs once the range
 		' has been accepted.
+		Me.DialogResult = Windows.Forms.DialogResult.None
 		Call OK_Click(OK, New System.EventArgs())
+		If Me.DialogResult <> Windows.Forms.DialogResult.OK Then Preview = False
 		
 	End Sub
 	

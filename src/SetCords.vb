@@ -69,6 +69,8 @@ Partial Friend Class SetCords
 		' The sine term is negated: with RLC 100 and bearing 90, the end point lands 100 below
 		' YCRDD.
 		YCRD(OutLine) = YCRDD(OutLine) + RLC(OutLine) * System.Math.Sin(BEARING(OutLine) * PI / 180.0F) * - 1
+		LXC(OutLine) = XCRD(OutLine) - ((XCRD(OutLine) - XCRDD(OutLine)) * 0.5)
+		LYC(OutLine) = YCRD(OutLine) - ((YCRD(OutLine) - YCRDD(OutLine)) * 0.5)
 
 		' Each line starts at its downstream line's end point, so a downstream line must be
 		' numbered lower than the lines it feeds. The loop stops at the next line with no

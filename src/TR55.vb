@@ -417,9 +417,15 @@ Partial Friend Class TR55
 		End If
 		Me.Cursor = Windows.Forms.Cursors.Default
 		Exit Sub
-' Any printing error ends the routine without a message.
+' Any printing error ends the document, resets the cursor and shows the error.
 ErrHandler:
+		Msg = Err.Description
+		On Error GoTo -1
+		On Error Resume Next
+		mainmenu.Printer.EndDoc()
+		Me.Cursor = Windows.Forms.Cursors.Default
 		On Error GoTo 0
+		MsgBox(Msg, MsgBoxStyle.Critical, My.Resources.TR55Storm_Talvavan_Storm_Sewers)
 	End Sub
 	Private Sub SHALLOWL_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _SHALLOWL_2.Enter, _SHALLOWL_1.Enter, _SHALLOWL_0.Enter
 		Dim Index As Short = SHALLOWL.IndexOf(CType(eventSender, TextBox))

@@ -25,7 +25,9 @@ Public Class WMFHydroPictureBox
     End Sub
 
     Public Overrides Sub CreateHydroGraphics()
-        G = Graphics.FromImage(New Bitmap(Me.Width, Me.Height))
+        If Not (G Is Nothing) Then G.Dispose()
+        Dim tempBitmap As New Bitmap(Me.Width, Me.Height)
+        G = Graphics.FromImage(tempBitmap)
 
         Dim destHDC As IntPtr = hdc
 
@@ -34,9 +36,13 @@ Public Class WMFHydroPictureBox
 
         ' The frame is in pixels and covers the whole control. For example, a 400x300 control
         ' gives a 400x300 frame, so DrawImage in OnPaint maps it 1:1 until the control is resized.
+        If Not (metaFile Is Nothing) Then metaFile.Dispose()
+        memBuffer.SetLength(0)
         metaFile = New Imaging.Metafile(memBuffer, destHDC, frameRect, Imaging.MetafileFrameUnit.Pixel)
 
         ReleaseHDC()
+        If Not (G Is Nothing) Then G.Dispose()
+        tempBitmap.Dispose()
 
         G = Graphics.FromImage(metaFile)
         G.PageUnit = GraphicsUnit.Pixel

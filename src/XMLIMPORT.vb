@@ -1169,6 +1169,7 @@ ErrorHandler2:
 	Private Sub Process()
 		Dim PipeError As Boolean
 		Dim i, j, K, m, h, k2, d1 As Short
+		Dim JId As String
 
 		'h = pre-import LOP
 		h = LOP
@@ -1202,13 +1203,14 @@ ErrorHandler2:
 		' data. The Used() flags mark pipes already redirected so each is moved only once.
 		For j = 1 To S
 			If SrefPipeOut(j) = vbNullString Then
+				JId = SId(j)
 				For K = j + 1 To S
 					' The coordinates are compared for exact equality. Two points that differ by
 					' rounding are treated as separate structures.
 					If SXCRD(K) = SXCRD(j) And SYCRD(K) = SYCRD(j) And K <> j Then
 						OutFallUsed(j) = True
 						For i = 1 To P
-							If PrefEnd(i) = SId(j) And Used(i) = False Then
+							If PrefEnd(i) = JId And Used(i) = False Then
 								Used(i) = True 'IMPORTED.
 								PrefEnd(i) = SId(K)
 								SId(j) = SId(K)
@@ -1216,6 +1218,9 @@ ErrorHandler2:
 									If SrefPipeIn(m, K) = vbNullString Then
 										SrefPipeIn(m, K) = PId(i)
 										SInvertIn(m, K) = SInvertIn(1, j)
+										For d1 = 1 To 3
+											If SrefPipeIn(d1, j) = PId(i) Then SInvertIn(m, K) = SInvertIn(d1, j)
+										Next d1
 										Exit For
 									End If
 								Next m
@@ -1564,6 +1569,7 @@ ErrorHandler:
 		Dim k As Short
 		Dim NoParcels As Short = 0
 		Dim NoAlignments As Short = 0
+		Dim NoPipesTotal As Short = 0
 		Dim S As String
 
 		ReDim NoPipes(0)
@@ -1716,6 +1722,7 @@ ErrorHandler:
 							' count of list item n.
 							ReDim Preserve NoPipes(List1.Items.Count)
 							NoPipes(List1.Items.Count - 1) = k
+							NoPipesTotal = NoPipesTotal + k
 
 						End If
 
@@ -1764,7 +1771,7 @@ ErrorHandler:
 			CheckAlign.Enabled = False
 		End If
 
-		If k > 0 Then
+		If NoPipesTotal > 0 Then
 			CheckPipe.Enabled = True
 		Else
 			CheckPipe.Enabled = False
@@ -1873,6 +1880,8 @@ OpeningError:
 								XInchPerFt = 12
 							Case "foot", "meter"
 								XInchPerFt = 1
+							Case "centimeter"
+								XInchPerFt = 100
 							Case "millimeter"
 								XInchPerFt = 1000
 						End Select

@@ -775,9 +775,9 @@ Class codes
         OMIT27 = CHECK27.Checked
         OMIT33 = CHECK33.Checked
 
-        CompC1 = CType(C1Text.Text, Single)
-        CompC2 = CType(C2Text.Text, Single)
-        CompC3 = CType(C3Text.Text, Single)
+        CompC1 = HHVal(C1Text.Text)
+        CompC2 = HHVal(C2Text.Text)
+        CompC3 = HHVal(C3Text.Text)
 
         If Option3D5.Checked Then ALIGN = 0 Else ALIGN = 1
 

@@ -212,7 +212,7 @@ Partial Public Class mainmenu
                 'UPGRADE_WARNING: Couldn't resolve default property of object Grid.Row. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6DBD2C17-CCD5-4F61-8A58-A7C0131A6299"'
                 Grid.Row = Grid.Row + 1
                 'UPGRADE_WARNING: Couldn't resolve default property of object Grid.RowHeight(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6DBD2C17-CCD5-4F61-8A58-A7C0131A6299"'
-                Grid.set_RowHeight(c + 1, 18)
+                Grid.set_RowHeight(Grid.Row, 18)
                 'UPGRADE_WARNING: Couldn't resolve default property of object Grid.Col. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6DBD2C17-CCD5-4F61-8A58-A7C0131A6299"'
                 Grid.Col = 0
                 ' Column 0 shows the line number itself, not the row position.

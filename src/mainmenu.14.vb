@@ -80,7 +80,11 @@ Partial Public Class mainmenu
 
                 Grid.Redraw = C1.Win.C1FlexGrid.Classic.RedrawSettings.flexRDDirect
                 ' Fixed cells are included so the header rows are written too.
+                Err.Clear()
                 Grid.SaveGrid(CMDialog1Save.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells)
+                If Err.Number <> 0 Then
+                    MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+                End If
 
             End If
 

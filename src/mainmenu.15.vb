@@ -454,8 +454,8 @@ Partial Public Class mainmenu
                 ACORD = BEARING(K)
                 ' Folds the bearing into -180 to 180, for example 270 becomes -90 and -270 becomes
                 ' 90.
-                If ACORD > 180 Then ACORD = ACORD - Fix(ACORD / 180) * 180 - 180
-                If ACORD < -180 Then ACORD = ACORD - Fix(ACORD / 180) * 180 + 180
+                If ACORD > 180 Then ACORD = ACORD - Fix((ACORD + 180) / 360) * 360
+                If ACORD < -180 Then ACORD = ACORD - Fix((ACORD - 180) / 360) * 360
                 IDA(K) = INLID(K)
                 ' Rough label extent, for example ID "A12" with THT 10 and StrLen 4 gives TW = 2 +
                 ' 3 * 10 * 0.8 = 26.
@@ -482,8 +482,8 @@ Partial Public Class mainmenu
                 For I = K To LOP
                     If DNSLN(I) = K Then
                         assign_holder = BEARING(I)
-                        If assign_holder > 180 Then assign_holder = assign_holder - Fix(assign_holder / 180) * 180 - 180
-                        If assign_holder < -180 Then assign_holder = assign_holder - Fix(assign_holder / 180) * 180 + 180
+                        If assign_holder > 180 Then assign_holder = assign_holder - Fix((assign_holder + 180) / 360) * 360
+                        If assign_holder < -180 Then assign_holder = assign_holder - Fix((assign_holder - 180) / 360) * 360
                         If assign_holder >= -165 And assign_holder <= -105 Then
                             If OTW = 4 Then OTW = 3
                         ElseIf assign_holder >= 15 And assign_holder <= 75 Then

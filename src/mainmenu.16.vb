@@ -265,9 +265,9 @@ N44:
                 CHANNELFL(EL, T) = 0 '*** VERSION 1.6.2
             Next
             LTYPE(EL + 1) = LTYPE(EL)
-            ' Both halves get the same length: RLC(EL) is halved, scaled by SIFeet, and copied to
+            ' Both halves get the same length: RLC(EL) is halved and copied to
             ' EL + 1.
-            RLC(EL) = RLC(EL) * 0.5 * SIFeet '*** V 1.6 METRIC *** 06/03/08 - CUT THE LINE IN TWO
+            RLC(EL) = RLC(EL) * 0.5 '*** V 1.6 METRIC *** 06/03/08 - CUT THE LINE IN TWO
             RLC(EL + 1) = RLC(EL)
             LID(EL + 1) = LID(EL) & My.Resources.mainmenu__2_Brackets
             INLID(EL + 1) = INLID(EL)
@@ -351,7 +351,7 @@ N44:
         ' turns off add and insert.
         If LOP >= Max Or m_DataMode = EnumDataMode.Results Then
             MNUAdd.Enabled = False
-            MNUIns.Enabled = False
+            MNUIns.Enabled = False : MNUINSJ.Enabled = False
         Else
             MNUAdd.Enabled = True
         End If

@@ -198,11 +198,11 @@ Partial Public Class mainmenu
             '------
             Input(1, IDFTITLE)
             'New DataItem added to file 11/02/09
-            Input(1, A1)
             Dim DepthInlets As Single
             ' If the file ends here, DepthInlets stays 0, so flagged lines get 0.
             If EOF(1) = False Then
-                Input(1, DepthInlets)
+                Input(1, A1)
+                If EOF(1) = False Then Input(1, DepthInlets)
             End If
             For X = 1 To LOP
                 If DEPINL(X) = 1 Then DEPINL(X) = DepthInlets

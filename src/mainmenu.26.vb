@@ -321,6 +321,10 @@ Partial Public Class mainmenu
                 End If
             End If
 PrintError:
+            If Err.Number <> 0 Then
+                Me.Cursor = System.Windows.Forms.Cursors.Default
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.StormApp_Talvavan_Storm_Sewers_Extension)
+            End If
             On Error GoTo 0
         End If
     End Sub

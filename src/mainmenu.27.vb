@@ -42,9 +42,11 @@ Partial Public Class mainmenu
 
         ' On Error goes to L1, not L0, while opening, because hOut is still Nothing if the open
         ' fails and L0 would call Close on it. The False argument overwrites the file rather than
-        ' appending. ASCII encoding turns any non-ASCII character in names, IDs or label text into
-        ' '?'.
-        Dim hOut As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(FILN, False, System.Text.Encoding.ASCII)
+        ' appending. The file is written in the encoding that FileOpen reads it back in, so non-ASCII
+        ' characters in names, IDs or label text are kept; UTF-8 is written without a byte order mark.
+        Dim FileEncoding As System.Text.Encoding = System.Text.Encoding.Default
+        If FileEncoding.CodePage = 65001 Then FileEncoding = New System.Text.UTF8Encoding(False)
+        Dim hOut As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(FILN, False, FileEncoding)
         ' From here on hOut is open, so errors go to L0, which closes the writer before the shared
         ' cleanup at L1.
         On Error GoTo L0

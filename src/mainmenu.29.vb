@@ -286,9 +286,9 @@ Partial Public Class mainmenu
                         End Select
                 End Select
 NextHIK:
-                Me.Cursor = System.Windows.Forms.Cursors.Default
             Next ICOL
         Next HIK
+        Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
     Private Sub Text1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text1.TextChanged
         Dim T As Single

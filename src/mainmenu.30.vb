@@ -109,8 +109,9 @@ Partial Class mainmenu
             Case 6
                 Grid.FixedCols = 0
                 CustomDisplay()
-            ' Type 7 builds no grid content and only turns redraw back on.
+            ' Type 7 builds no grid content and only restores the cursor and turns redraw back on.
             Case 7
+                Me.Cursor = System.Windows.Forms.Cursors.Default
                 Grid.Redraw = C1.Win.C1FlexGrid.Classic.RedrawSettings.flexRDDirect
                 Exit Sub
         End Select

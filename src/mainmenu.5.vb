@@ -129,12 +129,12 @@ Partial Public Class mainmenu
                 tempA = BEARING(ELine) + 90
                 tempX = (DStrWid * 0.5) * Math.Cos((tempA * PI) / 180)
                 tempY = ((DStrWid * 0.5) * Math.Sin((tempA * PI) / 180)) * -1
-                PlanPic.Line(True, 0.0F, 0.0F, True, tempX, tempY, -1, False, False)
+                PlanPic.Line(True, 0.0F, 0.0F, True, tempX, tempY, EColor, False, False)
 
                 tempA = BEARING(ELine) + 45
                 tempX = (DStrLen * 0.5) * Math.Cos((tempA * PI) / 180)
                 tempY = ((DStrLen * 0.5) * Math.Sin((tempA * PI) / 180)) * -1
-                PlanPic.Line(True, 0.0F, 0.0F, True, tempX, tempY, -1, False, False)
+                PlanPic.Line(True, 0.0F, 0.0F, True, tempX, tempY, EColor, False, False)
                 PlanPic.DrawWidth = LineWidth
         End Select
         ' Put back the caller's colour (DrawPlan's white on black) so later drawing does not

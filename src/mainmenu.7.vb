@@ -62,6 +62,7 @@ Partial Public Class mainmenu
             XCRDD(LineNo) = XCRDD(LineNo) + DELTAX
             YCRDD(LineNo) = YCRDD(LineNo) + DELTAY
             DEX = XCRD(LineNo) - XCRDD(LineNo)
+            If DEX = 0 Then DEX = 0.0001
             DEY = YCRDD(LineNo) - YCRD(LineNo)
             ANGL = Math.Atan(DEY / DEX) * C10
             If DEX <= 0 Then

@@ -220,7 +220,7 @@ Partial Public Class mainmenu
             For i = RepFirst To RepLast Step g
                 ' Grid.Row starts at 1, so the increment puts the first line on row 2.
                 Grid.Row = Grid.Row + 1
-                Grid.RowHeight(i + 1) = 18
+                Grid.RowHeight(Grid.Row) = 18
 
                 Grid.Col = 0
                 Grid.Text = CStr(i)
@@ -375,6 +375,7 @@ Partial Public Class mainmenu
                 ' slope columns show n/a.
                 If InlControl(i) = True Then
                     Grid.Text = HGJ(i).ToString(UnitFormat) & My.Resources.StormApp_Blanki
+                    Note4 = True
                 Else
                     Grid.Text = CStr((HGUP(i) + HVUP(i)).ToString(UnitFormat))
                 End If

@@ -20,7 +20,7 @@ Partial Module PRINTMOD
     ''' Returns the previous background mode, or zero on failure, so that mode can be restored
     ''' afterwards.
     ''' </summary>
-    Private Declare Function SetBkMode Lib "gdi32" (ByVal hDC As Integer, ByVal nBkMode As Integer) As Integer
+    Private Declare Function SetBkMode Lib "gdi32" (ByVal hDC As IntPtr, ByVal nBkMode As Integer) As Integer
     Private iBKMode As Integer
     ''' <summary>
     ''' GDI values for the nBkMode argument.

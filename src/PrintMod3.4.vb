@@ -455,9 +455,7 @@ Partial Module PrintMod3
                 OPr.CurrentX = 88
                 OPr.Write(String.Format(My.Resources.StormApp_Date____0_, Format(Now, "d")))
                 OPr.FontSize = 6 * FontScale
-                ' The version text is built as Major.MinorRevision and passed through CDbl, so
-                ' Major 3, Minor 1 and Revision 5 prints 3.15, and trailing zeros are dropped.
-                Text = My.Application.Info.Title & " v" & CDbl(My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & My.Application.Info.Version.Revision)
+                Text = GetTitleAndVersionStr()
                 ' Right-aligns the version text so it ends at x=106, inside the border at 107.
                 OPr.CurrentX = 106 - OPr.TextWidth(Text)
                 OPr.CurrentY = 76.5

@@ -206,8 +206,8 @@ Partial Friend Class INTERACT
                 CalcWidth = .ScaleX(PageWidth, 8, .ScaleMode)
                 CalcHeight = .ScaleY(PageWidth / PicRatio, 8, .ScaleMode)
             Else
-                CalcHeight = .ScaleY(PageHeight, 8, .ScaleMode)
-                CalcWidth = .ScaleX(PageHeight * PicRatio, 8, .ScaleMode)
+                CalcHeight = .ScaleY(PageHeight / 1.3, 8, .ScaleMode)
+                CalcWidth = .ScaleX(PageHeight / 1.3 * PicRatio, 8, .ScaleMode)
             End If
             Dim OldPic As System.Drawing.Bitmap
             OldPic = New System.Drawing.Bitmap(Pic.Width, Pic.Height)

@@ -35,15 +35,16 @@ Partial Friend Class PLANPROF
 
         ' When the form is relatively wider than the page, the full page width is used and the
         ' height follows; otherwise the full height is used. For example, form 1.5 and page 1.3
-        ' gives width = page width and height = width / 1.5.
+        ' gives width = page width and height = width / 1.5. The height is kept to the page height
+        ' less the tenth above the picture.
         If pageAspect >= bitmapAspect Then
             'Make the bitmap the correct aspect ratio for a portrait.
             newWidth = p.ScaleX(bmWidth, 8, p.ScaleMode)
             newHeight = p.ScaleY(bmWidth / pageAspect, 8, p.ScaleMode)
         Else
             'Make the bitmap the correct aspect ratio for a landscape.
-            newHeight = p.ScaleY(bmHeight, 8, p.ScaleMode)
-            newWidth = p.ScaleX(bmHeight * pageAspect, 8, p.ScaleMode)
+            newHeight = p.ScaleY(bmHeight / 1.1, 8, p.ScaleMode)
+            newWidth = p.ScaleX(bmHeight / 1.1 * pageAspect, 8, p.ScaleMode)
         End If
 
         'Paint the Picture to the Printer.

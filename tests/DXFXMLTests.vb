@@ -103,6 +103,8 @@ Public Class DXFXMLTests
                                                  If Not TypeOf f Is DXF Then Return ChooseFile(f, FileName)
                                                  Dim Form As DXF = DirectCast(f, DXF)
                                                  Layers.AddRange(Form.LAYERNAME.Items.Cast(Of String))
+                                                 ' The dialog keeps its choices from the last import: a new network unless Choose merges.
+                                                 Form.NEWF.Checked = True
                                                  If Choose IsNot Nothing Then Choose(Form)
                                                  Form.LAYERNAME.Text = Layer
                                                  AnsweringWithin(Form, AddressOf Form.OK.PerformClick, Said)

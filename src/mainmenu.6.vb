@@ -253,8 +253,8 @@ Partial Public Class mainmenu
                     USx = BEARING(I)
                     ' This folds bearings between 180 and 360 into -180..0. Example: 270 becomes
                     ' 270 - 180 - 180 = -90.
-                    If USx > 180 Then USx = USx - Fix(USx / 180) * 180 - 180
-                    If USx < -180 Then USx = USx - Fix(USx / 180) * 180 + 180
+                    If USx > 180 Then USx = USx - Fix((USx + 180) / 360) * 360
+                    If USx < -180 Then USx = USx - Fix((USx - 180) / 360) * 360
                     TStr = LTrim(Str(I))
                     If Not MoveZero Then
                         If MNUPLANLINENUMBERS.Checked Then
@@ -308,8 +308,8 @@ Partial Public Class mainmenu
             For I = 1 To lop1
                 If DNSLN(I) = 0 Then
                     USx = BEARING(I)
-                    If USx > 180 Then USx = USx - Fix(USx / 180) * 180 - 180
-                    If USx < -180 Then USx = USx - Fix(USx / 180) * 180 + 180
+                    If USx > 180 Then USx = USx - Fix((USx + 180) / 360) * 360
+                    If USx < -180 Then USx = USx - Fix((USx - 180) / 360) * 360
                     TStr = My.Resources.StormApp_Outfall
                     TW = Math.Abs(PlanPic.TextWidth(TStr))
                     TH = Math.Abs(PlanPic.TextHeight(TStr))
@@ -342,8 +342,8 @@ Partial Public Class mainmenu
             For I = 1 To lop1
                 If ImDrawing And I = DNSLN(LineNo) And I > 0 Or I = LineNo Or Not ImDrawing Then
                     USx = BEARING(I)
-                    If USx > 180 Then USx = USx - Fix(USx / 180) * 180 - 180
-                    If USx < -180 Then USx = USx - Fix(USx / 180) * 180 + 180
+                    If USx > 180 Then USx = USx - Fix((USx + 180) / 360) * 360
+                    If USx < -180 Then USx = USx - Fix((USx - 180) / 360) * 360
                     TStr = INLID(I)
                     ' Half the structure length and width are added so the inlet label clears the
                     ' drawn structure.
@@ -362,8 +362,8 @@ Partial Public Class mainmenu
                     For J = I To lop1
                         If DNSLN(J) = I Then
                             USy = BEARING(J)
-                            If USy > 180 Then USy = USy - Fix(USy / 180) * 180 - 180
-                            If USy < -180 Then USy = USy - Fix(USy / 180) * 180 + 180
+                            If USy > 180 Then USy = USy - Fix((USy + 180) / 360) * 360
+                            If USy < -180 Then USy = USy - Fix((USy - 180) / 360) * 360
                             ' An incoming line whose bearing falls in the diagonal band of the
                             ' chosen quadrant pushes the label to the neighbouring quadrant.
                             Select Case USy

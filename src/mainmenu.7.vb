@@ -47,10 +47,11 @@ Partial Public Class mainmenu
                     ANGL = -1 * C180 + ANGL
                 End If
             End If
-            ' The angle becomes a deflection from the downstream line's bearing. Values above C180
-            ' are wrapped back by C360.
+            ' The angle becomes a deflection from the downstream line's bearing. Values outside -C180
+            ' to C180 are wrapped back by C360.
             ANGL = ANGL - BEARING(DNSLN(EL))
             If ANGL > C180 Then ANGL = ANGL - C360
+            If ANGL < C180 * -1 Then ANGL = ANGL + C360
             ANG(EL) = ANGL
             ComputeCoords(LineNo)
         Else
@@ -70,10 +71,12 @@ Partial Public Class mainmenu
                     ANGL = C180 + ANGL
                     ANGL = ANGL - BEARING(DNSLN(LineNo))
                     If ANGL > C180 Then ANGL = ANGL - C360
+                    If ANGL < C180 * -1 Then ANGL = ANGL + C360
                 Else
                     ANGL = -1 * C180 + ANGL
                     ANGL = ANGL - BEARING(DNSLN(LineNo))
-                    If System.Math.Abs(ANGL) > C180 Then ANGL = ANGL + C360
+                    If ANGL > C180 Then ANGL = ANGL - C360
+                    If ANGL < C180 * -1 Then ANGL = ANGL + C360
                 End If
             Else
                 ANGL = ANGL - BEARING(DNSLN(LineNo))
@@ -111,6 +114,7 @@ Partial Public Class mainmenu
                 End If
                 ANGL = ANGL - BEARING(DNSLN(LineIdx))
                 If ANGL > C180 Then ANGL = ANGL - C360
+                If ANGL < C180 * -1 Then ANGL = ANGL + C360
                 ANG(LineIdx) = ANGL
                 BEARING(LineIdx) = BEARING(DNSLN(LineIdx)) + ANGL
 NextEL:

@@ -92,15 +92,16 @@ Partial Public Class mainmenu
 
     Private Sub INSERTBUT_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles INSERTBUT.Click
 
-        ' Inserting a junction needs a selected line, at least one line, and plan mode.
-        If EL = 0 Or LOP = 0 Or m_DataMode <> EnumDataMode.Plan Then
+        ' Inserting a junction needs a selected line, at least one line but fewer than Max, and plan
+        ' mode.
+        If EL = 0 Or LOP = 0 Or LOP >= Max Or m_DataMode <> EnumDataMode.Plan Then
             MNUINSJ.Enabled = False
         Else
             MNUINSJ.Enabled = True
         End If
-        ' Inserting is not offered when the selected line is the last one or when results are
+        ' Inserting is not offered when the selected line is the last one, at Max lines or when results are
         ' shown.
-        If EL = LOP Or LOP = 0 Or m_DataMode = EnumDataMode.Results Then
+        If EL = LOP Or LOP = 0 Or LOP >= Max Or m_DataMode = EnumDataMode.Results Then
             MNUIns.Enabled = False
         Else
             MNUIns.Enabled = True

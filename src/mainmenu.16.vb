@@ -63,7 +63,9 @@ Partial Public Class mainmenu
         End If
         Grid.Redraw = C1.Win.C1FlexGrid.Classic.RedrawSettings.[True]
         ' IncludeFixedCells writes the heading rows as well.
+        Err.Clear()
         CType(Grid, C1FlexGridBase).SaveGrid(CMDialog1Save.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextTab, C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 EndMNUEXPTAB:
         On Error GoTo 0
         Me.Cursor = System.Windows.Forms.Cursors.Default

@@ -121,8 +121,6 @@ Partial Class PLOTLINE
         Pic.ForeColor = VB6Constants.vbBlack
         Select Case INLTYPE(SS)
             Case 0, 5, 6
-                Dim fntStrike As New System.Drawing.Font(Font, System.Drawing.FontStyle.Strikeout)
-                Font = fntStrike
                 For Counter = LOP To 1 Step -1
                     ' Only lines whose DNSLN is SS are drawn, each leaving the junction at its own
                     ' angle ANG and length RLC.
@@ -1460,17 +1458,17 @@ Partial Class PLOTLINE
         ' gutter velocity exceeds it.
         If (GutterVel(SS) > InlSplashOverVel(SS)) And (InlSplashOverVel(SS) > 0) Then
             Pic.FontBold = True
-            Me.Text = My.Resources.StormApp_Warning
+            St = My.Resources.StormApp_Warning
             Pic.ForeColor = VB6.QBColor(4)
             Pic.CurrentX = Pic.ScaleLeft + (0.5 * Pic.TextWidth("A"))
             Pic.CurrentY = Pic.ScaleTop + Pic.ScaleHeight - (Pic.TextHeight("A") * 2)
-            Pic.Print(Me.Text)
-            Me.Text = My.Resources.mainmod_The_gutter_velocity_is_greater_than_the_splash_over_velocity__Please_consider_a_longer_grate_
+            Pic.Print(St)
+            St = My.Resources.mainmod_The_gutter_velocity_is_greater_than_the_splash_over_velocity__Please_consider_a_longer_grate_
             Pic.DrawWidth = 1
             Pic.ForeColor = VB6.QBColor(0)
             Pic.CurrentX = Pic.ScaleLeft + (0.5 * Pic.TextWidth("A"))
             Pic.CurrentY = Pic.ScaleTop + Pic.ScaleHeight - Pic.TextHeight("A")
-            Pic.Print(Me.Text)
+            Pic.Print(St)
             Pic.FontBold = False
         End If
 

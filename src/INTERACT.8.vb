@@ -538,7 +538,7 @@ Partial Friend Class INTERACT
 
 		' A second press ends the zoom the same way releasing the mouse does.
 		If ZoomOn = True Then
-			Pic_MouseUp(eventSender, eventArgs)
+			Pic_MouseUp(eventSender, Nothing)
 
 			'User have already pressed ZoomButton
 			'Need to REFRESH BLANK FORM

@@ -79,7 +79,11 @@ Partial Friend Class INTERACT
             ' Both sides of And are evaluated, so INVU is read at index 0 when there is no
             ' downstream line.
             If MAINMOD.INVU(MAINMOD.DNSLN(SS)) < YMINV And MAINMOD.DNSLN(SS) > 0 Then YMINV = MAINMOD.INVU(MAINMOD.DNSLN(SS))
-            If UpLineNo > 0 And MAINMOD.INVU(UpLineNo) < YMINV Then YMINV = MAINMOD.INVU(UpLineNo)
+            UpLineNo = 0
+            If LineIndex < MAINMOD.LOP Then
+                If MAINMOD.DNSLN(LINUM(LineIndex + 1)) = SS Then UpLineNo = LINUM(LineIndex + 1)
+            End If
+            If UpLineNo > 0 And MAINMOD.INVD(UpLineNo) < YMINV Then YMINV = MAINMOD.INVD(UpLineNo)
             ' For positive elevations 95.7 becomes 93, so the margin below the lowest point is two
             ' to three units.
             YMINV = Fix(YMINV - 2) '7-26-94 '6-8-98 changed from 3

@@ -99,7 +99,7 @@ Partial Friend Class PLANPROF
         Printing = 0
 
         ' If EndDoc fails, execution still reaches a reset of Printing, so the flag never stays
-        ' set.
+        ' set, and the error is passed on to MNUPrinter_Click, which shows it.
         On Error GoTo Error1
         p.EndDoc()
 
@@ -109,8 +109,8 @@ Partial Friend Class PLANPROF
 
 Error1:
 
-        On Error GoTo 0
         Printing = 0
+        Err.Raise(Err.Number, Err.Source, Err.Description)
 
 
     End Sub

@@ -122,7 +122,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
             End Get
         End Property
 
-        ''' <summary>1 is portrait; any other value (2, or the 0 that Storm's printer dialog code writes) is landscape.</summary>
+        ''' <summary>1 is portrait; any other value (2, as Storm writes) is landscape.</summary>
         Public Property Orientation() As Short
             Get
                 Return m_orientation

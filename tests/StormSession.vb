@@ -63,7 +63,8 @@ Friend Class DialogAnswerer
     Private WithEvents Ticker As New Timer With {.Interval = 50}
     Private ReadOnly Answering As New HashSet(Of Form)
     ' Mono's mark that a form's Load has ended: a form whose Load is still running (its DoEvents
-    ' lets the ticker in) is answered only after it.
+    ' lets the ticker in) is answered only after it. Mono keeps the mark when a hidden form is
+    ' shown again and runs its Load again, so a form whose own code is under the ticker waits too.
     Private Shared ReadOnly Loaded As Reflection.FieldInfo = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
     Public ReadOnly Messages As New List(Of String)
     Public Answer As Func(Of Form, DialogResult) = Function(f) DialogResult.OK
@@ -76,7 +77,7 @@ Friend Class DialogAnswerer
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         Answering.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible OrElse Answering.Contains(f) OrElse (Loaded IsNot Nothing AndAlso Not CBool(Loaded.GetValue(f))) Then Continue For
+            If Not f.Modal OrElse f.IsDisposed OrElse Not f.Visible OrElse Answering.Contains(f) OrElse Not Ready(f) Then Continue For
             Ticker.Stop()
             Dim TextField = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If TextField IsNot Nothing Then Messages.Add(CStr(TextField.GetValue(f)))
@@ -92,6 +93,12 @@ Friend Class DialogAnswerer
             Exit For
         Next
     End Sub
+
+    Private Shared Function Ready(ByVal f As Form) As Boolean
+        If Loaded IsNot Nothing AndAlso Not CBool(Loaded.GetValue(f)) Then Return False
+        If f.GetType().Assembly Is GetType(Form).Assembly Then Return True
+        Return Not New StackTrace().GetFrames().Any(Function(s) s.GetMethod().DeclaringType Is f.GetType())
+    End Function
 
     ''' <summary>An answer that does its Work on the form in the form's own loop.</summary>
     Public Shared Function Later(ByVal f As Form, ByVal Work As Action) As DialogResult

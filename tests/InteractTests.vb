@@ -126,14 +126,16 @@ Public Class InteractTests
     End Class
 
     ''' <summary>
-    ''' Makes the network on a fresh main window and runs Design (or Analysis) from it with
-    ''' interactive design on; Script drives INTERACT and ends it (EXIT if it does not).
+    ''' Makes the network (with the test's Change to it) on a fresh main window and runs Design (or
+    ''' Analysis) from it with interactive design on; Script drives INTERACT and ends it (EXIT if it
+    ''' does not).
     ''' </summary>
-    Private Shared Function Run(ByVal Design As Boolean, ByVal Script As Action(Of INTERACT)) As InteractAnswerer
+    Private Shared Function Run(ByVal Design As Boolean, ByVal Script As Action(Of INTERACT), Optional ByVal Change As Action = Nothing) As InteractAnswerer
         Dim Answerer As New InteractAnswerer(Script)
         Using Window As MainWindow = OpenMainWindow()
             Dim Panel As mainmenu = Window.Panel1
             Network()
+            If Change IsNot Nothing Then Change()
             Using Answerer
                 If Design Then
                     Panel.MNUDESIGN_Click(Panel.MNUDESIGN, EventArgs.Empty)
@@ -363,6 +365,39 @@ Public Class InteractTests
         HydraulicsTests.Near(HydraulicsTests.CurbCaptured(4, 5.1), Captured(1))
         Assert.True(Double.Parse(Captured(1)) > Double.Parse(Captured(0)))
         Assert.Equal(5.1F, INL(4), 4)
+    End Sub
+
+    <Fact>
+    Public Sub TheInletViewOfAnAccessHoleLeavesTheFormsTextPlain()
+        ' A user shows the inlet view of line 1, which ends at an access hole: the form's buttons
+        ' and labels keep their plain font.
+        Dim Struck As Boolean = True
+        Run(True, Sub(Form)
+                      Form.RadioButtonInlet.Checked = True
+                      Application.DoEvents()
+                      Struck = Form.Font.Strikeout
+                  End Sub)
+        Assert.False(Struck)
+    End Sub
+
+    <Fact>
+    Public Sub TheSplashOverWarningKeepsTheWindowTitle()
+        ' A user shows the inlet view of line 4, a short grate on a steep street that the gutter
+        ' flow splashes over: the warning is drawn and the window keeps its title.
+        Dim Title As String = Nothing, Shown As String = Nothing, Fast As Boolean
+        Run(True, Sub(Form)
+                      Form.CONTINUEBUT.PerformClick()
+                      Form.CONTINUEBUT.PerformClick()
+                      Title = Form.Text
+                      Form.RadioButtonInlet.Checked = True
+                      Application.DoEvents()
+                      Shown = Form.Text
+                      Fast = GutterVel(4) > InlSplashOverVel(4) And InlSplashOverVel(4) > 0
+                  End Sub, Sub()
+                               INLTYPE(4) = GRATE : GTL(4) = 1 : GTW(4) = 2 : INGS(4) = 0.06F
+                           End Sub)
+        Assert.True(Fast)
+        Assert.Equal(Title, Shown)
     End Sub
 
     <Fact>

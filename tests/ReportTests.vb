@@ -91,6 +91,51 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub ZoomingInOnThePreviewDrawsThePagesAgainAtTheirNewSize()
+        ' A user zooms in on a previewed report: the page grows and is drawn at its new size.
+        Dim Window = ReportNetwork.OpenWindow()
+        Try
+            Dim Before As Drawing.Size, Shown As PictureBox = Nothing
+            Using New DialogAnswerer(Function(f)
+                                         If TypeOf f Is REPOPT Then
+                                             ReportNetwork.Tick(CType(f, REPOPT), "DOTOPT")
+                                             CType(f, REPOPT).PreviewBut.PerformClick()
+                                         ElseIf TypeOf f Is PrintPreview Then
+                                             Dim Preview = CType(f, PrintPreview)
+                                             Before = Preview.PreviewPic(1).Size
+                                             Preview.ToolStripButton7.PerformClick()
+                                             Shown = Preview.PreviewPic(1)
+                                             Return DialogResult.Cancel
+                                         End If
+                                         Return DialogResult.OK
+                                     End Function)
+                mainmenu.GetCurrentInstance.PrintReports()
+            End Using
+            Assert.True(Shown.Width > Before.Width)
+            Assert.Equal(Shown.Size, Shown.Image.Size)
+        Finally
+            ReportNetwork.CloseWindow(Window)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ALineUnderInletControlIsMarkedAndTheNotesSayWhy()
+        ' A user previews the HGL calculations with line 2 under inlet control: its upstream EGL
+        ' carries the "i" mark and the notes at the foot of the page explain it.
+        Dim Window = ReportNetwork.OpenWindow()
+        Try
+            InlControl(2) = True
+            Dim Page = ReportNetwork.RecordPreviewPage()
+            ReportNetwork.RunReports("CALCOPT", Preview:=True)
+            Assert.Contains("102.95" & Storm.My.Resources.StormApp_i, Page.Texts)
+            Assert.Contains(Page.Texts, Function(t) t.Contains(Storm.My.Resources.StormApp___i_Inlet_control_))
+        Finally
+            InlControl(2) = False
+            ReportNetwork.CloseWindow(Window)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CustomReportIsSavedOpenedAgainAndPrinted()
         Dim Window = ReportNetwork.OpenWindow()
         Try

@@ -184,4 +184,25 @@ Public Class FileTests
             Window.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AProjectOfThe2000LayoutThatEndsAfterItsIDFTitleOpens()
+        ' A user opens a project saved in the 2000 layout before the depth-inlet item was added
+        ' (no lines, the file ends after the IDF title): it opens with no error message.
+        Dim File As String = Path.Combine(Path.GetDirectoryName(HandMadeProject()), "Old2000.stm")
+        Dim Settings As New List(Of String) From {"""Storm Sewers 2000""", """SI Units? "",#FALSE#", """Total No. Lines = "",0"}
+        For Each Setting As String In {"0", "0", "10", "4", "3", "0.2", "12", "96", "#TRUE#", "#TRUE#", "#FALSE#", "0", "0.016", "1", "0.2", "0.5", "0.9", """Normal""", "#TRUE#", "#FALSE#", "#TRUE#"}
+            Settings.Add("""Setting = ""," & Setting)
+        Next
+        Settings.AddRange({"""LINE DATA ====""", """IDF Curves"",""FHA"""})
+        Settings.AddRange(Enumerable.Repeat("0,0,0,0,192.5,0,0,0", 4).Concat(Enumerable.Repeat("6.1,4.2,3.0,1.9", 8)))
+        Settings.Add("""Old.idf""")
+        IO.File.WriteAllText(File, String.Join(vbCrLf, Settings) & vbCrLf)
+        Using Answerer As New DialogAnswerer(), Window As MainWindow = OpenMainWindow(File)
+            Assert.Empty(Answerer.Messages)
+            Assert.Equal("Old2000.stm", Title)
+            Assert.Equal("Old.idf", IDFTITLE)
+            Window.Close()
+        End Using
+    End Sub
 End Class

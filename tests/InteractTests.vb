@@ -329,6 +329,21 @@ Public Class InteractTests
     End Sub
 
     <Fact>
+    Public Sub ASecondPressOfZoomFromTheKeyboardEndsTheZoom()
+        ' A user presses Zoom and then presses it again from the keyboard: zoom mode ends, so
+        ' moving the mouse over the plot draws no zoom box.
+        Dim Ended As Boolean
+        Run(True, Sub(Form)
+                      Form.ZOOMBUT.PerformClick()
+                      Form.ZOOMBUT.PerformClick()
+                      Dim Before As Bitmap = Snapshot(Form.Pic)
+                      Raise(Form.Pic, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 300, 150, 0))
+                      Ended = Form.Cursor = Cursors.Default AndAlso Same(Before, Snapshot(Form.Pic))
+                  End Sub)
+        Assert.True(Ended)
+    End Sub
+
+    <Fact>
     Public Sub ThePlanShowsEveryLineAndAnIconMovesTheDesignToItsLine()
         Dim Icons As Boolean() = Nothing, Picked As Short, Shown As String = Nothing
         Run(True, Sub(Form)

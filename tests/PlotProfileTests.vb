@@ -231,6 +231,51 @@ Public Class PlotProfileTests
     End Sub
 
     <Fact>
+    Public Sub AVerticalScaleTypedInTheExportOptionsIsKeptWhenTheFieldIsLeft()
+        ' A user types 1 in = 40000 as the vertical scale of the profile's DXF export and tabs on:
+        ' the field keeps 40000.
+        Using Window As MainWindow = MakeNetwork()
+            Dim Prof As PLANPROF = OpenProfile(1, 3)
+            Dim Shown As String = Nothing, Failure As Exception = Nothing
+            Using New DialogAnswerer(Function(f)
+                                         Dim Options As ProfExp = CType(f, ProfExp)
+                                         Try
+                                             Options.VSCALE.Focus()
+                                             Options.VSCALE.Text = "40000"
+                                             Options.TextScaleS.Focus()
+                                             Shown = Options.VSCALE.Text
+                                         Catch ex As Exception
+                                             Failure = ex
+                                         End Try
+                                         Return DialogResult.Cancel
+                                     End Function)
+                Prof.ExportButton.PerformClick()
+            End Using
+            Assert.Null(Failure)
+            Assert.Equal("40000", Shown)
+            Prof.Close()
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASecondPressOfZoomFromTheKeyboardEndsTheZoom()
+        ' A user presses Zoom on the line plot and then presses it again from the keyboard: zoom
+        ' mode ends, so moving the mouse over the plot draws no zoom box.
+        Using Window As MainWindow = MakeNetwork()
+            Dim Plot As PLOTLINE = OpenPlotLine(2)
+            Plot.ZOOMBUT.PerformClick()
+            Plot.ZOOMBUT.PerformClick()
+            Assert.Equal(Cursors.Default, Plot.Cursor)
+            Dim Whole As Bitmap = Snapshot(Plot.Pic)
+            Raise(Plot.Pic, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 380, 170, 0))
+            Assert.True(Same(Whole, Snapshot(Plot.Pic)))
+            Plot.Close()
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheInletViewFillsTheInletTableAndTogglesTheFlatSection()
         Using Window As MainWindow = MakeNetwork()
             Dim Plot As PLOTLINE = OpenPlotLine(2)

@@ -75,4 +75,26 @@ Public Class UnitsTests
             Window.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub InSIUnitsAnInsertedJunctionSplitsTheLineInHalves()
+        ' In SI units a user picks the 30.48 m outfall line on the plan and inserts a junction on
+        ' it: the line becomes two lines of 15.24 m.
+        Using Answerer As New DialogAnswerer(Function(f) DialogResult.Yes), Window As MainWindow = OpenMainWindow(HandMadeProject())
+            Dim Panel As mainmenu = Window.Panel1
+            Panel.MNUMETRIC.PerformClick()
+            ' Lengths shown (and taken back from the plan's length box) to the centimetre.
+            Panel.MNULine2Dec.PerformClick()
+            PlanTests.Drag(Panel, {New Single() {1040 * 0.3048F, 1000 * 0.3048F}})
+            Assert.Equal(1S, EL)
+            Panel.MNULine.PerformClick()
+            Panel.MNUINSJ.PerformClick()
+            Panel.GOKBUT.PerformClick()
+            Assert.Equal(4S, LOP)
+            Assert.Equal({0S, 1S}, {DNSLN(1), DNSLN(2)})
+            Assert.Equal(15.24, RLC(1), 2)
+            Assert.Equal(15.24, RLC(2), 2)
+            Window.Close()
+        End Using
+    End Sub
 End Class

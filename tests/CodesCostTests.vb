@@ -32,6 +32,28 @@ Public Class CodesCostTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptyRunoffCoefficientIsTakenAsZero()
+        ReportNetwork.FreshForms()
+        Dim Window As MainWindow = OpenMainWindow()
+        ' The user clears the first runoff coefficient box and presses OK: the dialog closes
+        ' and the coefficient becomes 0.
+        CompC1 = 0.2F
+        Dim Result As DialogResult = DialogResult.None
+        Using New DialogAnswerer(Function(f)
+                                     Dim Codes = CType(f, codes)
+                                     Codes.C1Text.Text = ""
+                                     Codes.OK.PerformClick()
+                                     Result = Codes.DialogResult
+                                     Return DialogResult.OK
+                                 End Function)
+            Window.Panel1.MNUCODES.PerformClick()
+        End Using
+        Assert.Equal(DialogResult.OK, Result)
+        Assert.Equal(0.0F, CompC1)
+        ReportNetwork.CloseWindow(Window)
+    End Sub
+
+    <Fact>
     Public Sub CostCodesGiveAnEstimateThatTheTableConfirms()
         Dim Window As MainWindow = ReportNetwork.OpenWindow()
         ' Bands from 4 ft in steps of 2 (2.4 typed is shown and kept as 2 when left): both 18 in

@@ -565,6 +565,26 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub RenumberToALowerNumberKeepsEachLinesStructureType()
+        ' Line 3 has a rectangular structure and line 2 a round one; renumbered to 2, line 3 takes
+        ' its rectangular structure along and the old line 2 (now 3) keeps its round one.
+        StrType(3) = StructureType.StormApp_Rect
+        EL = 3
+        Using New DialogAnswerer(Function(f)
+                                     Dim R As Renumber = DirectCast(f, Renumber)
+                                     R.NewLine.Text = "2"
+                                     R.OKBUT.PerformClick()
+                                     Return DialogResult.OK
+                                 End Function)
+            Menu.MNULine.PerformClick()
+            Menu.MNURENUM.PerformClick()
+            Wait()
+        End Using
+        Assert.Equal({"Pipe 3", "Pipe 2"}, {LID(2), LID(3)})
+        Assert.Equal({StructureType.StormApp_Rect, StructureType.StormApp_Cir}, {StrType(2), StrType(3)})
+    End Sub
+
+    <Fact>
     Public Sub SetCoordinatesMovesTheOutfallAndTheLinesAboveIt()
         EL = 3
         Dim East As String = Nothing

@@ -767,5 +767,23 @@ Public Class HydraulicsTests
             Window.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UndoAfterAnAnalysisWithResetInvertsBringsBackTheInverts()
+        Using Window As MainWindow = OpenMainWindow()
+            Dim Panel As mainmenu = Window.Panel1
+            TwoBranches(104)
+            Panel.Tab1.SelectedIndex = 3
+            ' The user runs an analysis with the inverts reset, then undoes it: the inverts are
+            ' those given before the run.
+            Assert.Empty(RunFrom(Panel, AddressOf Panel.MNUANAL_Click, Sub(D) D.CheckResetInv.CheckState = CheckState.Checked))
+            Assert.NotEqual(101.0F, INVU(1))
+            Assert.Equal(Global.Storm.My.Resources.initial_Undo_Compute, Panel.MNUUNDO.Text)
+            Panel.MNUUNDO.PerformClick()
+            Assert.Equal({101.0F, 102.25F, 102.35F, 103.0F}, {INVU(1), INVU(2), INVU(3), INVU(4)})
+            Assert.Equal({100.0F, 101.5F, 101.75F, 102.5F}, {INVD(1), INVD(2), INVD(3), INVD(4)})
+            ReportNetwork.CloseWindow(Window)
+        End Using
+    End Sub
 #End Region
 End Class

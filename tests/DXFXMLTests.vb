@@ -214,6 +214,46 @@ Public Class DXFXMLTests
         End Using
     End Sub
 
+    ''' <summary>File > Import DXF background with the file; returns the messages shown.</summary>
+    Private Shared Function LoadBackground(ByVal Panel As mainmenu, ByVal FileName As String) As List(Of String)
+        Using Answerer As New DialogAnswerer(Function(f) ChooseFile(f, FileName))
+            Panel.MNUDXFBACK_Click(Panel.MNUDXFBACK, EventArgs.Empty)
+            Return Answerer.Messages
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ADxfBackgroundWhoseHeaderHasNoExtentsTakesThemFromItsLines()
+        ' A drawing whose header names only its version loads, its extents those of its line.
+        Using Window As MainWindow = OpenPlan()
+            Dim FileName = WriteTemp("noext.dxf", Dxf("0", "SECTION", "2", "HEADER", "9", "$ACADVER", "1", "AC1015", "0", "ENDSEC",
+                "0", "SECTION", "2", "ENTITIES",
+                "0", "LINE", "8", "0", "10", "10.0", "20", "20.0", "11", "300.0", "21", "150.0",
+                "0", "ENDSEC", "0", "EOF"))
+            Assert.Empty(LoadBackground(Window.Panel1, FileName))
+            Assert.True(DXFBackOn)
+            Assert.Equal(1, UBound(DXFL, 2))
+            Assert.Equal({10.0, 20.0, 300.0, 150.0}, {CDbl(DXFMinX), CDbl(DXFMinY), CDbl(DXFMaxX), CDbl(DXFMaxY)})
+            CloseUnsaved(Window)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ABackgroundPolylineTakesItsLayersColour()
+        ' A two-segment polyline on the red layer WALLS is drawn in red (12) along both segments.
+        Using Window As MainWindow = OpenPlan()
+            Dim FileName = WriteTemp("poly.dxf", Dxf("0", "SECTION", "2", "TABLES",
+                "0", "LAYER", "2", "WALLS", "62", "1", "0", "ENDSEC",
+                "0", "SECTION", "2", "ENTITIES",
+                "0", "LWPOLYLINE", "8", "WALLS", "90", "3", "70", "0", "10", "30.0", "20", "40.0", "10", "30.0", "20", "100.0", "10", "90.0", "20", "100.0",
+                "0", "ENDSEC", "0", "EOF"))
+            Assert.Empty(LoadBackground(Window.Panel1, FileName))
+            Assert.Equal(3, UBound(DXFL, 2))
+            Assert.Equal({12.0F, 12.0F}, {DXFL(5, 2), DXFL(5, 3)})
+            CloseUnsaved(Window)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ThePlanExportsToADxfThatImportsBackToTheSameLines()
         Using Window As MainWindow = OpenPlan()
@@ -287,8 +327,8 @@ Public Class DXFXMLTests
 
     ''' <summary>
     ''' File > Import > LandXML. With an Import file: opens it, picks what Choose sets (by
-    ''' default every pipe network) and imports; otherwise exports the lines to the new file
-    ''' Export. The message texts go to Said.
+    ''' default every pipe network) and imports; otherwise exports the lines (to a new file unless
+    ''' Choose sets otherwise) saved as Export. The message texts go to Said.
     ''' </summary>
     Private Shared Sub LandXmlDialog(ByVal Panel As mainmenu, ByVal Import As String, ByVal Export As String, ByVal Said As List(Of String), Optional ByVal Choose As Action(Of XMLImport) = Nothing)
         Using Answerer As New DialogAnswerer(Function(f)
@@ -296,6 +336,7 @@ Public Class DXFXMLTests
                                                  AnsweringWithin(Form, Sub()
                                                                            If Import = "" Then
                                                                                Form.SSTab1.SelectedIndex = 1
+                                                                               If Choose IsNot Nothing Then Choose(Form)
                                                                            Else
                                                                                Form.SSTab1.SelectedIndex = 0
                                                                                Form.FileText.Text = Import
@@ -362,6 +403,35 @@ Public Class DXFXMLTests
             For k = 1 To 2
                 Assert.Equal(First(k - 1), New Object() {LID(k), INLID(k), DNSLN(k), XCRDD(k), YCRDD(k), XCRD(k), YCRD(k), RLC(k), INVD(k), INVU(k), GE(k), GED(k), PRISE(k), NVC(k), StrType(k), StrLen(k), StrWid(k), INLTYPE(k), INLSAG(k), JL(k)})
             Next
+            CloseUnsaved(Window)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpdatingAMetricLandXmlWritesThePipeSizesInCentimetres()
+        ' The network turned into SI units (0.6 and 0.45 m pipes) is exported to a new file; after
+        ' another network comes in from a file in millimetres, the export updated (and saved as a
+        ' new file) gives the pipes' diameters in its centimetres.
+        Dim Said As New List(Of String)
+        Using Window As MainWindow = OpenPlan()
+            LandXmlDialog(Window.Panel1, WriteTemp("net.xml", LandXml), "", Said)
+            Using Answerer As New DialogAnswerer(Function(f) DialogResult.Yes)
+                Window.Panel1.MNUMETRIC.PerformClick()
+            End Using
+            Dim Exported = IO.Path.Combine(LocalRootFolder, "out.xml")
+            Dim Updated = IO.Path.Combine(LocalRootFolder, "updated.xml")
+            LandXmlDialog(Window.Panel1, "", Exported, Said)
+            LandXmlDialog(Window.Panel1, WriteTemp("mm.xml", LandXml.Replace("<Imperial linearUnit=""foot"" diameterUnit=""inch""/>", "<Metric linearUnit=""meter"" diameterUnit=""millimeter""/>")), "", Said)
+            Said.Clear()
+            LandXmlDialog(Window.Panel1, "", Updated, Said, Sub(Form)
+                                                                Form.UpdateOption.Checked = True
+                                                                Form.ToFileText.Text = Exported
+                                                                Form.ApplyExportBut.PerformClick()
+                                                                Form.List2.SetSelected(0, True)
+                                                            End Sub)
+            Assert.Equal({"XML file opened successfully", Updated & " saved successfully"}, Said.ToArray())
+            Dim Pipes = Xml.Linq.XDocument.Load(Updated).Descendants().Where(Function(e) e.Name.LocalName = "CircPipe")
+            Assert.Equal({60.0, 45.0}, Pipes.Select(Function(e) Math.Round(Double.Parse(e.Attribute("diameter").Value, Globalization.CultureInfo.InvariantCulture), 2)))
             CloseUnsaved(Window)
         End Using
     End Sub

@@ -35,15 +35,16 @@ Partial Friend Class PLANPROF
 
         ' When the form is relatively wider than the page, the full page width is used and the
         ' height follows; otherwise the full height is used. For example, form 1.5 and page 1.3
-        ' gives width = page width and height = width / 1.5.
+        ' gives width = page width and height = width / 1.5. The height is kept to the page height
+        ' less the tenth above the picture.
         If pageAspect >= bitmapAspect Then
             'Make the bitmap the correct aspect ratio for a portrait.
             newWidth = p.ScaleX(bmWidth, 8, p.ScaleMode)
             newHeight = p.ScaleY(bmWidth / pageAspect, 8, p.ScaleMode)
         Else
             'Make the bitmap the correct aspect ratio for a landscape.
-            newHeight = p.ScaleY(bmHeight, 8, p.ScaleMode)
-            newWidth = p.ScaleX(bmHeight * pageAspect, 8, p.ScaleMode)
+            newHeight = p.ScaleY(bmHeight / 1.1, 8, p.ScaleMode)
+            newWidth = p.ScaleX(bmHeight / 1.1 * pageAspect, 8, p.ScaleMode)
         End If
 
         'Paint the Picture to the Printer.
@@ -98,7 +99,7 @@ Partial Friend Class PLANPROF
         Printing = 0
 
         ' If EndDoc fails, execution still reaches a reset of Printing, so the flag never stays
-        ' set.
+        ' set, and the error is passed on to MNUPrinter_Click, which shows it.
         On Error GoTo Error1
         p.EndDoc()
 
@@ -108,8 +109,8 @@ Partial Friend Class PLANPROF
 
 Error1:
 
-        On Error GoTo 0
         Printing = 0
+        Err.Raise(Err.Number, Err.Source, Err.Description)
 
 
     End Sub
@@ -148,8 +149,8 @@ Error1:
             Else
                 'ok to print...
                 PlanPic.Refresh()
-                ' Errors from here on are ignored, so the cursor is always restored.
-                On Error Resume Next
+                ' Errors from here on go to the handler, so the cursor is always restored.
+                On Error GoTo ErrorHandler
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
                 Plotting = 1
 
@@ -180,6 +181,7 @@ Error1:
         End If
 ErrorHandler:
         Me.Cursor = System.Windows.Forms.Cursors.Default
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.StormApp_Talvavan_Storm_Sewers_Extension)
     End Sub
 
     Private Sub PrintButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintButton.Click
@@ -303,7 +305,7 @@ ExitSub:
             XLock.ImageIndex = 1
         Else
             XCOMBO.Enabled = True
-            XLock.ImageIndex = 1
+            XLock.ImageIndex = 0
         End If
 
         DrawProfile()

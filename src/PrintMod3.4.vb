@@ -404,7 +404,7 @@ Partial Module PrintMod3
                             Else
                                 RR = 0
                             End If
-                            If RR > 0 And CHANNELNV(X, Y) > 0 Then
+                            If RR > 0 And CHANNELNV(X, Y) > 0 And CHANNELSLOPE(X, Y) > 0 Then
                                 ' Manning velocity 1.49*R^0.67*sqrt(S)/n, with slope in percent.
                                 ' For A=10 and WP=8, R=1.25 and 1.25^0.67=1.161; at 1% slope and
                                 ' n=0.013 this gives 1.49*1.161*0.1/0.013 = 13.3.
@@ -455,9 +455,7 @@ Partial Module PrintMod3
                 OPr.CurrentX = 88
                 OPr.Write(String.Format(My.Resources.StormApp_Date____0_, Format(Now, "d")))
                 OPr.FontSize = 6 * FontScale
-                ' The version text is built as Major.MinorRevision and passed through CDbl, so
-                ' Major 3, Minor 1 and Revision 5 prints 3.15, and trailing zeros are dropped.
-                Text = My.Application.Info.Title & " v" & CDbl(My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & My.Application.Info.Version.Revision)
+                Text = GetTitleAndVersionStr()
                 ' Right-aligns the version text so it ends at x=106, inside the border at 107.
                 OPr.CurrentX = 106 - OPr.TextWidth(Text)
                 OPr.CurrentY = 76.5

@@ -211,11 +211,11 @@ Partial Friend Class INTERACT
             End If
             Dim OldPic As System.Drawing.Bitmap
             OldPic = New System.Drawing.Bitmap(Pic.Width, Pic.Height)
-            Dim extracted_OldPic_BorderStyle = Pic.BorderStyle
+            Dim OldBorderStyle = Pic.BorderStyle
             ' The border is off only while the picture is captured, so it stays out of the print.
             Pic.BorderStyle = System.Windows.Forms.BorderStyle.None
             Pic.DrawToBitmap(OldPic, New Rectangle(0, 0, OldPic.Width, OldPic.Height))
-            Pic.BorderStyle = extracted_OldPic_BorderStyle
+            Pic.BorderStyle = OldBorderStyle
             .PaintPicture(OldPic, 0 + 5 * CalcWidth / 100, 0 + 30 * CalcHeight / 100, CalcWidth * 90 / 100, CalcHeight, , , , )
             OldPic.Dispose()
             .DrawWidth = 4

@@ -25,8 +25,7 @@ Partial Public Class mainmenu
         Dim BXDSx As Single
         Dim BYdsx As Single
         Dim ACORD As Single
-        Dim assign_holder As Object
-        Dim switch_expr_var As Single
+        Dim InBearing As Object
         Dim MXC0 As Single
         Dim MYC0 As Single
         Dim OTW As Short
@@ -461,15 +460,14 @@ Partial Public Class mainmenu
                 ' 3 * 10 * 0.8 = 26.
                 TW = 1 * StrLen(K) * 0.5 + Len(IDA(K)) * THT * 0.8
                 TH = (1 * StrWid(K) * 0.5 + THT)
-                switch_expr_var = ACORD
                 ' -90 to 0
-                If (switch_expr_var <= 0 And switch_expr_var >= -90) Then
+                If (ACORD <= 0 And ACORD >= -90) Then
                     OTW = 1
                     ' -180 to -90
-                ElseIf (switch_expr_var <= -90 And switch_expr_var >= -180) Then
+                ElseIf (ACORD <= -90 And ACORD >= -180) Then
                     OTW = 4
                     ' 0 to 90
-                ElseIf (switch_expr_var <= 90 And switch_expr_var >= 0) Then
+                ElseIf (ACORD <= 90 And ACORD >= 0) Then
                     OTW = 2
 
                 Else
@@ -481,16 +479,16 @@ Partial Public Class mainmenu
                 ' higher are scanned.
                 For I = K To LOP
                     If DNSLN(I) = K Then
-                        assign_holder = BEARING(I)
-                        If assign_holder > 180 Then assign_holder = assign_holder - Fix((assign_holder + 180) / 360) * 360
-                        If assign_holder < -180 Then assign_holder = assign_holder - Fix((assign_holder - 180) / 360) * 360
-                        If assign_holder >= -165 And assign_holder <= -105 Then
+                        InBearing = BEARING(I)
+                        If InBearing > 180 Then InBearing = InBearing - Fix((InBearing + 180) / 360) * 360
+                        If InBearing < -180 Then InBearing = InBearing - Fix((InBearing - 180) / 360) * 360
+                        If InBearing >= -165 And InBearing <= -105 Then
                             If OTW = 4 Then OTW = 3
-                        ElseIf assign_holder >= 15 And assign_holder <= 75 Then
+                        ElseIf InBearing >= 15 And InBearing <= 75 Then
                             If OTW = 2 Then OTW = 1
-                        ElseIf assign_holder >= -75 And assign_holder <= -15 Then
+                        ElseIf InBearing >= -75 And InBearing <= -15 Then
                             If OTW = 1 Then OTW = 2
-                        ElseIf assign_holder >= 105 And assign_holder <= 165 Then
+                        ElseIf InBearing >= 105 And InBearing <= 165 Then
                             If OTW = 3 Then OTW = 4
                         End If
                     End If

@@ -141,7 +141,6 @@ Partial Friend Class INTERACT
 
         Select Case INLTYPE(SS)
             Case MAINMOD.MANHOLE, MAINMOD.addition, MAINMOD.NOJUNCTION
-                Dim NewFont As Font
                 ' Only lines whose DNSLN is SS are drawn, each from the junction at angle ANG in
                 ' degrees with length RLC.
                 For X = LOP To 1 Step -1 ' plot pipes

@@ -370,6 +370,46 @@ Public Class DialogTests
         Assert.Equal(0.5F, RC(2))
     End Sub
 
+    ''' <summary>The printer stand-in that notes the row (CurrentY) each text is drawn on.</summary>
+    Private Class RowPrinter
+        Inherits Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.Printer
+        Public ReadOnly Rows As New Dictionary(Of String, Single)
+        Public Shadows Sub Write(ByVal ParamArray Items() As Object)
+            Rows(String.Concat(Items)) = CurrentY : MyBase.Write(Items)
+        End Sub
+        Public Shadows Sub Print(ByVal Text As String)
+            Rows(Text) = CurrentY : MyBase.Print(Text)
+        End Sub
+        Public Shadows Sub Print()
+            MyBase.Print()
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub FaaPrintPutsLengthSlopeAndCoefficientOnRowsOfTheirOwn()
+        ' The user computes the FAA worksheet and prints it: length, slope and C are printed on three rows.
+        EL = 2
+        Dim Sheet As New RowPrinter(), Before = mainmenu.Printer
+        Dim Fill As Action(Of FAA) = Sub(F1)
+                                         F1.FlowLength.Text = "100" : F1.Slope.Text = "8" : F1.RUNOFFC.Text = "0.5"
+                                         F1.COMPUTEBUT.PerformClick() : F1.PRINTBut.PerformClick() : F1.EXITBUT.PerformClick()
+                                     End Sub
+        mainmenu.Printer = Sheet
+        Try
+            Using Answers As New DialogAnswerer(Function(f) If(TypeOf f Is FAA, DialogAnswerer.Later(f, Sub() Fill(CType(f, FAA))), DialogResult.OK))
+                Dim D As Dialog = ShowDialogForm()
+                D.OptionTcFAA.Checked = True
+                D.TCBut.PerformClick()
+                Wait()
+                Assert.Equal({Texts.StormApp_Printing_complete_}, Answers.Messages.ToArray())
+                D.CancelButton_Renamed.PerformClick()
+            End Using
+        Finally
+            mainmenu.Printer = Before
+        End Try
+        Assert.Equal(3, {"=  100", "=  8", "=  0.5"}.Select(Function(t) Sheet.Rows.First(Function(r) r.Key.StartsWith(t)).Value).Distinct().Count())
+    End Sub
+
     <Fact>
     Public Sub FaaRefusesALengthSlopeOrCoefficientOutOfRange()
         EL = 2

@@ -92,15 +92,20 @@ Friend Class PrintPreview
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
 		' PvIndex stays 0 while the pages are drawn. It is set to 1 only afterwards.
+		DrawPages()
+		PvIndex = 1
+		Director()
+		Me.Cursor = System.Windows.Forms.Cursors.Default
+		Loading = 0
+	End Sub
+
+	''' <summary>Draws the pages of the report or profile that opened the preview.</summary>
+	Private Sub DrawPages()
 		If PrintOrigin = My.Resources.StormApp_PlanProfile Then
 			PLANPROF.PrintPP()
 		Else
 			PRINTMOD.REPORTS()
 		End If
-		PvIndex = 1
-		Director()
-		Me.Cursor = System.Windows.Forms.Cursors.Default
-		Loading = 0
 	End Sub
 
 	Private Sub PrintPreview_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
@@ -194,11 +199,7 @@ Friend Class PrintPreview
 		PvIndex = 0
 
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-		If PrintOrigin = My.Resources.StormApp_PlanProfile Then
-			PLANPROF.PrintPP()
-		Else
-			PRINTMOD.REPORTS()
-		End If
+		DrawPages()
 		PvIndex = PvIndexBak
 		Director()
 		Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -243,11 +244,7 @@ Friend Class PrintPreview
 		PvIndex = 0
 
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-		If PrintOrigin = My.Resources.StormApp_PlanProfile Then
-			PLANPROF.PrintPP()
-		Else
-			PRINTMOD.REPORTS()
-		End If
+		DrawPages()
 		PvIndex = PvIndexBak
 		Director()
 		Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -284,11 +281,7 @@ Friend Class PrintPreview
 		PvIndex = 0
 
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-		If PrintOrigin = My.Resources.StormApp_PlanProfile Then
-			PLANPROF.PrintPP()
-		Else
-			PRINTMOD.REPORTS()
-		End If
+		DrawPages()
 		PvIndex = PvIndexBak
 		Director()
 		Me.Cursor = System.Windows.Forms.Cursors.Default

@@ -205,33 +205,13 @@ Module DXFModule
                         End If
                     ElseIf "LWPOLYLINE".Equals(A1) Then
                         ' Here the vertices are a flat run of 10/20 pairs inside one entity rather
-                        ' than separate VERTEX entries. The flags are read once before the vertex
-                        ' loop, and a code 70 met inside the loop is handled the same way.
+                        ' than separate VERTEX entries. The layer, colour and flags (codes 8, 62 and
+                        ' 70) that come before the first vertex are read in the same loop.
                         Dim C, D As Boolean
                         Dim LwColor As Short
                         D = False
                         C = True
                         LwColor = 0
-                        A1 = LineInput(1)
-                        Do Until HHVal(A1) = 70
-                            If HHVal(A1) = 8 Then
-                                A1 = LineInput(1)
-                                For X = 1 To UBound(DXFLayer)
-                                    If DXFLayer(X).Equals(A1) Then
-                                        LwColor = ColorConvert(DXFColor(X)) : Exit For
-                                    End If
-                                Next
-                            ElseIf HHVal(A1) = 62 Then
-                                A1 = LineInput(1) : LwColor = ColorConvert(HHVal(A1))
-                            Else
-                                A1 = LineInput(1)
-                            End If
-                            A1 = LineInput(1)
-                        Loop
-                        A1 = LineInput(1) 'flags
-                        If HHVal(A1) = 1 Then
-                            D = True : Z = LineX + 1
-                        End If
                         Do Until StopMe = 1
                             A1 = LineInput(1)
                             Select Case HHVal(A1)

@@ -181,10 +181,7 @@ Public Class DXFXMLTests
                 "0", "ARC", "8", "0", "10", "50.0", "20", "40.0", "40", "10.0", "50", "0.0", "51", "90.0",
                 "0", "CIRCLE", "8", "0", "10", "150.0", "20", "60.0", "40", "5.0", "62", "3",
                 "0", "ENDSEC", "0", "EOF"))
-            Using Answerer As New DialogAnswerer(Function(f) ChooseFile(f, FileName))
-                Panel.MNUDXFBACK_Click(Panel.MNUDXFBACK, EventArgs.Empty)
-                Assert.Empty(Answerer.Messages)
-            End Using
+            Assert.Empty(LoadBackground(Panel, FileName))
             Assert.True(DXFBackOn)
             Assert.Equal("back.dxf", DXFBACKTITLE)
             ' The line takes its layer's colour (red, 12); the arc keeps its centre, radius and
@@ -504,9 +501,7 @@ Public Class DXFXMLTests
             Dim FileName = WriteTemp("back.dxf", Dxf("0", "SECTION", "2", "ENTITIES",
                 "0", "LINE", "8", "0", "10", "0.0", "20", "0.0", "11", "200.0", "21", "100.0", "62", "1",
                 "0", "ENDSEC", "0", "EOF"))
-            Using Answerer As New DialogAnswerer(Function(f) ChooseFile(f, FileName))
-                Panel.MNUDXFBACK_Click(Panel.MNUDXFBACK, EventArgs.Empty)
-            End Using
+            LoadBackground(Panel, FileName)
             Panel._REDRAWDXF_0.PerformClick()
             ' The line is drawn in its colour, red (QBColor 12), while the option is on.
             Dim Red As Drawing.Color = Drawing.ColorTranslator.FromOle(QBColor(12))

@@ -184,7 +184,7 @@ Partial Friend Class COST
 
     End Sub
     Private Sub DESCR_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DESCR.TextChanged
-        ' Only the option label changes here; CDescr is updated on Apply.
+        ' The option label changes here and Apply is enabled; CDescr is updated on Apply.
         If SSOption1.Checked = True Then
             SSOption1.Text = DESCR.Text
         ElseIf SSOption2.Checked = True Then
@@ -192,6 +192,7 @@ Partial Friend Class COST
         ElseIf SSOption3.Checked = True Then
             SSOption3.Text = DESCR.Text
         End If
+        APPLYBUT.Enabled = True
     End Sub
     Private Sub DESCR_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DESCR.Click
         EditLine()
@@ -238,7 +239,7 @@ Partial Friend Class COST
         Activate_Renamed = True
         TABLEGRID()
         TDBGrid1.Focus()
-        ' Filling INCRDEPTH and INITDEPTH above raises their TextChanged handlers, which enable
+        ' Filling DESCR, INCRDEPTH and INITDEPTH above raises their TextChanged handlers, which enable
         ' Apply, so it is disabled again here.
         APPLYBUT.Enabled = False
     End Sub

@@ -105,6 +105,7 @@ Public Class CodesCostTests
     <Fact>
     Public Sub EachCostTableKeepsItsOwnDescription()
         ReportNetwork.Begin()
+        Dim FirstShown As String = ""
         Using New DialogAnswerer(Function(f)
                                      Dim Cost = CType(f, COST)
                                      Cost.SSOption2.Checked = True
@@ -112,6 +113,10 @@ Public Class CodesCostTests
                                      Cost.INITDEPTH.Text = "5"
                                      Cost.APPLYBUT.PerformClick()
                                      Cost.SSOption3.Checked = True
+                                     FirstShown = CDescr(3)
+                                     ' Only the description changes: Apply stores it.
+                                     Cost.DESCR.Text = "HDPE"
+                                     Cost.APPLYBUT.PerformClick()
                                      Return DialogResult.Cancel
                                  End Function)
             Storm.My.MyProject.Forms.COST.ShowDialog()
@@ -119,7 +124,8 @@ Public Class CodesCostTests
         ' A table without a description takes its material's name when it is first shown.
         Assert.Equal(Storm.My.Resources.cost_RCP, CDescr(1))
         Assert.Equal("Ductile iron", CDescr(2))
-        Assert.Equal(Storm.My.Resources.cost_PVC, CDescr(3))
+        Assert.Equal(Storm.My.Resources.cost_PVC, FirstShown)
+        Assert.Equal("HDPE", CDescr(3))
         Assert.Equal(5.0F, CDepth(2))
     End Sub
 End Class

@@ -786,7 +786,7 @@ Friend Class DXF
             ElseIf (L <> "LINE") And (L <> "POLYLINE") Then
                 Msg = String.Format(My.Resources.dxf_No_Lines_found_in__0__, LAYERNAME.Text)
                 MsgBox(Msg, MsgBoxStyle.Critical, My.Resources.StormApp_DXF_In_Error)
-            ElseIf (J = 0) Then
+            ElseIf (J = LOP) Then
                 Msg = String.Format(My.Resources.dxf_No_Lines_found_in__0__, LAYERNAME.Text)
                 MsgBox(Msg, MsgBoxStyle.Critical, My.Resources.StormApp_DXF_In_Error)
             Else

@@ -94,11 +94,13 @@ Public Class DXFXMLTests
 
     ''' <summary>
     ''' File > Import DXF > Pipe Network: the file, then in the DXF dialog the layer (and what
-    ''' Choose sets) and OK. Returns the layers the dialog offered; no message may appear.
+    ''' Choose sets) and OK. Returns the layers the dialog offered; no message may appear, unless
+    ''' Said is given to take them.
     ''' </summary>
-    Private Shared Function ImportDxf(ByVal Panel As mainmenu, ByVal FileName As String, ByVal Layer As String, Optional ByVal Choose As Action(Of DXF) = Nothing) As List(Of String)
+    Private Shared Function ImportDxf(ByVal Panel As mainmenu, ByVal FileName As String, ByVal Layer As String, Optional ByVal Choose As Action(Of DXF) = Nothing, Optional ByVal Said As List(Of String) = Nothing) As List(Of String)
         Dim Layers As New List(Of String)
-        Dim Said As New List(Of String)
+        Dim Quiet As Boolean = Said Is Nothing
+        If Quiet Then Said = New List(Of String)
         Using Answerer As New DialogAnswerer(Function(f)
                                                  If Not TypeOf f Is DXF Then Return ChooseFile(f, FileName)
                                                  Dim Form As DXF = DirectCast(f, DXF)
@@ -114,7 +116,7 @@ Public Class DXFXMLTests
             Panel.MNUDXFIN_Click(Panel.MNUDXFIN, EventArgs.Empty)
             Said.AddRange(Answerer.Messages)
         End Using
-        Assert.Empty(Said)
+        If Quiet Then Assert.Empty(Said)
         Return Layers
     End Function
 
@@ -166,6 +168,16 @@ Public Class DXFXMLTests
             Assert.Equal(25.0F, RLC(4))
             Assert.Equal({17.5F, 100.0F}, {LXC(4), LYC(4)})
             Assert.Equal(-90.0, ANG(4), 2)
+
+            ' A layer name typed that holds no lines: the dialog says so and the network stays.
+            Dim Said As New List(Of String)
+            ImportDxf(Window.Panel1, Branch, "WALLS", Sub(Form)
+                                                          Form.MERGE.Checked = True
+                                                          Form.STARTLINE.Text = Form.STARTLINE.Items(4).ToString()
+                                                      End Sub, Said)
+            Assert.Equal({String.Format(Global.Storm.My.Resources.dxf_No_Lines_found_in__0__, "WALLS")}, Said.ToArray())
+            Assert.Equal(4S, LOP)
+            Assert.Equal(2S, DNSLN(4))
             CloseUnsaved(Window)
         End Using
     End Sub

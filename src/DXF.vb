@@ -654,7 +654,10 @@ Friend Class DXF
                                                         If (k = True) Then
                                                             Xopp = HHVal(CStr(A1))
                                                         Else
-                                                            If (J = Max) Then i = 1
+                                                            If (J = Max) Then
+                                                                i = 1
+                                                                Exit Select
+                                                            End If
                                                             J = J + 1
 
                                                             If (FirstSeg = True) Then
@@ -734,7 +737,10 @@ Friend Class DXF
                                                 If (k = True) Then
                                                     Xopp = HHVal(CStr(A1))
                                                 Else
-                                                    If (J = Max) Then i = 1
+                                                    If (J = Max) Then
+                                                        i = 1
+                                                        Exit Select
+                                                    End If
                                                     J = J + 1
 
                                                     If (FirstSeg = True) Then

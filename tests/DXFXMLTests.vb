@@ -145,6 +145,16 @@ Public Class DXFXMLTests
             ' The line numbers stand at the lines' midpoints.
             Assert.Equal({15.0F, 20.0F, 30.0F, 70.0F, 60.0F, 100.0F}, {LXC(1), LYC(1), LXC(2), LYC(2), LXC(3), LYC(3)})
             Assert.Equal(Global.Storm.My.Resources.mainmenu_No__Lines___0_.Replace("{0}", Str(3)), Window.Panel1.NoLines.Text)
+
+            ' A polyline of two segments more than a network holds: its first Max segments come in.
+            Dim Vertices As New List(Of String) From {"0", "SECTION", "2", "ENTITIES", "0", "POLYLINE", "8", "PIPES", "66", "1"}
+            For n = 0 To Max + 2
+                Vertices.AddRange({"0", "VERTEX", "8", "PIPES", "10", "0.0", "20", CStr(10 * n), "30", "0.0"})
+            Next
+            Vertices.AddRange({"0", "SEQEND", "0", "ENDSEC", "0", "EOF"})
+            ImportDxf(Window.Panel1, WriteTemp("long.dxf", Dxf(Vertices.ToArray())), "PIPES")
+            Assert.Equal(Max, LOP)
+            Assert.Equal({0.0, 10.0 * (Max - 1), 0.0, 10.0 * Max}, {XCRDD(Max), YCRDD(Max), XCRD(Max), YCRD(Max)})
             CloseUnsaved(Window)
         End Using
     End Sub

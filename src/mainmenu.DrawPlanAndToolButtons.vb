@@ -136,7 +136,7 @@ Partial Public Class mainmenu
         ' labels are drawn.
         If BackScale Then
             For I = 1 To lop1
-                Image1(I).Visible = False
+                If I <= Image1.Count - 1 Then Image1(I).Visible = False
             Next I
             GoTo JumpOn
 

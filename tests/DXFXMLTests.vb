@@ -223,6 +223,12 @@ Public Class DXFXMLTests
             Assert.True(Panel.PlanPic.ScaleLeft <= 0 And Panel.PlanPic.ScaleLeft + Panel.PlanPic.ScaleWidth >= 200)
             Assert.True(Panel.PlanPic.ScaleTop + Panel.PlanPic.ScaleHeight <= 0 And Panel.PlanPic.ScaleTop >= 100)
 
+            ' Lines imported while the background's scale is being picked come in and are drawn.
+            Panel._REDRAWDXF_1.PerformClick()
+            ImportDxf(Panel, WriteTemp("site.dxf", TwoLayers), "PIPES")
+            Assert.Equal(3S, LOP)
+            Panel._REDRAWDXF_1.PerformClick()
+
             Panel.MNUBackClear_Click(Panel.MNUBackClear, EventArgs.Empty)
             Assert.False(DXFBackOn)
             Assert.Equal(0, UBound(DXFL, 2))

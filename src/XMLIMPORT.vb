@@ -1544,7 +1544,7 @@ ErrorHandler:
 	''' The drawing extents come from line segments only. Curves are not included.
 	''' </summary>
 	Private Sub ProcessBackGround()
-		Dim L As Short
+		Dim L As Integer
 		'FIND EXTENTS OF BACKGROUND DRAWING:
 		XMLMaxX = 0
 		XMLMaxY = 0

@@ -31,7 +31,7 @@ Partial Public Class mainmenu
         EL = 0
 
         Dim TStr As String
-        Dim I As Short
+        Dim I As Integer
         Dim J As Short
         Dim K As Short
         Dim CC As Short

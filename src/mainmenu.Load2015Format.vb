@@ -11,7 +11,7 @@ Partial Public Class mainmenu
     ''' exactly. A1 receives each label line, which is then discarded. Returns True only when every
     ''' section has been read. The unit-mismatch exit returns False.
     ''' </summary>
-    Private Function Load_2015(ByRef A1 As String, ByVal X As Short) As Boolean
+    Private Function Load_2015(ByRef A1 As String, ByVal X As Integer) As Boolean
         Dim tempX As Short, tempY As Short
         Dim Y As Short
         Dim J As Short

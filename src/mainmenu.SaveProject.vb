@@ -21,7 +21,7 @@ Partial Public Class mainmenu
 
     Private Sub SaveFile()
         Dim g As Short
-        Dim i As Short
+        Dim i As Integer
         Me.Cursor = Cursors.WaitCursor
         ProgressBar.Minimum = 0
         ' The bar advances once per line. With LOP at 0 the line loop does not run and the bar

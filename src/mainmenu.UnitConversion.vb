@@ -19,7 +19,7 @@ Partial Public Class mainmenu
     ''' values, or a round trip leaves some of them in the wrong units.
     ''' </summary>
     Private Sub CONVERT()
-        Dim i As Short
+        Dim i As Integer
         Dim j As Short
         Dim Ubnd As Short
         If Not GoMetric Then

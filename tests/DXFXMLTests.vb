@@ -523,6 +523,40 @@ Public Class DXFXMLTests
     End Sub
 
     <Fact>
+    Public Sub AParcelOf32767LinesIsDrawnSavedOpenedAndConverted()
+        ' Line n runs from (n, 100) to (n, 200); 32767 lines is as many as the import keeps.
+        Dim Lines As New Text.StringBuilder("<?xml version=""1.0""?><LandXML><Units><Imperial linearUnit=""foot""/></Units><Parcels><Parcel name=""Lot1""><CoordGeom>")
+        For n = 1 To Short.MaxValue
+            Lines.Append("<Line><Start>100 " & n & "</Start><End>200 " & n & "</End></Line>")
+        Next
+        Lines.Append("</CoordGeom></Parcel></Parcels></LandXML>")
+        Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "StormParcel" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(Folder)
+        Dim Project As String = IO.Path.Combine(Folder, "Parcel.stm")
+        Dim Said As New List(Of String)
+        Using Window As MainWindow = OpenPlan()
+            LandXmlDialog(Window.Panel1, WriteTemp("parcel.xml", Lines.ToString()), "", Said, Sub(Form) Form.CheckParcels.Checked = True)
+            Assert.Equal({1.0F, 32767.0F, 100.0F, 200.0F}, {XMLMinX, XMLMaxX, XMLMinY, XMLMaxY})
+            Window.Panel1.DrawPlan()
+            Using Answerer As New DialogAnswerer(DialogAnswerer.ChooseFile(Project))
+                Window.Panel1.MNUSAVAS_Click(Nothing, EventArgs.Empty)
+                Said.AddRange(Answerer.Messages)
+            End Using
+            Window.Close()
+        End Using
+        Assert.Equal({"XML file opened successfully", String.Format(Global.Storm.My.Resources.mainmenu__0__saved_, "Parcel.stm")}, Said.ToArray())
+        Using Answerer As New DialogAnswerer(Function(f) DialogResult.Yes), Window As MainWindow = OpenMainWindow(Project)
+            Assert.Empty(Answerer.Messages)
+            Assert.Equal(32767, UBound(XMLL, 2))
+            Assert.Equal({32767.0F, 100.0F, 32767.0F, 200.0F}, {XMLL(1, 32767), XMLL(2, 32767), XMLL(3, 32767), XMLL(4, 32767)})
+            Window.Panel1.MNUMETRIC.PerformClick()
+            Assert.Equal(200.0F * 0.3048F, XMLL(4, 32767), 3)
+            Window.Panel1.MNUENGLISH.PerformClick()
+            Window.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AutomaticColorsOffHidesTheBackgroundAndOnShowsIt()
         Using Window As MainWindow = OpenPlan()
             Dim Panel As mainmenu = Window.Panel1

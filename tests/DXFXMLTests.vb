@@ -530,14 +530,12 @@ Public Class DXFXMLTests
             Lines.Append("<Line><Start>100 " & n & "</Start><End>200 " & n & "</End></Line>")
         Next
         Lines.Append("</CoordGeom></Parcel></Parcels></LandXML>")
-        Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "StormParcel" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(Folder)
-        Dim Project As String = IO.Path.Combine(Folder, "Parcel.stm")
+        Dim Project As String
         Dim Said As New List(Of String)
         Using Window As MainWindow = OpenPlan()
+            Project = IO.Path.Combine(LocalRootFolder, "Parcel.stm")
             LandXmlDialog(Window.Panel1, WriteTemp("parcel.xml", Lines.ToString()), "", Said, Sub(Form) Form.CheckParcels.Checked = True)
             Assert.Equal({1.0F, 32767.0F, 100.0F, 200.0F}, {XMLMinX, XMLMaxX, XMLMinY, XMLMaxY})
-            Window.Panel1.DrawPlan()
             Using Answerer As New DialogAnswerer(DialogAnswerer.ChooseFile(Project))
                 Window.Panel1.MNUSAVAS_Click(Nothing, EventArgs.Empty)
                 Said.AddRange(Answerer.Messages)
